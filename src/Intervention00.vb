@@ -1,0 +1,67 @@
+''' <summary>
+''' Screen 0, the lesson menu: one button per lesson with its number and title, twenty to a page.
+''' 'Return' goes back to screen -1.
+''' </summary>
+Module Intervention00
+
+    ' 0: lezioni 1-20, 1: 21-40, 2: 41-60
+    Private pagina As Integer
+
+    Public Sub inizio()
+        n_intervento = -1
+        ExerciseSession.scarica_tutto()
+    End Sub
+
+    Public Sub prep_int()
+        ExerciseSession.scarica_tutto()
+        MainForm.disponi()
+        mostra()
+        MainForm.ReturnButton.Visible = True
+    End Sub
+
+    Private Sub mostra()
+        ExerciseSession.scarica_es()
+        prep_cons.p_cons8("Choose a lesson (" & (pagina * 20 + 1) & " - " & (pagina * 20 + 20) & ")", 40, 16, 10, 0, True, "", 0)
+        Dim x As Object = ExerciseSession.calc_posx(5, 397, 10, 2)
+        Dim y As Object = ExerciseSession.calc_posy(45, 48, 10, 2)
+        Dim f As New Font("Arial", 8.5 * rsh)
+        For k = 0 To 19
+            Dim i As Integer = pagina * 20 + k + 1
+            With CardTiles(i)
+                .Text = i & ". " & contenuto(i)
+                .TextAlign = ContentAlignment.MiddleLeft
+                .Font = f
+                .BackColor = Color.White
+                .Bounds = New Rectangle(x(k) * rs, y(k) * rsh, 393 * rs, 46 * rsh)
+                .Visible = True
+                .BringToFront()
+            End With
+        Next
+        With CardTiles(61)
+            .Text = "Lessons " & ((pagina + 1) Mod 3) * 20 + 1 & " - " & ((pagina + 1) Mod 3) * 20 + 20 & "  >>"
+            .Font = New Font("Arial", 12 * rsh, FontStyle.Bold)
+            .BackColor = Color.LightGray
+            .Bounds = New Rectangle(5 * rs, 530 * rsh, 300 * rs, 55 * rsh)
+            .Visible = True
+        End With
+    End Sub
+
+    Public Sub ritorno_int()
+        If ExerciseSession.memorizza(, , , , , , , , , , , True) = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
+            Dim nome As Object = ExerciseSession.memorizza(, , , , , , , , True)
+            If nome = CardTiles(61).Name Then
+                pagina = (pagina + 1) Mod 3
+                mostra()
+                Exit Sub
+            End If
+            For i = pagina * 20 + 1 To pagina * 20 + 20
+                If CardTiles(i).Name = nome Then
+                    n_intervento = i
+                    comincia()
+                    Exit Sub
+                End If
+            Next
+        End If
+    End Sub
+
+End Module

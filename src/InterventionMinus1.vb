@@ -1,0 +1,43 @@
+''' <summary>
+''' Screen -1, the first one: the program's title and a button for each other screen.
+''' </summary>
+Module InterventionMinus1
+
+    ' schermate aperte dai pulsanti CardTiles(1..6)
+    Private ReadOnly voci() As String = {"Lessons", "Objectives", "Review", "Code", "Instructions", "Cards"}
+    Private ReadOnly schermate() As Integer = {0, -2, -3, -5, -6, -7}
+
+    Public Sub inizio()
+    End Sub
+
+    Public Sub prep_int()
+        ExerciseSession.scarica_tutto()
+        MainForm.disponi()
+        prep_cons.p_cons8("MathExercises" & vbCrLf & "Maths exercises for primary school", 120, 24, 10, 0, True, "", 0)
+        Dim x As Object = ExerciseSession.calc_posx(150, 300, 3, 2)
+        Dim y As Object = ExerciseSession.calc_posy(200, 110, 3, 2)
+        For i = 1 To 6
+            With CardTiles(i)
+                .Text = voci(i - 1)
+                .Font = New Font("Arial", 16 * rsh, FontStyle.Bold)
+                .BackColor = Color.LightGray
+                .Bounds = New Rectangle(x(i - 1) * rs, y(i - 1) * rsh, 220 * rs, 70 * rsh)
+                .Visible = True
+                .BringToFront()
+            End With
+        Next
+    End Sub
+
+    Public Sub ritorno_int()
+        If ExerciseSession.memorizza(, , , , , , , , , , , True) = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
+            For i = 1 To 6
+                If CardTiles(i).Name = ExerciseSession.memorizza(, , , , , , , , True) Then
+                    n_intervento = schermate(i - 1)
+                    comincia()
+                    Exit Sub
+                End If
+            Next
+        End If
+    End Sub
+
+End Module

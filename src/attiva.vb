@@ -1,0 +1,138 @@
+''' <summary>
+''' Checkers: each is armed at sotto_es 1 with what the exercise expects, then receives every
+''' later event of the Variant, judges it and ends the Variant itself.
+''' </summary>
+Module attiva
+
+    ' prova a tempo: risposte attese, secondi, cella corrente, prima cella da scrivere, avvio
+    Private risp() As Object
+    Private limite_s As Double
+    Private cella As Integer
+    Private prima As Integer
+    Private avvio As Date
+
+    ''' <summary>
+    ''' A screen with nothing to answer: 'Continue' or Enter goes on.
+    ''' </summary>
+    Public Sub att_niente()
+        If sotto_es = 1 Then
+            Preparation.p_inizio(2, True)
+        ElseIf ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
+            ExerciseSession.fine()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Timed drill on the column of p_calc_vel: the answers in order, each followed by Enter,
+    ''' within limite seconds.
+    ''' </summary>
+    Public Sub att_calc_vel(limite As Object, risposte As Object)
+        calc_vel(limite, risposte, 1)
+    End Sub
+
+    ''' <summary>
+    ''' Counting column: as att_calc_vel, but the first cell is given.
+    ''' </summary>
+    Public Sub att_calc_vel2(limite As Object, risposte As Object)
+        calc_vel(limite, risposte, 2)
+    End Sub
+
+    Private Sub calc_vel(limite As Object, risposte As Object, da As Integer)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                risp = CType(risposte, Array).Cast(Of Object).ToArray()
+                limite_s = limite
+                prima = da
+                arma()
+                ricomincia()
+            Case 2
+                If ev <> "ok" Then Exit Sub
+                If (Now - avvio).TotalSeconds > limite_s Then
+                    ExerciseSession.errore()
+                    MainForm.t_spieg.Text = "Too slow: the time is over. The column starts again."
+                    ricomincia()
+                    Exit Sub
+                End If
+                If Replace(tt(cella).Text, " ", "") <> tt(cella).Tag & risp(cella - 1) Then
+                    ExerciseSession.errore()
+                    tt(cella).BackColor = Color.LightPink
+                    tt(cella).Focus()
+                    Exit Sub
+                End If
+                tt(cella).BackColor = Color.LightGreen
+                tt(cella).ReadOnly = True
+                cella = cella + 1
+                If cella > 10 Then
+                    ExerciseSession.esatto()
+                    Preparation.p_inizio(3, True)
+                Else
+                    prep_cons.suggerimento(prep_cons.sugg)
+                    scrivi(cella)
+                End If
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
+    End Sub
+
+    Private Sub ricomincia()
+        For i = 1 To 10
+            tt(i).Text = tt(i).Tag
+            tt(i).BackColor = If(i < prima, Color.LightGreen, Color.White)
+            tt(i).ReadOnly = i < prima
+        Next
+        cella = prima
+        avvio = Now
+        scrivi(cella)
+    End Sub
+
+    Private Sub scrivi(k As Integer)
+        tt(k).Focus()
+        tt(k).SelectionStart = Len(tt(k).Text)
+    End Sub
+
+    ' il controllo attende la risposta: ok al posto di inizio
+    Private Sub arma()
+        With MainForm
+            .inizio.Text = ""
+            .inizio.Enabled = False
+            .ok.Visible = True
+            .ok.Enabled = True
+        End With
+        sotto_es = 2
+    End Sub
+
+    Public Sub att_operaz_2(testo As Object, colonne As Object, righe As Object, posto As Object, messaggi As Object, posto_msg As Object, larg As Object, alt As Object, tipo As Object)
+    End Sub
+
+    Public Sub att_operaz_virgola(testo As Object, colonne As Object, righe As Object, posto As Object, messaggi As Object, posto_virgola As Object, larg As Object, alt As Object, tipo As Object)
+    End Sub
+
+    Public Sub att_spost_l1(carte As Object)
+    End Sub
+
+    Public Sub att_abaco_mod_ok(numero As Object, aste_int As Object, aste_dec As Object)
+    End Sub
+
+    Public Sub att_ass_l2(chiave As Object)
+    End Sub
+
+    Public Sub att_cerchi_sett(cx As Object, cy As Object, r As Object, sett As Object, tipo As Object, sc As Object, clic As Object)
+    End Sub
+
+    Public Sub att_graf_ok(a1 As Object, a2 As Object, barra As Object, nbarre As Object, a5 As Object, valore As Object, a7 As Object, prima As Object, a9 As Object)
+    End Sub
+
+    Public Sub att_linea_spezz(spessore As Object, punto As Object, colore As Object)
+    End Sub
+
+    Public Sub att_mesc_carte(ordine As Object, posto As Object, coperte As Object)
+    End Sub
+
+    Public Sub att_gira_carte(carte As Object, coperte As Object)
+    End Sub
+
+    Public Sub att_spost_cart_ins1_ins2_ok(ins_a As Object, ins_b As Object, trascina As Object)
+    End Sub
+
+End Module

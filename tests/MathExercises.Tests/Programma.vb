@@ -1,0 +1,68 @@
+Imports System.Reflection
+Imports System.Threading
+Imports MathExercises
+
+''' <summary>
+''' Starts the program once, through its own Main, on a thread of its own, and runs the tests'
+''' steps on that thread as the pupil's events would.
+''' </summary>
+Public Module Programma
+
+    Private avviata As MainForm
+
+    ' la form del programma
+    Public ReadOnly Property Forma As MainForm
+        Get
+            Return Avvia()
+        End Get
+    End Property
+
+    Public Function Avvia() As MainForm
+        If avviata Is Nothing Then
+            Dim ui As New Thread(Sub() Global.MathExercises.My.MyApplication.Main(New String() {})) With {.IsBackground = True}
+            ui.SetApartmentState(ApartmentState.STA)
+            ui.Start()
+            ' la form esiste: si attende che partenza abbia aperto la schermata -1
+            Do Until Application.OpenForms.Count > 0
+                Thread.Sleep(100)
+            Loop
+            avviata = Application.OpenForms(0)
+            Do Until CBool(avviata.Invoke(Function() CardTiles(6) IsNot Nothing AndAlso CardTiles(6).Visible))
+                Thread.Sleep(100)
+            Loop
+        End If
+        Return avviata
+    End Function
+
+    ' esegue sul thread del programma
+    Public Sub Su(azione As Action)
+        Avvia().Invoke(azione)
+    End Sub
+
+    Public Function Leggi(Of T)(valore As Func(Of T)) As T
+        Return CType(Avvia().Invoke(valore), T)
+    End Function
+
+    ' un clic del tasto sinistro sul controllo
+    Public Sub Clic(c As Control)
+        avviata.mouse_giu(c, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+        avviata.mouse_su(c, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+    End Sub
+
+    ' il tasto Enter, come lo riceve la form
+    Public Sub Invio()
+        GetType(MainForm).GetMethod("ProcessCmdKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(avviata, New Object() {New Message(), Keys.Enter})
+    End Sub
+
+    ' dalla schermata -1 al menu, poi alla lezione n
+    Public Sub ApriLezione(n As Integer)
+        n_intervento = -1
+        comincia()
+        Clic(CardTiles(1))
+        Do Until CardTiles(n).Visible
+            Clic(CardTiles(61))
+        Loop
+        Clic(CardTiles(n))
+    End Sub
+
+End Module
