@@ -2,6 +2,9 @@ Imports System.Reflection
 Imports System.Threading
 Imports MathExercises
 
+' un solo programma, una prova alla volta
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the program once, through its own Main, on a thread of its own, and runs the tests'
 ''' steps on that thread as the pupil's events would.
@@ -63,6 +66,14 @@ Public Module Programma
             Clic(CardTiles(61))
         Loop
         Clic(CardTiles(n))
+    End Sub
+
+    ' scrive le risposte nelle celle da..da+n-1 della colonna, ognuna seguita da Enter
+    Public Sub Scrivi(da As Integer, ParamArray risposte() As String)
+        For k = 0 To UBound(risposte)
+            tt(da + k).Text &= risposte(k)
+            Invio()
+        Next
     End Sub
 
 End Module

@@ -4,8 +4,8 @@ Public Class ScreensTests
 
     <Fact>
     Public Sub StartsOnScreenMinus1()
-        Programma.Avvia()
         Programma.Su(Sub()
+                         partenza()
                          Assert.Equal(-1, n_intervento)
                          Assert.True(CardTiles(1).Visible)
                          Assert.Equal("Lessons", CardTiles(1).Text)
@@ -36,6 +36,25 @@ Public Class ScreensTests
                          Assert.False(Forma.inizio.Visible)
                          Forma.ReturnButton.PerformClick()
                          Assert.Equal(-1, n_intervento)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MouseIsRecordedWithTheControlUnderThePointerDisabledOrNot()
+        Programma.Su(Sub()
+                         n_intervento = -4
+                         ExerciseSession.scarica_es()
+                         l2_t(1).Bounds = New Rectangle(10, 200, 50, 50)
+                         l2_t(1).Enabled = False
+                         l2_t(1).Visible = True
+                         l2_t(1).BringToFront()
+                         Forma.mouse_muove(Forma, New MouseEventArgs(MouseButtons.Left, 0, 20, 210, 0))
+                         Assert.Equal("f", ExerciseSession.memorizza(, , , , , , , , , , , True))
+                         Assert.Equal("mousemove", ExerciseSession.memorizza(, , , , , , , , , , , , , True))
+                         Assert.Equal("l2_t1", ExerciseSession.memorizza(, , , , , , , , True))
+                         Assert.Equal(MouseButtons.Left, ExerciseSession.memorizza(, , , , , , , True))
+                         Forma.mouse_giu(Forma, New MouseEventArgs(MouseButtons.Left, 1, 100, 210, 0))
+                         Assert.Equal("mousemove", ExerciseSession.memorizza(, , , , , , , , , , , , , True))
                      End Sub)
     End Sub
 

@@ -1,0 +1,87 @@
+Imports System.Reflection
+Imports MathExercises
+
+Public Class LessonTests
+
+    Private Shared ReadOnly tabella6() As String = {"6", "12", "18", "24", "30", "36", "42", "48", "54", "60"}
+
+    <Fact>
+    Public Sub Lesson18RightDrillPassesToTheNextOne()
+        Programma.Su(Sub()
+                         ApriLezione(18)
+                         Forma.inizio.PerformClick()
+                         Assert.Equal("6x1=", tt(1).Text)
+                         Scrivi(1, tabella6)
+                         Assert.Equal("Continue", Forma.inizio.Text)
+                         Assert.Equal("5", Forma.conta_es.Text)
+                         Invio()
+                         Assert.Equal("4", Forma.conta_es.Text)
+                         Assert.Equal("6x4=", tt(1).Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lesson18WrongAnswerIsReportedAndCanBeCorrected()
+        Programma.Su(Sub()
+                         ApriLezione(18)
+                         Forma.inizio.PerformClick()
+                         Scrivi(1, "6", "13")
+                         Assert.StartsWith("Wrong", Forma.t_spieg.Text)
+                         Assert.Equal("6x2=13", tt(2).Text)
+                         Assert.False(tt(2).ReadOnly)
+                         tt(2).Text = "6x2="
+                         Scrivi(2, "12")
+                         Assert.True(tt(2).ReadOnly)
+                         Assert.DoesNotContain("Wrong", Forma.t_spieg.Text)
+                         Assert.Equal(2, sotto_es)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TooSlowRestartsTheDrill()
+        Programma.Su(Sub()
+                         ApriLezione(18)
+                         Forma.inizio.PerformClick()
+                         Scrivi(1, "6", "12")
+                         GetType(attiva).GetField("avvio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Now.AddSeconds(-21))
+                         Scrivi(3, "18")
+                         Assert.StartsWith("Too slow", Forma.t_spieg.Text)
+                         Assert.Equal("6x1=", tt(1).Text)
+                         Assert.Equal("6x3=", tt(3).Text)
+                         Scrivi(1, tabella6)
+                         Assert.Equal(3, sotto_es)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lesson38RunsItsSixColumnsAndEnds()
+        Programma.Su(Sub()
+                         ApriLezione(38)
+                         Forma.inizio.PerformClick()
+                         For Each colonna In {({35, 35}), ({100, 60}), ({800, 100}), ({120, 120}), ({800, 200}), ({1200, 240})}
+                             Assert.Equal(CStr(colonna(0)), tt(1).Text)
+                             Assert.True(tt(1).ReadOnly)
+                             Scrivi(2, Enumerable.Range(1, 9).Select(Function(k) CStr(colonna(0) + k * colonna(1))).ToArray())
+                             Assert.Equal(3, sotto_es)
+                             Invio()
+                         Next
+                         Assert.StartsWith("The lesson is over", Forma.Controls("cons").Text)
+                         Assert.False(Forma.inizio.Visible)
+                         Forma.ReturnButton.PerformClick()
+                         Assert.Equal(0, n_intervento)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lesson41ShowsItsMessageAndReturnLeadsBack()
+        Programma.Su(Sub()
+                         ApriLezione(41)
+                         Forma.inizio.PerformClick()
+                         Assert.StartsWith("This exercise has been deleted", Forma.Controls("cons").Text)
+                         Forma.ReturnButton.PerformClick()
+                         Assert.Equal(0, n_intervento)
+                         Assert.True(CardTiles(41).Visible)
+                     End Sub)
+    End Sub
+
+End Class
