@@ -40,6 +40,7 @@ Module ExerciseSession
                 c.ResetBackColor()
                 c.ResetForeColor()
                 If TypeOf c Is PictureBox Then CType(c, PictureBox).Image = Nothing
+                If TypeOf c Is TextBox Then CType(c, TextBox).ReadOnly = False
             End If
         Next
         N_PUNTI = 0
@@ -102,7 +103,7 @@ Module ExerciseSession
             ' la lezione è finita: Return riporta al menu
             sotto_es = 0
             prep_cons.p_cons1("The lesson is over. Press 'Return' to go back to the menu.")
-            MainForm.t_spieg.Text = ""
+            MainForm.t_spieg.Visible = False
             MainForm.conta_es.Visible = False
             MainForm.inizio.Visible = False
             MainForm.ok.Visible = False

@@ -19,6 +19,7 @@ Module InterventionMinus1
         For i = 1 To 6
             With CardTiles(i)
                 .Text = voci(i - 1)
+                .TextAlign = ContentAlignment.MiddleCenter
                 .Font = New Font("Arial", 16 * rsh, FontStyle.Bold)
                 .BackColor = Color.LightGray
                 .Bounds = New Rectangle(x(i - 1) * rs, y(i - 1) * rsh, 220 * rs, 70 * rsh)
