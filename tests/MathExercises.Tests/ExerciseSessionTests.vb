@@ -1,5 +1,3 @@
-Imports MathExercises
-
 Public Class ExerciseSessionTests
 
     <Fact>
@@ -48,6 +46,12 @@ Public Class ExerciseSessionTests
                          attiva.att_niente()
                          Assert.Equal(2, [Variant])
                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GridPositionsRunRowByRow()
+        Assert.Equal({10, 290, 10, 290, 10, 290}, ExerciseSession.calc_posx(10, 280, 3, 2))
+        Assert.Equal({50, 50, 90, 90, 130, 130}, ExerciseSession.calc_posy(50, 40, 3, 2))
     End Sub
 
 End Class

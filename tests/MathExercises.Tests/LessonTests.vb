@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports MathExercises
 
 Public Class LessonTests
 

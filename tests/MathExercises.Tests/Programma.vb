@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports System.Threading
-Imports MathExercises
 
 ' un solo programma, una prova alla volta
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>

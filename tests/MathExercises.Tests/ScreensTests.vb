@@ -1,5 +1,3 @@
-Imports MathExercises
-
 Public Class ScreensTests
 
     <Fact>
