@@ -20,7 +20,6 @@ Module Intervention00
     End Sub
 
     Private Sub mostra()
-        ExerciseSession.scarica_es()
         prep_cons.p_cons8("Choose a lesson (" & (pagina * 20 + 1) & " - " & (pagina * 20 + 20) & ")", 40, 16, 10, 0, True, "", 0)
         Dim x As Object = ExerciseSession.calc_posx(5, 397, 10, 2)
         Dim y As Object = ExerciseSession.calc_posy(45, 48, 10, 2)
@@ -51,6 +50,7 @@ Module Intervention00
             Dim nome As Object = ExerciseSession.memorizza(, , , , , , , , True)
             If nome = CardTiles(61).Name Then
                 pagina = (pagina + 1) Mod 3
+                ExerciseSession.scarica_es()
                 mostra()
                 Exit Sub
             End If

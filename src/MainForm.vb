@@ -40,7 +40,7 @@ Public Class MainForm
         inizio.Bounds = New Rectangle(570 * rs, 395 * rsh, 225 * rs, 55 * rsh)
         ok.Bounds = New Rectangle(570 * rs, 460 * rsh, 225 * rs, 55 * rsh)
         ReturnButton.Bounds = New Rectangle(570 * rs, 530 * rsh, 225 * rs, 55 * rsh)
-        For Each c As Control In New Control() {conta_es, inizio, ok, ReturnButton}
+        For Each c As Control In New Control() {inizio, ok, ReturnButton}
             c.Font = f
         Next
         conta_es.Font = New Font("Arial", 18 * rsh, FontStyle.Bold)
@@ -52,11 +52,18 @@ Public Class MainForm
     ''' Records one event in the event memory and hands it to the current screen.
     ''' </summary>
     Private Sub registra(tipo As String, Optional sotto As String = Nothing, Optional nome As String = Nothing, Optional tasti As Object = Nothing)
+        esegui(Sub()
+                   ExerciseSession.memorizza(, , , , , , , tasti, nome, , , tipo, , sotto)
+                   entrata.ritorno()
+               End Sub)
+    End Sub
+
+    ' gli eventi che arrivano mentre un altro è in corso sono ignorati
+    Private Sub esegui(azione As Action)
         If occupato Then Exit Sub
         occupato = True
         Try
-            ExerciseSession.memorizza(, , , , , , , tasti, nome, , , tipo, , sotto)
-            entrata.ritorno()
+            azione()
         Finally
             occupato = False
         End Try
@@ -71,15 +78,11 @@ Public Class MainForm
     End Sub
 
     Private Sub ReturnButton_Click(sender As Object, e As EventArgs) Handles ReturnButton.Click
-        If occupato Then Exit Sub
-        occupato = True
-        Try
-            ExerciseSession.memorizza(, , , , , , , , , , , "")
-            Preparation.inizio_intervento()
-            comincia()
-        Finally
-            occupato = False
-        End Try
+        esegui(Sub()
+                   ExerciseSession.memorizza(, , , , , , , , , , , "")
+                   Preparation.inizio_intervento()
+                   comincia()
+               End Sub)
     End Sub
 
     ' Enter vale come ok, o come inizio quando ok non c'è

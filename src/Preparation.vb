@@ -53,13 +53,14 @@ Module Preparation
     ''' The drill column: ten cells tt(1..10) under the console, each holding its prompt.
     ''' </summary>
     Public Sub p_calc_vel(testi As Object, larghezza As Object)
+        Dim f As New Font("Arial", 16 * rsh, FontStyle.Bold)
         For i = 1 To 10
             With tt(i)
                 .Tag = CStr(testi(i - 1))
                 .Text = .Tag
                 .ReadOnly = False
                 .BackColor = Color.White
-                .Font = New Font("Arial", 16 * rsh, FontStyle.Bold)
+                .Font = f
                 .Bounds = New Rectangle(20 * rs, (100 + (i - 1) * 48) * rsh, larghezza * rs, 40 * rsh)
                 .Visible = True
                 .BringToFront()

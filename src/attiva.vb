@@ -5,7 +5,7 @@
 Module attiva
 
     ' prova a tempo: risposte attese, secondi, cella corrente, prima cella da scrivere, avvio
-    Private risp() As Object
+    Private risp As Object
     Private limite_s As Double
     Private cella As Integer
     Private prima As Integer
@@ -41,7 +41,7 @@ Module attiva
         Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
         Select Case sotto_es
             Case 1
-                risp = CType(risposte, Array).Cast(Of Object).ToArray()
+                risp = risposte
                 limite_s = limite
                 prima = da
                 arma()
