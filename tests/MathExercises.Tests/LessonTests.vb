@@ -1,5 +1,6 @@
 Imports System.Reflection
 
+<Collection("programma")>
 Public Class LessonTests
 
     Private Shared ReadOnly tabella6() As String = {"6", "12", "18", "24", "30", "36", "42", "48", "54", "60"}

@@ -11,6 +11,7 @@ Imports System.Threading
 Public Module Programma
 
     Private avviata As MainForm
+    Private ui As Thread
 
     ' la form del programma
     Public ReadOnly Property Forma As MainForm
@@ -21,11 +22,12 @@ Public Module Programma
 
     Public Function Avvia() As MainForm
         If avviata Is Nothing Then
-            Dim ui As New Thread(Sub() Global.MathExercises.My.MyApplication.Main(New String() {})) With {.IsBackground = True}
+            ui = New Thread(Sub() Global.MathExercises.My.MyApplication.Main(New String() {})) With {.IsBackground = True}
             ui.SetApartmentState(ApartmentState.STA)
             ui.Start()
-            ' la form esiste: si attende che partenza abbia aperto la schermata -1
-            Do Until Application.OpenForms.Count > 0
+            ' la form ha il suo thread (prima Invoke girerebbe su questo): si attende che partenza
+            ' abbia aperto la schermata -1
+            Do Until Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).InvokeRequired
                 Thread.Sleep(100)
             Loop
             avviata = Application.OpenForms(0)
@@ -35,6 +37,13 @@ Public Module Programma
         End If
         Return avviata
     End Function
+
+    ' chiude il programma, perché il suo thread non sia interrotto a metà all'uscita
+    Public Sub Chiudi()
+        If avviata Is Nothing Then Exit Sub
+        avviata.Invoke(Sub() Application.Exit())
+        ui.Join(10000)
+    End Sub
 
     ' esegue sul thread del programma
     Public Sub Su(azione As Action)
@@ -76,3 +85,17 @@ Public Module Programma
     End Sub
 
 End Module
+
+' tutte le prove in una raccolta, che alla fine chiude il programma
+<CollectionDefinition("programma")>
+Public Class ProgrammaAperto
+    Implements ICollectionFixture(Of Chiusura)
+End Class
+
+Public Class Chiusura
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Programma.Chiudi()
+    End Sub
+End Class

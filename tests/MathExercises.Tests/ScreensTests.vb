@@ -1,3 +1,4 @@
+<Collection("programma")>
 Public Class ScreensTests
 
     <Fact>
