@@ -8,8 +8,7 @@ Module Intervention00
     Private pagina As Integer
 
     Public Sub inizio()
-        n_intervento = -1
-        ExerciseSession.scarica_tutto()
+        InterventionMinus1.torna()
     End Sub
 
     Public Sub prep_int()

@@ -1,32 +1,16 @@
+' A lesson still to be written: it opens on an empty start frame (Segnaposto).
 Module Intervention12
 
     Public Sub inizio()
-        Select Case MainForm.ReturnButton.Visible
-            Case False
-                Preparation.p_schermo()
-            Case True
-                n_intervento = 0
-                ExerciseSession.scarica_tutto()
-                ritorno()
-        End Select
+        Segnaposto.inizio_lezione()
     End Sub
 
     Public Sub prep_int()
-        ult_eserc = 0
-        esercx = 0
-        [Variant] = 1
-        sotto_es = 1
-        sotto_sotto_es = 1
-        Counter = 0
-        Preparation.prep_intervento()
+        Segnaposto.prep_lezione()
     End Sub
 
     Public Sub ritorno_int()
-        ritorno()
-    End Sub
-
-    Private Sub ritorno()
-        MainForm.conta_es.Text = ult_eserc - esercx
+        Segnaposto.ritorno_lezione()
     End Sub
 
 End Module

@@ -10,6 +10,14 @@ Module InterventionMinus1
     Public Sub inizio()
     End Sub
 
+    ''' <summary>
+    ''' The inizio of the screens opened from here: 'Return' leads back to screen -1.
+    ''' </summary>
+    Public Sub torna()
+        n_intervento = -1
+        ExerciseSession.scarica_tutto()
+    End Sub
+
     Public Sub prep_int()
         ExerciseSession.scarica_tutto()
         MainForm.disponi()

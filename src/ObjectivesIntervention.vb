@@ -1,15 +1,12 @@
+' A screen still to be written: its name and 'Return' (Segnaposto).
 Module ObjectivesIntervention
 
     Public Sub inizio()
-        n_intervento = -1
-        ExerciseSession.scarica_tutto()
+        InterventionMinus1.torna()
     End Sub
 
     Public Sub prep_int()
-        ExerciseSession.scarica_tutto()
-        MainForm.disponi()
-        prep_cons.p_cons8("Objectives", 110, 24, 10, 0, True, "", 0)
-        MainForm.ReturnButton.Visible = True
+        Segnaposto.prep_schermata("Objectives")
     End Sub
 
     Public Sub ritorno_int()

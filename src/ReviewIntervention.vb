@@ -1,15 +1,12 @@
+' A screen still to be written: its name and 'Return' (Segnaposto).
 Module ReviewIntervention
 
     Public Sub inizio()
-        n_intervento = -1
-        ExerciseSession.scarica_tutto()
+        InterventionMinus1.torna()
     End Sub
 
     Public Sub prep_int()
-        ExerciseSession.scarica_tutto()
-        MainForm.disponi()
-        prep_cons.p_cons8("Review", 110, 24, 10, 0, True, "", 0)
-        MainForm.ReturnButton.Visible = True
+        Segnaposto.prep_schermata("Review")
     End Sub
 
     Public Sub ritorno_int()

@@ -1,0 +1,40 @@
+''' <summary>
+''' What the screens and lessons still to be written share: a screen shows its name and
+''' 'Return'; a lesson opens on its start frame with no exercise, and 'Return' leads back to
+''' the menu.
+''' </summary>
+Module Segnaposto
+
+    Public Sub prep_schermata(titolo As String)
+        ExerciseSession.scarica_tutto()
+        MainForm.disponi()
+        prep_cons.p_cons8(titolo, 110, 24, 10, 0, True, "", 0)
+        MainForm.ReturnButton.Visible = True
+    End Sub
+
+    Public Sub inizio_lezione()
+        Select Case MainForm.ReturnButton.Visible
+            Case False
+                Preparation.p_schermo()
+            Case True
+                n_intervento = 0
+                ExerciseSession.scarica_tutto()
+                ritorno_lezione()
+        End Select
+    End Sub
+
+    Public Sub prep_lezione()
+        ult_eserc = 0
+        esercx = 0
+        [Variant] = 1
+        sotto_es = 1
+        sotto_sotto_es = 1
+        Counter = 0
+        Preparation.prep_intervento()
+    End Sub
+
+    Public Sub ritorno_lezione()
+        MainForm.conta_es.Text = ult_eserc - esercx
+    End Sub
+
+End Module
