@@ -9,7 +9,8 @@ Module ExerciseSession
 
     ''' <summary>
     ''' With True (or Si) in a position, returns the field of the current event kept there: 12 the
-    ''' kind ("inizio", "ok", "f"), 14 the mouse event, 9 the control's name, 8 the buttons. Reads
+    ''' kind ("inizio", "ok", "f", "t" a typed key), 14 the mouse event, 9 the control's name, 8 the
+    ''' buttons or the typed character, 15 and 16 the pointer in the form's pixels. Reads
     ''' change nothing. Called with no True, it stores a new event made of the arguments given.
     ''' </summary>
     Public Function memorizza(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing,
@@ -95,6 +96,8 @@ Module ExerciseSession
         Do While [Variant] > eserc(esercx)
             esercx = esercx + 1
             [Variant] = 1
+            ' un nuovo esercizio comincia su un'area vuota
+            scarica_es()
             If esercx > ult_eserc Then Exit Do
         Loop
         sotto_es = 1

@@ -61,6 +61,11 @@ Module Globali
         End Get
     End Property
 
+    ' l'elemento i (da 0) di una serie di valori; una serie più corta ripete l'ultimo
+    Public Function elem(serie As Object, i As Integer) As Object
+        Return serie(Math.Min(i, UBound(serie)))
+    End Function
+
     ''' <summary>
     ''' Width (0) or height (1) of the primary screen in pixels.
     ''' </summary>

@@ -51,9 +51,9 @@ Public Class MainForm
     ''' <summary>
     ''' Records one event in the event memory and hands it to the current screen.
     ''' </summary>
-    Private Sub registra(tipo As String, Optional sotto As String = Nothing, Optional nome As String = Nothing, Optional tasti As Object = Nothing)
+    Private Sub registra(tipo As String, Optional sotto As String = Nothing, Optional nome As String = Nothing, Optional tasti As Object = Nothing, Optional punto As Point = Nothing)
         esegui(Sub()
-                   ExerciseSession.memorizza(, , , , , , , tasti, nome, , , tipo, , sotto)
+                   ExerciseSession.memorizza(, , , , , , , tasti, nome, , , tipo, , sotto, punto.X, punto.Y)
                    entrata.ritorno()
                End Sub)
     End Sub
@@ -98,18 +98,28 @@ Public Class MainForm
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
+    ' un carattere battuto: le caselle dei controlli di scrittura sono di sola lettura e lo
+    ' scrivono loro
+    Public Sub tasto(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        registra("t", , ActiveControl?.Name, e.KeyChar)
+    End Sub
+
     ''' <summary>
     ''' Mouse over the form or over a control of the loaded sets: the control is found by position,
     ''' so that disabled cells count too.
     ''' </summary>
     Private Sub mouse(sender As Object, e As MouseEventArgs, sotto As String)
         Dim punto As Point = PointToClient(CType(sender, Control).PointToScreen(e.Location))
+        Dim nome As String = Nothing
         For Each c As Control In Controls
             If c.Visible And c.Bounds.Contains(punto) And c.Name <> "" Then
-                registra("f", sotto, c.Name, e.Button)
+                nome = c.Name
                 Exit For
             End If
         Next
+        ' fuori da ogni controllo, l'evento resta a quello che ha il mouse (una carta trascinata)
+        If nome Is Nothing And sender IsNot Me Then nome = CType(sender, Control).Name
+        If nome IsNot Nothing Then registra("f", sotto, nome, e.Button, punto)
     End Sub
 
     Public Sub mouse_muove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove

@@ -3,10 +3,48 @@
 ''' </summary>
 Module att_risp
 
+    ' le tessere giuste e quelle già trovate
+    Private chiavi_c As Object
+    Private trovate As New List(Of Integer)
+
+    ''' <summary>
+    ''' The pupil clicks the right tiles, CardTiles(k) for each k of chiavi: a right one turns green,
+    ''' a wrong one red. When all are found the answer is right.
+    ''' </summary>
     Public Sub att_risposte_c(chiavi As Object, Optional grassetto As Object = Nothing)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                chiavi_c = chiavi
+                trovate.Clear()
+                attiva.arma()
+            Case 2
+                If ev = "ok" Then ExerciseSession.errore()
+                If ev <> "f" OrElse ExerciseSession.memorizza(, , , , , , , , , , , , , True) <> "mousedown" Then Exit Sub
+                Dim nome As String = ExerciseSession.memorizza(, , , , , , , , True)
+                If Not nome.StartsWith("CardTiles") Then Exit Sub
+                Dim k = CInt(Mid(nome, 10))
+                If trovate.Contains(k) Then Exit Sub
+                If Array.IndexOf(chiavi_c, k) < 0 Then
+                    ExerciseSession.errore()
+                    CardTiles(k).BackColor = Color.LightPink
+                    Exit Sub
+                End If
+                trovate.Add(k)
+                CardTiles(k).BackColor = Color.LightGreen
+                prep_cons.suggerimento(prep_cons.sugg)
+                If trovate.Count = UBound(chiavi_c) + 1 Then
+                    ExerciseSession.esatto()
+                    Preparation.p_inizio(3, True)
+                End If
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
 
+    ' una sola tessera giusta
     Public Sub att_risposta_c(chiave As Object, grassetto As Object)
+        att_risposte_c(New Integer() {chiave}, grassetto)
     End Sub
 
     Public Sub att_risposte_l1(chiavi As Object, flag As Object)

@@ -92,7 +92,7 @@ Module attiva
     End Sub
 
     ' il controllo attende la risposta: ok al posto di inizio
-    Private Sub arma()
+    Public Sub arma()
         With MainForm
             .inizio.Text = ""
             .inizio.Enabled = False
@@ -114,7 +114,76 @@ Module attiva
     Public Sub att_abaco_mod_ok(numero As Object, aste_int As Object, aste_dec As Object)
     End Sub
 
+    ' abbinamento: la chiave, le carte da portare, dove stanno, quali sono a posto, quella presa
+    Private chiave_a As Object
+    Private n_a As Integer
+    Private casa() As Point
+    Private posta() As Boolean
+    Private presa As Integer
+    Private presa_da As Size
+
+    ''' <summary>
+    ''' Matching by dragging (p_ass_vert_l2_12): green card j, l2_t(30 + j), is dropped beside the
+    ''' yellow card l2_t(chiave(j - 1)). A card dropped beside another yellow card is wrong and goes
+    ''' back.
+    ''' </summary>
     Public Sub att_ass_l2(chiave As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                chiave_a = chiave
+                n_a = UBound(chiave) + 1
+                ReDim casa(n_a), posta(n_a)
+                For j = 1 To n_a
+                    casa(j) = l2_t(30 + j).Location
+                Next
+                posta(0) = True
+                presa = 0
+                arma()
+            Case 2
+                If ev = "ok" Then ExerciseSession.errore()
+                If ev <> "f" Then Exit Sub
+                Dim punto As New Point(ExerciseSession.memorizza(, , , , , , , , , , , , , , True), ExerciseSession.memorizza(, , , , , , , , , , , , , , , True))
+                Select Case ExerciseSession.memorizza(, , , , , , , , , , , , , True)
+                    Case "mousedown"
+                        presa = 0
+                        For j = 1 To n_a
+                            If l2_t(30 + j).Name = ExerciseSession.memorizza(, , , , , , , , True) And Not posta(j) Then presa = j
+                        Next
+                        If presa = 0 Then Exit Sub
+                        presa_da = punto - l2_t(30 + presa).Location
+                        l2_t(30 + presa).BringToFront()
+                    Case "mousemove"
+                        If presa > 0 Then l2_t(30 + presa).Location = punto - presa_da
+                    Case "mouseup"
+                        If presa > 0 Then lascia()
+                End Select
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
+    End Sub
+
+    ' la carta presa va accanto alla carta gialla della sua riga, se è quella giusta: è lasciata
+    ' accanto a una carta gialla quando è più vicina a lei che al suo posto
+    Private Sub lascia()
+        Dim c As Label = l2_t(30 + presa)
+        Dim riga = 0
+        For i = 1 To 30
+            If l2_t(i).Visible And Math.Abs(c.Left - l2_t(i).Right) < Math.Abs(c.Left - casa(presa).X) And Math.Abs(c.Top + c.Height \ 2 - l2_t(i).Top - l2_t(i).Height \ 2) < l2_t(i).Height Then riga = i
+        Next
+        If riga > 0 And riga = chiave_a(presa - 1) Then
+            c.Location = New Point(l2_t(riga).Right, l2_t(riga).Top)
+            posta(presa) = True
+            prep_cons.suggerimento(prep_cons.sugg)
+            If Array.TrueForAll(posta, Function(b) b) Then
+                ExerciseSession.esatto()
+                Preparation.p_inizio(3, True)
+            End If
+        Else
+            c.Location = casa(presa)
+            If riga > 0 Then ExerciseSession.errore()
+        End If
+        presa = 0
     End Sub
 
     Public Sub att_cerchi_sett(cx As Object, cy As Object, r As Object, sett As Object, tipo As Object, sc As Object, clic As Object)

@@ -72,6 +72,24 @@ Public Class LessonTests
                      End Sub)
     End Sub
 
+    <Theory>
+    <InlineData(9)>
+    <InlineData(10)>
+    <InlineData(21)>
+    <InlineData(22)>
+    <InlineData(50)>
+    <InlineData(59)>
+    <InlineData(60)>
+    Public Sub LessonRunsToItsEndWithOneWrongAnswerRefused(n As Integer)
+        Programma.Su(Sub()
+                         ApriLezione(n)
+                         Risolvi(True)
+                         Assert.StartsWith("The lesson is over", Forma.Controls("cons").Text)
+                         Forma.ReturnButton.PerformClick()
+                         Assert.Equal(0, n_intervento)
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub Lesson41ShowsItsMessageAndReturnLeadsBack()
         Programma.Su(Sub()

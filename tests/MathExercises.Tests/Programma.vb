@@ -65,6 +65,82 @@ Public Module Programma
         GetType(MainForm).GetMethod("ProcessCmdKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(avviata, New Object() {New Message(), Keys.Enter})
     End Sub
 
+    ' batte i caratteri, come li riceve la form
+    Public Sub Batti(testo As String)
+        For Each c In testo
+            avviata.tasto(avviata, New KeyPressEventArgs(c))
+        Next
+    End Sub
+
+    ' trascina il controllo, preso alla sua estremità destra, finché il suo angolo è nel punto
+    Public Sub Trascina(c As Control, verso As Point)
+        Dim presa As New Point(c.Width - 3, c.Height \ 2)
+        avviata.mouse_giu(c, New MouseEventArgs(MouseButtons.Left, 1, presa.X, presa.Y, 0))
+        avviata.mouse_muove(c, New MouseEventArgs(MouseButtons.Left, 0, verso.X - c.Left + presa.X, verso.Y - c.Top + presa.Y, 0))
+        avviata.mouse_su(c, New MouseEventArgs(MouseButtons.Left, 1, presa.X, presa.Y, 0))
+    End Sub
+
+    ' lo stato privato di un modulo del programma
+    Public Function Campo(modulo As Type, nome As String) As Object
+        Return modulo.GetField(nome, BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    End Function
+
+    Public Sub Respinta()
+        Assert.StartsWith("Wrong", avviata.t_spieg.Text)
+        Assert.Equal(2, sotto_es)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the open lesson as a pupil would, exercise by exercise, to its end, reading what the
+    ''' armed checker expects. With sbaglia, the first answer is first given wrong and must be refused.
+    ''' </summary>
+    Public Sub Risolvi(sbaglia As Boolean)
+        ' lo stato dei controlli di risposta è letto solo dopo che l'esercizio li ha armati
+        azzera()
+        avviata.inizio.PerformClick()
+        For passo = 1 To 1000
+            If Not avviata.inizio.Visible And Not avviata.ok.Visible Then Exit Sub
+            If avviata.inizio.Enabled Then
+                avviata.inizio.PerformClick()
+                Continue For
+            End If
+            Dim risp = Campo(GetType(attiva_scrivi), "risp")
+            Dim chiavi = Campo(GetType(att_risp), "chiavi_c")
+            Dim chiave = Campo(GetType(attiva), "chiave_a")
+            If risp IsNot Nothing Then
+                If sbaglia Then Batti("#") : Respinta()
+                For k = Campo(GetType(attiva_scrivi), "carta") To UBound(risp)
+                    Batti(risp(k))
+                    Invio()
+                Next
+            ElseIf chiavi IsNot Nothing Then
+                Dim altra = Enumerable.Range(1, 80).FirstOrDefault(Function(k) CardTiles(k).Visible And Array.IndexOf(chiavi, k) < 0)
+                If sbaglia And altra > 0 Then Clic(CardTiles(altra)) : Respinta()
+                For Each k In chiavi
+                    Clic(CardTiles(k))
+                Next
+            ElseIf chiave IsNot Nothing Then
+                Dim n = UBound(chiave) + 1
+                If sbaglia Then Trascina(l2_t(31), New Point(l2_t(chiave(0) Mod n + 1).Right, l2_t(chiave(0) Mod n + 1).Top)) : Respinta()
+                For j = 1 To n
+                    Trascina(l2_t(30 + j), New Point(l2_t(chiave(j - 1)).Right, l2_t(chiave(j - 1)).Top))
+                Next
+            Else
+                Assert.Fail("No checker is armed at exercise " & esercx & ", variant " & [Variant])
+            End If
+            sbaglia = False
+            azzera()
+            Assert.True(avviata.inizio.Enabled, "Exercise " & esercx & ", variant " & [Variant] & " did not pass: " & avviata.t_spieg.Text)
+        Next
+        Assert.Fail("The lesson did not end")
+    End Sub
+
+    Private Sub azzera()
+        GetType(attiva_scrivi).GetField("risp", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+    End Sub
+
     ' dalla schermata -1 al menu, poi alla lezione n
     Public Sub ApriLezione(n As Integer)
         n_intervento = -1

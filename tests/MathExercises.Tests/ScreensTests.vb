@@ -20,6 +20,9 @@ Public Class ScreensTests
                          comincia()
                          Clic(CardTiles(1))
                          Assert.Equal(0, n_intervento)
+                         Do Until CardTiles(1).Visible
+                             Clic(CardTiles(61))
+                         Loop
                          Assert.StartsWith("1. Whole numbers", CardTiles(1).Text)
                          Assert.False(CardTiles(21).Visible)
                          Clic(CardTiles(61))

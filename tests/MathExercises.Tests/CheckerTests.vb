@@ -1,0 +1,54 @@
+<Collection("programma")>
+Public Class CheckerTests
+
+    <Fact>
+    Public Sub TypingTakesTheCommaForThePointAndEnterOnlyOnAFinishedBox()
+        Programma.Su(Sub()
+                         ApriLezione(21)
+                         Forma.inizio.PerformClick()
+                         Batti("0,9")
+                         Assert.Equal("0.9", tt(7).Text)
+                         Invio()
+                         Respinta()
+                         Batti("9")
+                         Invio()
+                         Assert.Equal(Color.LightGreen, tt(7).BackColor)
+                         Assert.Equal(Color.White, tt(8).BackColor)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EveryRightTileMustBeFoundOnceAndAWrongOneTurnsRed()
+        Programma.Su(Sub()
+                         n_intervento = -4
+                         sotto_es = 1
+                         prep_cb.SetupChoices({40}, {200}, {10}, calc_posy(150, 50, 3, 1), 14, {"8 km = 8000 m", "13 dam = 1300 m", "5 dam = 50 m"})
+                         att_risp.att_risposte_c({1, 3}, True)
+                         For Each k In {2, 1, 1}
+                             ExerciseSession.memorizza(, , , , , , , MouseButtons.Left, CardTiles(k).Name, , , "f", , "mousedown")
+                             att_risp.att_risposte_c(0, 0)
+                         Next
+                         Assert.Equal(Color.LightPink, CardTiles(2).BackColor)
+                         Assert.Equal(2, sotto_es)
+                         ExerciseSession.memorizza(, , , , , , , , , , , "ok")
+                         att_risp.att_risposte_c(0, 0)
+                         Respinta()
+                         ExerciseSession.memorizza(, , , , , , , MouseButtons.Left, CardTiles(3).Name, , , "f", , "mousedown")
+                         att_risp.att_risposte_c(0, 0)
+                         Assert.Equal(3, sotto_es)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACardLeftNearItsOwnPlaceGoesBackWithNoError()
+        Programma.Su(Sub()
+                         ApriLezione(9)
+                         Forma.inizio.PerformClick()
+                         Dim casa = l2_t(31).Location
+                         Trascina(l2_t(31), casa + New Size(-30, 120))
+                         Assert.Equal(casa, l2_t(31).Location)
+                         Assert.DoesNotContain("Wrong", Forma.t_spieg.Text)
+                     End Sub)
+    End Sub
+
+End Class
