@@ -25,8 +25,8 @@ Module ExerciseRunner8
                     ' The last two arguments multiply to the number of items placed: 4 x 2 = 8
                     ' cards. The items fill a row left then right, which is why swapped pairs sit
                     ' side by side.
-                    Dim posx As Integer = calc_posx(60, 200, 4, 2)
-                    Dim posy As Integer = calc_posy(179, 60, 4, 2)
+                    Dim posx As Object = calc_posx(60, 200, 4, 2)
+                    Dim posy As Object = calc_posy(179, 60, 4, 2)
                     Dim txf(0) As Font
                     txf(0) = New Font("arial", 24 * rsh, FontStyle.Bold)
                     Dim ncy(0) As Integer
@@ -75,8 +75,8 @@ Module ExerciseRunner8
                     Dim riga1(0) As Integer
                     riga1(0) = 40
                     Dim testo As String() = {"3+16", "16+3", "2+9", "9+2", "25+3", "3+25", "100+1", "1+100"}
-                    Dim posx As Integer = calc_posx(60, 200, 4, 2)
-                    Dim posy As Integer = calc_posy(179, 60, 4, 2)
+                    Dim posx As Object = calc_posx(60, 200, 4, 2)
+                    Dim posy As Object = calc_posy(179, 60, 4, 2)
                     Dim txf(0) As Font
                     txf(0) = New Font("arial", 24 * rsh, FontStyle.Bold)
                     Dim ncy(0) As Integer
@@ -122,8 +122,8 @@ Module ExerciseRunner8
                     Dim riga1(0) As Integer
                     riga1(0) = 40
                     Dim testo As String() = {"9-3", "3-9", "10-2", "2-10", "20-10", "10-20", "100-30", "30-100"}
-                    Dim posx As Integer = calc_posx(60, 200, 4, 2)
-                    Dim posy As Integer = calc_posy(179, 60, 4, 2)
+                    Dim posx As Object = calc_posx(60, 200, 4, 2)
+                    Dim posy As Object = calc_posy(179, 60, 4, 2)
                     Dim txf(0) As Font
                     txf(0) = New Font("arial", 24 * rsh, FontStyle.Bold)
                     Dim ncy(0) As Integer
@@ -169,8 +169,8 @@ Module ExerciseRunner8
                     Dim riga1(0) As Integer
                     riga1(0) = 40
                     Dim testo As String() = {"8:2", "2:8", "10:2", "2:10", "15:3", "3:15", "6:2", "2:6"}
-                    Dim posx As Integer = calc_posx(60, 200, 4, 2)
-                    Dim posy As Integer = calc_posy(179, 60, 4, 2)
+                    Dim posx As Object = calc_posx(60, 200, 4, 2)
+                    Dim posy As Object = calc_posy(179, 60, 4, 2)
                     Dim txf(0) As Font
                     txf(0) = New Font("arial", 24 * rsh, FontStyle.Bold)
                     Dim ncy(0) As Integer
@@ -220,8 +220,8 @@ Module ExerciseRunner8
                     ' consecutive buttons, so question k uses buttons 2k-1 (Yes) and 2k (No).
                     Dim testo As String() = {"Does addition have the commutative property?", "Does multiplication have the commutative property?", "Does subtraction have the commutative property?",
                                              "Does division have the commutative property?"}
-                    Dim posx As Integer = calc_posx(5, 200, 4, 1)
-                    Dim posy As Integer = calc_posy(150, 100, 4, 1)
+                    Dim posx As Object = calc_posx(5, 200, 4, 1)
+                    Dim posy As Object = calc_posy(150, 100, 4, 1)
                     Dim txf(0) As Font
                     txf(0) = New Font("arial", 14 * rsh, FontStyle.Bold)
                     Dim ncy(0) As Integer
@@ -275,8 +275,8 @@ Module ExerciseRunner8
                     dimy(0) = 240
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(150, 220, 5, 1)
-                    Dim posy As Integer = calc_posy(150, 80, 5, 1)
+                    Dim posx As Object = calc_posx(150, 220, 5, 1)
+                    Dim posy As Object = calc_posy(150, 80, 5, 1)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     ' Only the first entry carries its solution, for example (3+2)x2 = 5x2 = 10.
@@ -311,8 +311,8 @@ Module ExerciseRunner8
                     dimy(0) = 280
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(150, 220, 5, 1)
-                    Dim posy As Integer = calc_posy(150, 80, 5, 1)
+                    Dim posx As Object = calc_posx(150, 220, 5, 1)
+                    Dim posy As Object = calc_posy(150, 80, 5, 1)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     Dim dataint() As String = {"(3x2)+(2x2)=6+4=10", "(4x2)+(3x2)=", "(2x2)+(1x2)=", "(3x3)+(2x3)=", "(4x3)+(2x3)="}
@@ -345,8 +345,8 @@ Module ExerciseRunner8
                     dimy(0) = 280
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(150, 220, 5, 1)
-                    Dim posy As Integer = calc_posy(150, 80, 5, 1)
+                    Dim posx As Object = calc_posx(150, 220, 5, 1)
+                    Dim posy As Object = calc_posy(150, 80, 5, 1)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     Dim dataint() As String = {"(3+2)x2=10", "(4+3)x2=", "(2+1)x2=", "(3+2)x3=", "(4+2)x3="}
@@ -379,8 +379,8 @@ Module ExerciseRunner8
                     dimy(0) = 280
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(150, 220, 5, 1)
-                    Dim posy As Integer = calc_posy(150, 80, 5, 1)
+                    Dim posx As Object = calc_posx(150, 220, 5, 1)
+                    Dim posy As Object = calc_posy(150, 80, 5, 1)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     Dim dataint() As String = {"(3x2)+(2x2)=10", "(4x2)+(3x2)=", "(2x2)+(1x2)=", "(3x3)+(2x3)=", "(4x3)+(2x3)="}
@@ -417,8 +417,8 @@ Module ExerciseRunner8
                     riga1(0) = 50
                     ' One row of two cells, so "left" and "right" in later variants refer to
                     ' (4+3)x2 and (4x2)+(3x2).
-                    Dim posx As Integer = calc_posx(10, 280, 1, 2)
-                    Dim posy As Integer = calc_posy(140, 80, 1, 2)
+                    Dim posx As Object = calc_posx(10, 280, 1, 2)
+                    Dim posy As Object = calc_posy(140, 80, 1, 2)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     Dim dataint() As String = {"(4+3)x2=", "(4x2)+(3x2)="}
@@ -442,8 +442,8 @@ Module ExerciseRunner8
                     p_cons8(testo1, 100, 16, 12, 6, True, testo2, 1)
                     Dim dimx() As Integer = {100}
                     Dim dimy() As Integer = {60}
-                    Dim posx As Integer = calc_posx(200, 100, 1, 2)
-                    Dim posy As Integer = calc_posy(430, 60, 1, 2)
+                    Dim posx As Object = calc_posx(200, 100, 1, 2)
+                    Dim posy As Object = calc_posy(430, 60, 1, 2)
                     Dim testo() As String = {"Sì", "No"}
                     Dim textdim As Integer = 18
                     SetupChoices(dimy, dimx, posx, posy, textdim, testo)
@@ -467,8 +467,8 @@ Module ExerciseRunner8
                     Next
                     Dim dimx() As Integer = {100}
                     Dim dimy() As Integer = {40}
-                    Dim posx As Integer = calc_posx(200, 100, 1, 2)
-                    Dim posy As Integer = calc_posy(430, 60, 1, 2)
+                    Dim posx As Object = calc_posx(200, 100, 1, 2)
+                    Dim posy As Object = calc_posy(430, 60, 1, 2)
                     Dim testo() As String = {"1", "2"}
                     Dim textdim As Integer = 18
                     SetupChoices(dimy, dimx, posx, posy, textdim, testo)
@@ -492,8 +492,8 @@ Module ExerciseRunner8
                     Next
                     Dim dimx() As Integer = {100}
                     Dim dimy() As Integer = {40}
-                    Dim posx As Integer = calc_posx(200, 100, 1, 2)
-                    Dim posy As Integer = calc_posy(430, 60, 1, 2)
+                    Dim posx As Object = calc_posx(200, 100, 1, 2)
+                    Dim posy As Object = calc_posy(430, 60, 1, 2)
                     Dim testo() As String = {"1", "2"}
                     Dim textdim As Integer = 18
                     SetupChoices(dimy, dimx, posx, posy, textdim, testo)
@@ -525,8 +525,8 @@ Module ExerciseRunner8
                     Dim dimx() As Integer = {550}
                     Dim dimy(0) As Integer
                     dimy(0) = 45
-                    Dim posx As Integer = calc_posx(5, 100, 6, 1)
-                    Dim posy As Integer = calc_posy(230, 40, 6, 1)
+                    Dim posx As Object = calc_posx(5, 100, 6, 1)
+                    Dim posy As Object = calc_posy(230, 40, 6, 1)
                     Dim testo() As Object = {n0, n01, n1, n2, n3, n4}
                     Dim textdim As Integer = 12
                     SetupChoices(dimy, dimx, posx, posy, textdim, testo)
@@ -553,8 +553,8 @@ Module ExerciseRunner8
                     Next
                     Dim dimx() As Integer = {100}
                     Dim dimy() As Integer = {40}
-                    Dim posx As Integer = calc_posx(200, 100, 1, 2)
-                    Dim posy As Integer = calc_posy(430, 60, 1, 2)
+                    Dim posx As Object = calc_posx(200, 100, 1, 2)
+                    Dim posy As Object = calc_posy(430, 60, 1, 2)
                     Dim testo() As String = {"Sì", "No"}
                     Dim textdim As Integer = 18
                     SetupChoices(dimy, dimx, posx, posy, textdim, testo)
@@ -583,8 +583,8 @@ Module ExerciseRunner8
                     dimy(0) = 200
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(30, 250, 5, 2)
-                    Dim posy As Integer = calc_posy(120, 90, 5, 2)
+                    Dim posx As Object = calc_posx(30, 250, 5, 2)
+                    Dim posy As Object = calc_posy(120, 90, 5, 2)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     ' Ten cells in five rows of two. The left cell holds the grouped form and the
@@ -623,7 +623,7 @@ Module ExerciseRunner8
                     ' and 10 are the right-hand cells of rows 2 to 5. The answers are the missing
                     ' products: (4x2)+(3x2), (2x2)+(1x2), (3x3)+(2x3) and (4x3)+(2x3).
                     Dim riga() As Integer = {4, 6, 8, 10}
-                    Dim ttr As Integer = tt
+                    Dim ttr As Object = tt
                     ' Four entries each, one per answer, in the same order as data.
                     Dim data0() As String = {"**", "********", "**", "********"}
                     Dim riga0() As Integer = {2, 2, 2, 2}
@@ -652,8 +652,8 @@ Module ExerciseRunner8
                     dimy(0) = 200
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(30, 250, 5, 2)
-                    Dim posy As Integer = calc_posy(120, 90, 5, 2)
+                    Dim posx As Object = calc_posx(30, 250, 5, 2)
+                    Dim posy As Object = calc_posy(120, 90, 5, 2)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     Dim dataint() As String = {"(3+2)x2=", "(3x2)+(2x2)=", "(4+3)x2=", "(4x2)+(..)=", "(2+1)x2=", "(..)+(1x2)=", "(3+2)x3=", "(3x3)+(..)=", "(4+2)x3=", "(..)+(2x3)="}
@@ -661,7 +661,7 @@ Module ExerciseRunner8
                     ' Same rows and answers as exercise 11, without the hint cards.
                     Dim data() As String = {"3x2", "2x2", "2x3", "4x3"}
                     Dim riga() As Integer = {4, 6, 8, 10}
-                    Dim ttr As Integer = tt
+                    Dim ttr As Object = tt
                     Dim data0() As String = {"**", "********", "**", "********"}
                     Dim riga0() As Integer = {2, 2, 2, 2}
                     Dim fine As Boolean = True
@@ -689,8 +689,8 @@ Module ExerciseRunner8
                     dimy(0) = 200
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(30, 250, 5, 2)
-                    Dim posy As Integer = calc_posy(120, 90, 5, 2)
+                    Dim posx As Object = calc_posx(30, 250, 5, 2)
+                    Dim posy As Object = calc_posy(120, 90, 5, 2)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     ' Right-hand cells of rows 2 to 5 are empty, so the pupil writes the whole
@@ -725,8 +725,8 @@ Module ExerciseRunner8
                     dimy(0) = 200
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(30, 250, 5, 2)
-                    Dim posy As Integer = calc_posy(120, 90, 5, 2)
+                    Dim posx As Object = calc_posx(30, 250, 5, 2)
+                    Dim posy As Object = calc_posy(120, 90, 5, 2)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     ' Left cells show each result, so the pupil's rewrite has to reach the same
@@ -761,8 +761,8 @@ Module ExerciseRunner8
                     dimy(0) = 200
                     Dim riga1(0) As Integer
                     riga1(0) = 40
-                    Dim posx As Integer = calc_posx(30, 250, 5, 2)
-                    Dim posy As Integer = calc_posy(120, 90, 5, 2)
+                    Dim posx As Object = calc_posx(30, 250, 5, 2)
+                    Dim posy As Object = calc_posy(120, 90, 5, 2)
                     Dim backy(0) As Color
                     backy(0) = Color.Yellow
                     ' The example row shows (10x2)+(3x2) = 20+6 = 26. The left cells give no

@@ -45,6 +45,7 @@ Module ExerciseSession
             End If
         Next
         N_PUNTI = 0
+        prep_la.n_l1 = 0
     End Sub
 
     ''' <summary>

@@ -10,7 +10,7 @@ Module prep_cb
 
     ' CardTiles(1..n), una per testo: le chiavi delle risposte sono questi indici
     Public Sub p_c(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, caratteri As Object)
-        prep_tx.caselle(CardTiles, alt, larg, testi, x, y, col_sfondo, {Color.Black}, caratteri)
+        prep_tx.caselle(CardTiles, 1, alt, larg, testi, x, y, col_sfondo, {Color.Black}, caratteri)
     End Sub
 
 End Module

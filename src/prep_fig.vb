@@ -35,24 +35,11 @@ Module prep_fig
     ''' beside it, in l2_t(31..).
     ''' </summary>
     Public Sub p_ass_vert_l2_12(x_a As Object, y_a As Object, larg_a As Object, larg_b As Object, alt As Object, x_b As Object, passo As Object, dim_car As Object, parole_a As Object, parole_b As Object, col_a As Object, col_b As Object)
-        Dim f As New Font("Arial", dim_car * rsh, FontStyle.Bold)
-        For i = 0 To UBound(parole_a)
-            carta(l2_t(i + 1), parole_a(i), x_a, y_a + i * passo, larg_a, alt, elem(col_a, i), f)
-        Next
-        For i = 0 To UBound(parole_b)
-            carta(l2_t(31 + i), parole_b(i), x_b, y_a + i * passo, larg_b, alt, elem(col_b, i), f)
-        Next
-    End Sub
-
-    Private Sub carta(l As Label, testo As Object, x As Object, y As Object, larg As Object, alt As Object, colore As Color, f As Font)
-        l.Text = CStr(testo)
-        l.Font = f
-        l.BackColor = colore
-        l.BorderStyle = BorderStyle.FixedSingle
-        l.TextAlign = ContentAlignment.MiddleCenter
-        l.Bounds = New Rectangle(x * rs, y * rsh, larg * rs, alt * rsh)
-        l.Visible = True
-        l.BringToFront()
+        Dim f = {New Font("Arial", dim_car * rsh, FontStyle.Bold)}
+        Dim al = {ContentAlignment.MiddleCenter}
+        Dim bordo = {BorderStyle.FixedSingle}
+        prep_la.etichette(l2_t, 1, {alt}, {larg_a}, parole_a, {x_a}, ExerciseSession.calc_posy(y_a, passo, UBound(parole_a) + 1, 1), f, al, bordo, {Color.Black}, col_a)
+        prep_la.etichette(l2_t, 31, {alt}, {larg_b}, parole_b, {x_b}, ExerciseSession.calc_posy(y_a, passo, UBound(parole_b) + 1, 1), f, al, bordo, {Color.Black}, col_b)
     End Sub
 
     Public Sub p_im(alt As Object, larg As Object, x As Object, y As Object, immagini As Object, modo As Object, puls_am As Object)

@@ -3,13 +3,30 @@
 ''' </summary>
 Module prep_la
 
+    ' le etichette l1_t in uso: scarica_es le azzera
+    Public n_l1 As Integer
+
+    ' etichette l1_t, dopo quelle già in uso; a7 è l'allineamento del testo, a8 il bordo
     Public Sub p_l1_11(alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, a7 As Object, a8 As Object, col_testo As Object, col_sfondo As Object)
+        etichette(l1_t, n_l1 + 1, alt, larg, testi, x, y, caratteri, a7, a8, col_testo, col_sfondo)
+        n_l1 = n_l1 + UBound(testi) + 1
+    End Sub
+
+    ' le etichette serie(da..), una per testo
+    Public Sub etichette(serie As Object, da As Integer, alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, allinea As Object, bordi As Object, col_testo As Object, col_sfondo As Object)
+        prep_tx.caselle(serie, da, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
+        For k = 0 To UBound(testi)
+            serie(da + k).TextAlign = elem(allinea, k)
+            serie(da + k).BorderStyle = elem(bordi, k)
+        Next
     End Sub
 
     Public Sub p_l(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, caratteri As Object, bordi As Object, allinea As Object, col_testo As Object)
     End Sub
 
+    ' un titolo sopra le risposte
     Public Sub p_l2_7(alt As Object, larg As Object, x As Object, y As Object, testi As Object, dim_car As Object, col_sfondo As Object)
+        etichette(l2_t, 1, alt, larg, testi, x, y, {New Font("Arial", dim_car * rsh, FontStyle.Bold)}, {ContentAlignment.MiddleCenter}, {BorderStyle.FixedSingle}, {Color.Black}, col_sfondo)
     End Sub
 
     Public Sub p_nome_ins(xa As Object, ya As Object, xb As Object, yb As Object, colore As Object)

@@ -4,7 +4,7 @@
 Module prep_tx
 
     Public Sub p_t(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
-        caselle(tt, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
+        caselle(tt, 1, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
     End Sub
 
     Public Sub p_t8(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
@@ -17,10 +17,11 @@ Module prep_tx
     End Sub
 
     Public Sub p_t_7(alt As Object, larg As Object, x As Object, y As Object, testi As Object, dim_car As Object, col_sfondo As Object)
-        caselle(tt, alt, larg, testi, x, y, col_sfondo, {Color.Black}, {New Font("Arial", dim_car * rsh, FontStyle.Bold)})
+        caselle(tt, 1, alt, larg, testi, x, y, col_sfondo, {Color.Black}, {New Font("Arial", dim_car * rsh, FontStyle.Bold)})
     End Sub
 
     Public Sub p_t_7_bis(alt As Object, larg As Object, x As Object, y As Object, testi As Object, dim_car As Object, col_sfondo As Object)
+        p_t_7(alt, larg, x, y, testi, elem(dim_car, 0), col_sfondo)
     End Sub
 
     Public Sub p_t2_7(larg As Object, alt As Object, x As Object, y As Object, col_sfondo As Object, testi As Object, dim_car As Object)
@@ -35,12 +36,11 @@ Module prep_tx
     Public Sub p_testo3_8(x As Object, y As Object, testi As Object, caratteri As Object, pennelli As Object)
     End Sub
 
-    ' le caselle (o le tessere) serie(1..n), una per testo, col testo dato com'è: gli spazi e i ".."
-    ' sono il posto della risposta
-    Public Sub caselle(serie As Object, alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
-        For i = 1 To UBound(testi) + 1
-            Dim k = i - 1
-            With serie(i)
+    ' le caselle (o le tessere, le etichette) serie(da..), una per testo, col testo dato com'è: gli
+    ' spazi e i ".." sono il posto della risposta
+    Public Sub caselle(serie As Object, da As Integer, alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
+        For k = 0 To UBound(testi)
+            With serie(da + k)
                 .AutoSize = False
                 .Text = CStr(testi(k))
                 .Tag = .Text

@@ -40,6 +40,12 @@ Public Class CheckerTests
     End Sub
 
     <Fact>
+    Public Sub AProblemTextIsReadFromItsKeyToItsEndMarker()
+        Assert.Equal("A newsagent buys a pen for €0.3 and sells it for €0.4." & vbCrLf & "What are the revenue, the expense and the profit?", prep_rtbox.testo_problema("probl_87", "f.i.n.e.87"))
+        Assert.Equal("", prep_rtbox.testo_problema("probl_99", "f.i.n.e.99"))
+    End Sub
+
+    <Fact>
     Public Sub ACardLeftNearItsOwnPlaceGoesBackWithNoError()
         Programma.Su(Sub()
                          ApriLezione(9)

@@ -77,7 +77,11 @@ Public Class LessonTests
     <InlineData(10)>
     <InlineData(21)>
     <InlineData(22)>
+    <InlineData(33)>
+    <InlineData(34)>
     <InlineData(50)>
+    <InlineData(52)>
+    <InlineData(57)>
     <InlineData(59)>
     <InlineData(60)>
     Public Sub LessonRunsToItsEndWithOneWrongAnswerRefused(n As Integer)
