@@ -46,6 +46,7 @@ Module ExerciseSession
         Next
         N_PUNTI = 0
         prep_la.n_l1 = 0
+        prep_la.n_lt = 0
     End Sub
 
     ''' <summary>

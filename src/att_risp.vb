@@ -34,8 +34,7 @@ Module att_risp
                 CardTiles(k).BackColor = Color.LightGreen
                 prep_cons.suggerimento(prep_cons.sugg)
                 If trovate.Count = UBound(chiavi_c) + 1 Then
-                    ExerciseSession.esatto()
-                    Preparation.p_inizio(3, True)
+                    attiva.giusta()
                 End If
             Case 3
                 If ev = "inizio" Then ExerciseSession.fine()

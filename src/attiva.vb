@@ -64,8 +64,7 @@ Module attiva
                 tt(cella).ReadOnly = True
                 cella = cella + 1
                 If cella > 10 Then
-                    ExerciseSession.esatto()
-                    Preparation.p_inizio(3, True)
+                    giusta()
                 Else
                     prep_cons.suggerimento(prep_cons.sugg)
                     scrivi(cella)
@@ -91,6 +90,12 @@ Module attiva
         tt(k).SelectionStart = Len(tt(k).Text)
     End Sub
 
+    ' tutta la risposta è giusta: 'Continue' porta avanti
+    Public Sub giusta()
+        ExerciseSession.esatto()
+        Preparation.p_inizio(3, True)
+    End Sub
+
     ' il controllo attende la risposta: ok al posto di inizio
     Public Sub arma()
         With MainForm
@@ -102,16 +107,113 @@ Module attiva
         sotto_es = 2
     End Sub
 
+    ' operazione in colonna: le voci da battere in ordine, le loro caselle, i messaggi e le voci a
+    ' cui compaiono, la voce attesa
+    Private voci, colonne_o, righe_o, messaggi_o, posti_o As Object
+    Private larg_o As Integer
+    Private voce As Integer
+
     Public Sub att_operaz_2(testo As Object, colonne As Object, righe As Object, posto As Object, messaggi As Object, posto_msg As Object, larg As Object, alt As Object, tipo As Object)
+        operaz(testo, colonne, righe, messaggi, posto_msg, larg)
     End Sub
 
     Public Sub att_operaz_virgola(testo As Object, colonne As Object, righe As Object, posto As Object, messaggi As Object, posto_virgola As Object, larg As Object, alt As Object, tipo As Object)
+        operaz(testo, colonne, righe, messaggi, posto_virgola, larg)
+    End Sub
+
+    ''' <summary>
+    ''' The pupil types the operation's entries in order, each in its square of the p_operaz grid
+    ''' (larg squares to a row) where the cursor stands; a wrong key is an error and is not written.
+    ''' The message messaggi(k) comes on the console when the entry posti(k) is due.
+    ''' </summary>
+    Private Sub operaz(testo As Object, colonne As Object, righe As Object, messaggi As Object, posti As Object, larg As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                voci = testo
+                colonne_o = colonne
+                righe_o = righe
+                messaggi_o = messaggi
+                posti_o = posti
+                larg_o = larg
+                voce = 0
+                arma()
+                prossima_voce()
+            Case 2
+                If ev <> "t" Then Exit Sub
+                Dim tasto As String = ExerciseSession.memorizza(, , , , , , , True)
+                Dim atteso As String = voci(voce)
+                If tasto <> atteso And Not (atteso = "." And tasto = ",") Then
+                    ExerciseSession.errore()
+                    Exit Sub
+                End If
+                cella_voce().Text &= atteso
+                prep_cons.suggerimento(prep_cons.sugg)
+                voce = voce + 1
+                If voce <= UBound(voci) Then
+                    prossima_voce()
+                Else
+                    MainForm.curs.Visible = False
+                    giusta()
+                End If
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
+    End Sub
+
+    Private Function cella_voce() As Label
+        Return op_t((righe_o(voce) - 1) * larg_o + colonne_o(voce))
+    End Function
+
+    ' il cursore sotto la casella della voce attesa, e il suo messaggio
+    Private Sub prossima_voce()
+        Dim c = cella_voce()
+        With MainForm.curs
+            .BackColor = Color.Red
+            .Bounds = New Rectangle(c.Left + 4, c.Bottom - 7, c.Width - 8, 5)
+            .Visible = True
+            .BringToFront()
+        End With
+        Dim k = Array.IndexOf(posti_o, voce)
+        If k >= 0 And k <= UBound(messaggi_o) Then prep_cons.p_cons1(messaggi_o(k))
     End Sub
 
     Public Sub att_spost_l1(carte As Object)
     End Sub
 
+    ' il numero che l'abaco deve mostrare
+    Private bersaglio As Decimal
+
+    ''' <summary>
+    ''' The pupil puts beads on the rods of the abacus (left button adds one, right button takes one
+    ''' away) and confirms: the abacus must show numero.
+    ''' </summary>
     Public Sub att_abaco_mod_ok(numero As Object, aste_int As Object, aste_dec As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                bersaglio = CDec(numero)
+                arma()
+            Case 2
+                If ev = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
+                    For k = 1 To aste_i + aste_d
+                        If pt(k).Name = ExerciseSession.memorizza(, , , , , , , , True) Then
+                            Dim tasti = ExerciseSession.memorizza(, , , , , , , True)
+                            If tasti = MouseButtons.Left Then grani(k) = Math.Min(grani(k) + 1, 9)
+                            If tasti = MouseButtons.Right Then grani(k) = Math.Max(grani(k) - 1, 0)
+                            disegna_asta(k)
+                        End If
+                    Next
+                ElseIf ev = "ok" Then
+                    If valore_abaco() <> Math.Round(bersaglio, aste_d) Then
+                        ExerciseSession.errore()
+                        Exit Sub
+                    End If
+                    giusta()
+                End If
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
 
     ' abbinamento: la chiave, le carte da portare, dove stanno, quali sono a posto, quella presa
@@ -176,8 +278,7 @@ Module attiva
             posta(presa) = True
             prep_cons.suggerimento(prep_cons.sugg)
             If Array.TrueForAll(posta, Function(b) b) Then
-                ExerciseSession.esatto()
-                Preparation.p_inizio(3, True)
+                giusta()
             End If
         Else
             c.Location = casa(presa)

@@ -78,8 +78,7 @@ Module attiva_scrivi
                     If carta < caselle_s.Count Then
                         prossima()
                     Else
-                        ExerciseSession.esatto()
-                        Preparation.p_inizio(3, True)
+                        attiva.giusta()
                     End If
                 End If
             Case 3
@@ -99,10 +98,43 @@ Module attiva_scrivi
         Return tasto = atteso Or (atteso = ChrW(&H2011) And tasto = "-") Or (atteso = "." And tasto = ",")
     End Function
 
+    ' una risposta scritta liberamente nella casella t2_t(indice): vale ognuna delle forme date
     Public Sub att_scrivi_etich_mult_t2_2(risposte As Object, indice As Object)
+        scrivi_etich(risposte, t2_t(indice))
     End Sub
 
+    ' il numero scritto liberamente nella casella
     Public Sub att_scrivi_etich_t_3(numero As Object, flag As Object, casella As Object)
+        scrivi_etich({CStr(numero)}, casella)
+    End Sub
+
+    ''' <summary>
+    ''' The pupil types freely in the box; 'Enter' compares the text, without spaces, with each of
+    ''' the accepted forms.
+    ''' </summary>
+    Private Sub scrivi_etich(forme As Object, casella As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                risp = forme
+                caselle_s.Clear()
+                caselle_s.Add(casella)
+                casella.ReadOnly = False
+                attiva.arma()
+                casella.Focus()
+            Case 2
+                If ev <> "ok" Then Exit Sub
+                If Array.IndexOf(risp, Replace(caselle_s(0).Text, " ", "")) < 0 Then
+                    ExerciseSession.errore()
+                    caselle_s(0).BackColor = Color.LightPink
+                    caselle_s(0).Focus()
+                    Exit Sub
+                End If
+                caselle_s(0).BackColor = Color.LightGreen
+                attiva.giusta()
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
 
 End Module

@@ -48,10 +48,87 @@ Module prep_fig
     Public Sub p_im2(x As Object, y As Object, immagini As Object, scala As Object, tipo As Object)
     End Sub
 
+    ' l'abaco: le palline di ogni asta da sinistra, le aste intere e decimali
+    Public grani(8) As Integer
+    Public aste_i, aste_d As Integer
+    Private ReadOnly nomi_aste() As String = {"Th", "H", "T", "U", "t", "h"}
+    Private ReadOnly colori_aste() As Color = {Color.Red, Color.Blue, Color.Green, Color.Orange, Color.Purple, Color.Brown}
+
+    ''' <summary>
+    ''' The abacus, larg x alt with its bottom at y: the rods pt(1..n), their names lt(1..n), the
+    ''' number shown lt(n+1) and the frame lt(n+2), n = aste_int + aste_dec.
+    ''' </summary>
     Public Sub p_abaco(larg As Object, alt As Object, x As Object, y As Object, aste_int As Object, aste_dec As Object, numero As Object)
+        aste_i = aste_int
+        aste_d = aste_dec
+        Dim n = aste_i + aste_d
+        Dim passo = larg \ n
+        pezzo(lt(n + 2), x, y - alt, larg, alt, Color.BurlyWood)
+        For k = 1 To 8
+            pt(k).Visible = False
+        Next
+        For k = 1 To n
+            pezzo(pt(k), x + (k - 1) * passo + 10, y - alt + 10, passo - 20, alt - 90, Color.BurlyWood)
+            pezzo(lt(k), x + (k - 1) * passo, y - 75, passo, 30, Color.BurlyWood)
+            lt(k).Text = nomi_aste(4 - aste_i + k - 1)
+            lt(k).ForeColor = colori_aste(4 - aste_i + k - 1)
+        Next
+        pezzo(lt(n + 1), x, y - 40, larg, 35, Color.DimGray)
+        lt(n + 1).ForeColor = Color.White
+        For k = 1 To n + 1
+            lt(k).Font = New Font("Arial", 16 * rsh, FontStyle.Bold)
+            lt(k).TextAlign = ContentAlignment.MiddleCenter
+        Next
+        prep_la.n_lt = n + 2
+        abaco_rappr_num(pt, aste_int, aste_dec, numero)
     End Sub
 
+    Private Sub pezzo(c As Control, x As Integer, y As Integer, larg As Integer, alt As Integer, colore As Color)
+        c.Bounds = New Rectangle(x * rs, y * rsh, larg * rs, alt * rsh)
+        c.BackColor = colore
+        c.Text = ""
+        c.Visible = True
+        c.BringToFront()
+    End Sub
+
+    ' il numero sull'abaco: un numero, o un testo con la virgola dei decimali ("22,6")
     Public Sub abaco_rappr_num(immagini As Object, aste_int As Object, aste_dec As Object, numero As Object)
+        Dim v As Decimal = If(TypeOf numero Is String, Decimal.Parse(numero, Globalization.CultureInfo.GetCultureInfo("it-IT")), CDec(numero))
+        Dim cifre = CLng(Math.Round(v * 10 ^ aste_dec))
+        For k = aste_int + aste_dec To 1 Step -1
+            grani(k) = cifre Mod 10
+            cifre = cifre \ 10
+        Next
+        For k = 1 To aste_int + aste_dec
+            disegna_asta(k)
+        Next
+    End Sub
+
+    ' il valore delle palline
+    Public Function valore_abaco() As Decimal
+        Dim v As Decimal = 0
+        For k = 1 To aste_i + aste_d
+            v = v * 10 + grani(k)
+        Next
+        Return v / CDec(10 ^ aste_d)
+    End Function
+
+    ' l'asta k con le sue palline dal basso, e il numero che l'abaco mostra
+    Public Sub disegna_asta(k As Integer)
+        Dim p = pt(k)
+        Dim img As New Bitmap(Math.Max(p.Width, 1), Math.Max(p.Height, 1))
+        Using g = Graphics.FromImage(img)
+            g.Clear(Color.BurlyWood)
+            g.FillRectangle(Brushes.SaddleBrown, p.Width \ 2 - 3, 0, 6, p.Height)
+            Dim h = p.Height \ 10
+            Using b As New SolidBrush(colori_aste(4 - aste_i + k - 1))
+                For i = 1 To grani(k)
+                    g.FillEllipse(b, p.Width \ 10, p.Height - i * h, p.Width * 8 \ 10, h - 1)
+                Next
+            End Using
+        End Using
+        p.Image = img
+        lt(aste_i + aste_d + 1).Text = valore_abaco().ToString(If(aste_d = 0, "0", "0.00"), Globalization.CultureInfo.InvariantCulture)
     End Sub
 
     Public Sub p_graf(a1 As Object, valori As Object, a3 As Object, a4 As Object, a5 As Object, colori As Object, didascalie As Object, numcol As Object, spazio As Object, rot As Object, altef As Object, limfr As Object, pos As Object)

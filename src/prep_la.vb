@@ -3,8 +3,8 @@
 ''' </summary>
 Module prep_la
 
-    ' le etichette l1_t in uso: scarica_es le azzera
-    Public n_l1 As Integer
+    ' le etichette l1_t e lt in uso: scarica_es le azzera
+    Public n_l1, n_lt As Integer
 
     ' etichette l1_t, dopo quelle già in uso; a7 è l'allineamento del testo, a8 il bordo
     Public Sub p_l1_11(alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, a7 As Object, a8 As Object, col_testo As Object, col_sfondo As Object)
@@ -21,7 +21,10 @@ Module prep_la
         Next
     End Sub
 
+    ' etichette lt, dopo quelle già in uso (anche dall'abaco)
     Public Sub p_l(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, caratteri As Object, bordi As Object, allinea As Object, col_testo As Object)
+        etichette(lt, n_lt + 1, alt, larg, testi, x, y, caratteri, allinea, bordi, col_testo, col_sfondo)
+        n_lt = n_lt + UBound(testi) + 1
     End Sub
 
     ' un titolo sopra le risposte

@@ -8,12 +8,14 @@ Module prep_tx
     End Sub
 
     Public Sub p_t8(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
+        caselle(t8_t, 1, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
     End Sub
 
     Public Sub p_t4(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
     End Sub
 
     Public Sub p_t1_10(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
+        caselle(t1_t, 1, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
     End Sub
 
     Public Sub p_t_7(alt As Object, larg As Object, x As Object, y As Object, testi As Object, dim_car As Object, col_sfondo As Object)

@@ -40,6 +40,45 @@ Public Class CheckerTests
     End Sub
 
     <Fact>
+    Public Sub AnOperationTakesItsEntriesInOrderAndTheCommaJoinsTheDigit()
+        Programma.Su(Sub()
+                         ApriLezione(32)
+                         Forma.inizio.PerformClick()
+                         Invio()
+                         Batti("4,")
+                         Assert.Equal("4.", op_t(2 * 7 + 3).Text)
+                         Batti("9")
+                         Respinta()
+                         Assert.Equal("", op_t(2 * 7 + 2).Text)
+                         Batti("5")
+                         Assert.Equal("5", op_t(2 * 7 + 2).Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheAbacusReadsADecimalCommaAndItsBeadsFollowTheButtons()
+        Programma.Su(Sub()
+                         n_intervento = -4
+                         p_abaco(540, 350, 10, 450, 4, 2, "22,6")
+                         Assert.Equal("22.60", lt(7).Text)
+                         sotto_es = 1
+                         attiva.att_abaco_mod_ok(22.61, 4, 2)
+                         For Each tasto In {(5, MouseButtons.Right), (5, MouseButtons.Left), (6, MouseButtons.Left)}
+                             ExerciseSession.memorizza(, , , , , , , tasto.Item2, pt(tasto.Item1).Name, , , "f", , "mousedown")
+                             attiva.att_abaco_mod_ok(0, 0, 0)
+                             If tasto.Item2 = MouseButtons.Right Then
+                                 ExerciseSession.memorizza(, , , , , , , , , , , "ok")
+                                 attiva.att_abaco_mod_ok(0, 0, 0)
+                                 Respinta()
+                             End If
+                         Next
+                         ExerciseSession.memorizza(, , , , , , , , , , , "ok")
+                         attiva.att_abaco_mod_ok(0, 0, 0)
+                         Assert.Equal(3, sotto_es)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProblemTextIsReadFromItsKeyToItsEndMarker()
         Assert.Equal("A newsagent buys a pen for €0.3 and sells it for €0.4." & vbCrLf & "What are the revenue, the expense and the profit?", prep_rtbox.testo_problema("probl_87", "f.i.n.e.87"))
         Assert.Equal("", prep_rtbox.testo_problema("probl_99", "f.i.n.e.99"))

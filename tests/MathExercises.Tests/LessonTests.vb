@@ -73,14 +73,19 @@ Public Class LessonTests
     End Sub
 
     <Theory>
+    <InlineData(2)>
     <InlineData(9)>
     <InlineData(10)>
+    <InlineData(14)>
     <InlineData(21)>
     <InlineData(22)>
+    <InlineData(32)>
     <InlineData(33)>
     <InlineData(34)>
+    <InlineData(42)>
     <InlineData(50)>
     <InlineData(52)>
+    <InlineData(53)>
     <InlineData(57)>
     <InlineData(59)>
     <InlineData(60)>

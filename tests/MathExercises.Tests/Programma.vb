@@ -55,9 +55,9 @@ Public Module Programma
     End Function
 
     ' un clic del tasto sinistro sul controllo
-    Public Sub Clic(c As Control)
-        avviata.mouse_giu(c, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
-        avviata.mouse_su(c, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+    Public Sub Clic(c As Control, Optional tasto As MouseButtons = MouseButtons.Left)
+        avviata.mouse_giu(c, New MouseEventArgs(tasto, 1, 2, 2, 0))
+        avviata.mouse_su(c, New MouseEventArgs(tasto, 1, 2, 2, 0))
     End Sub
 
     ' il tasto Enter, come lo riceve la form
@@ -107,7 +107,14 @@ Public Module Programma
             Dim risp = Campo(GetType(attiva_scrivi), "risp")
             Dim chiavi = Campo(GetType(att_risp), "chiavi_c")
             Dim chiave = Campo(GetType(attiva), "chiave_a")
-            If risp IsNot Nothing Then
+            Dim voci = Campo(GetType(attiva), "voci")
+            Dim bersaglio As Decimal = Campo(GetType(attiva), "bersaglio")
+            If risp IsNot Nothing AndAlso Not Campo(GetType(attiva_scrivi), "caselle_s")(0).ReadOnly Then
+                Dim casella As TextBox = Campo(GetType(attiva_scrivi), "caselle_s")(0)
+                If sbaglia Then casella.Text = "#" : Invio() : Respinta()
+                casella.Text = risp(0)
+                Invio()
+            ElseIf risp IsNot Nothing Then
                 If sbaglia Then Batti("#") : Respinta()
                 For k = Campo(GetType(attiva_scrivi), "carta") To UBound(risp)
                     Batti(risp(k))
@@ -119,6 +126,21 @@ Public Module Programma
                 For Each k In chiavi
                     Clic(CardTiles(k))
                 Next
+            ElseIf voci IsNot Nothing Then
+                If sbaglia Then Batti("#") : Respinta()
+                For k = Campo(GetType(attiva), "voce") To UBound(voci)
+                    Batti(voci(k))
+                Next
+            ElseIf bersaglio >= 0 Then
+                If sbaglia And valore_abaco() <> bersaglio Then Invio() : Respinta()
+                Dim cifre = CLng(bersaglio * 10 ^ aste_d)
+                For k = aste_i + aste_d To 1 Step -1
+                    Do Until grani(k) = cifre Mod 10
+                        Clic(pt(k), If(grani(k) < cifre Mod 10, MouseButtons.Left, MouseButtons.Right))
+                    Loop
+                    cifre = cifre \ 10
+                Next
+                Invio()
             ElseIf chiave IsNot Nothing Then
                 Dim n = UBound(chiave) + 1
                 If sbaglia Then Trascina(l2_t(31), New Point(l2_t(chiave(0) Mod n + 1).Right, l2_t(chiave(0) Mod n + 1).Top)) : Respinta()
@@ -139,6 +161,8 @@ Public Module Programma
         GetType(attiva_scrivi).GetField("risp", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        GetType(attiva).GetField("voci", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        GetType(attiva).GetField("bersaglio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, -1D)
     End Sub
 
     ' dalla schermata -1 al menu, poi alla lezione n
