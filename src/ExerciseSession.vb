@@ -47,6 +47,7 @@ Module ExerciseSession
         N_PUNTI = 0
         prep_la.n_l1 = 0
         prep_la.n_lt = 0
+        prep_fraz.n_fraz = 0
     End Sub
 
     ''' <summary>

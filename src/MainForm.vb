@@ -10,7 +10,7 @@ Public Class MainForm
     Friend WithEvents ReturnButton As New Button With {.Name = "ReturnButton", .Text = "Return", .Visible = False}
     Friend conta_es As New Label With {.Name = "conta_es", .Visible = False, .TextAlign = ContentAlignment.MiddleCenter}
     Friend t_spieg As New Label With {.Name = "t_spieg", .Visible = False, .BorderStyle = BorderStyle.FixedSingle}
-    Friend p As New PictureBox With {.Name = "p", .Visible = False}
+    Friend WithEvents p As New PictureBox With {.Name = "p", .Visible = False}
     Friend curs As New Label With {.Name = "curs", .Visible = False, .BackColor = Color.Red}
 
     ' un evento alla volta
@@ -122,15 +122,15 @@ Public Class MainForm
         If nome IsNot Nothing Then registra("f", sotto, nome, e.Button, punto)
     End Sub
 
-    Public Sub mouse_muove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+    Public Sub mouse_muove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove, p.MouseMove
         mouse(sender, e, "mousemove")
     End Sub
 
-    Public Sub mouse_giu(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
+    Public Sub mouse_giu(sender As Object, e As MouseEventArgs) Handles Me.MouseDown, p.MouseDown
         mouse(sender, e, "mousedown")
     End Sub
 
-    Public Sub mouse_su(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+    Public Sub mouse_su(sender As Object, e As MouseEventArgs) Handles Me.MouseUp, p.MouseUp
         mouse(sender, e, "mouseup")
     End Sub
 

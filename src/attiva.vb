@@ -287,7 +287,53 @@ Module attiva
         presa = 0
     End Sub
 
+    ' i cerchi da colorare: centri, raggio, settori, quelli colorati, quanti ne vanno colorati
+    Private cerchi_x, cerchi_y As Object
+    Private raggio, settori, colorare, sc_c As Integer
+    Private pieni()() As Boolean
+
+    ''' <summary>
+    ''' The pupil colours the sectors of the circles drawn on the sheet (a click colours a sector or
+    ''' clears it) and confirms: tipo sectors must be coloured, or, where sc equals tipo (a fraction
+    ''' that these circles cannot show), any colouring is taken.
+    ''' </summary>
     Public Sub att_cerchi_sett(cx As Object, cy As Object, r As Object, sett As Object, tipo As Object, sc As Object, clic As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                cerchi_x = cx
+                cerchi_y = cy
+                raggio = r
+                settori = sett
+                colorare = tipo
+                sc_c = sc
+                ReDim pieni(UBound(cx))
+                For i = 0 To UBound(cx)
+                    pieni(i) = New Boolean(sett - 1) {}
+                Next
+                arma()
+            Case 2
+                If ev = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" And ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
+                    Dim x = (ExerciseSession.memorizza(, , , , , , , , , , , , , , True) - MainForm.p.Left) / rs
+                    Dim y = (ExerciseSession.memorizza(, , , , , , , , , , , , , , , True) - MainForm.p.Top) / rsh
+                    For i = 0 To UBound(cerchi_x)
+                        Dim dx = x - cerchi_x(i), dy = y - cerchi_y(i)
+                        If dx * dx + dy * dy <= raggio * raggio Then
+                            Dim k = Int(((Math.Atan2(dy, dx) * 180 / Math.PI + 450) Mod 360) / (360 / settori))
+                            pieni(i)(k) = Not pieni(i)(k)
+                            disegna_cerchio(cerchi_x(i), cerchi_y(i), raggio, settori, pieni(i))
+                        End If
+                    Next
+                ElseIf ev = "ok" Then
+                    If Not (sc_c <> 0 And sc_c = colorare) And pieni.Sum(Function(c) c.Count(Function(b) b)) <> colorare Then
+                        ExerciseSession.errore()
+                        Exit Sub
+                    End If
+                    giusta()
+                End If
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
 
     Public Sub att_graf_ok(a1 As Object, a2 As Object, barra As Object, nbarre As Object, a5 As Object, valore As Object, a7 As Object, prima As Object, a9 As Object)

@@ -3,7 +3,39 @@
 ''' </summary>
 Module prep_fig
 
+    ''' <summary>
+    ''' The drawing sheet MainForm.p, alt x larg at (x, y), with a new empty picture (painted colore
+    ''' when riempi): what is drawn on it stays in the picture.
+    ''' </summary>
     Public Sub p_foglio_dis_6(alt As Object, larg As Object, x As Object, y As Object, colore As Object, riempi As Object)
+        With MainForm.p
+            .Bounds = New Rectangle(x * rs, y * rsh, larg * rs, alt * rsh)
+            .BackColor = If(riempi, colore, Color.Transparent)
+            .Image = New Bitmap(.Width, .Height)
+            .Visible = True
+            .BringToFront()
+        End With
+    End Sub
+
+    ' per disegnare sul foglio, in unità del foglio
+    Public Function foglio() As Graphics
+        Dim g = Graphics.FromImage(MainForm.p.Image)
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        g.ScaleTransform(rs, rsh)
+        Return g
+    End Function
+
+    ' un cerchio di centro (x, y) diviso in sett settori, il primo da mezzogiorno in senso orario;
+    ' i settori in pieni sono colorati
+    Public Sub disegna_cerchio(x As Single, y As Single, r As Single, sett As Integer, Optional pieni() As Boolean = Nothing)
+        Dim a As Single = 360 / sett
+        Using g = foglio()
+            For k = 0 To sett - 1
+                g.FillPie(If(pieni IsNot Nothing AndAlso pieni(k), Brushes.Orange, Brushes.White), x - r, y - r, 2 * r, 2 * r, -90 + k * a, a)
+                g.DrawPie(Pens.Black, x - r, y - r, 2 * r, 2 * r, -90 + k * a, a)
+            Next
+        End Using
+        MainForm.p.Invalidate()
     End Sub
 
     Public Sub p_pol(x As Object, y As Object, colore1 As Object, colore2 As Object, spessore As Object)
@@ -25,6 +57,7 @@ Module prep_fig
     End Sub
 
     Public Sub p_cerchio_sett_2(x As Object, y As Object, r As Object, sett As Object, riempi As Object)
+        disegna_cerchio(x, y, r, sett)
     End Sub
 
     Public Sub p_2elliss(xa As Object, xb As Object, ya As Object, yb As Object, alt_a As Object, alt_b As Object, larg_a As Object, larg_b As Object, col_a As Object, col_b As Object, spessore As Object)

@@ -79,6 +79,45 @@ Public Class CheckerTests
     End Sub
 
     <Fact>
+    Public Sub TabletsColourExactlyTheirValueInTheColourGiven()
+        Programma.Su(Sub()
+                         prep_fraz.p_tavolette_dec(10, 120, 3, 2, 150, 15, 180, 180, 1.7, Color.Cyan)
+                         Assert.Equal(17, l2_t.Skip(1).Count(Function(c) c.BackColor = Color.Cyan))
+                         Assert.Equal(60, l2_t.Skip(1).Count(Function(c) c.Visible))
+                         prep_fraz.p_tavolette_cent(10, 120, 3, 2, 15, 15, 180, 180, 1.66, Color.Yellow)
+                         Assert.Equal(166, l3_t.Skip(1).Count(Function(c) c.BackColor = Color.Yellow))
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AClickColoursTheSectorUnderItAndASecondClickClearsIt()
+        Programma.Su(Sub()
+                         n_intervento = -4
+                         p_foglio_dis_6(360, 560, 0, 110, Color.White, True)
+                         p_cerchio_sett_2(270, 160, 110, 4, 0)
+                         sotto_es = 1
+                         attiva.att_cerchi_sett({270}, {160}, 110, 4, 1, 0, True)
+                         Dim clic = Sub(x As Integer, y As Integer)
+                                        ExerciseSession.memorizza(, , , , , , , MouseButtons.Left, "p", , , "f", , "mousedown", Forma.p.Left + x * rs, Forma.p.Top + y * rsh)
+                                        attiva.att_cerchi_sett(0, 0, 0, 0, 0, 0, 0)
+                                    End Sub
+                         Dim conferma = Sub()
+                                            ExerciseSession.memorizza(, , , , , , , , , , , "ok")
+                                            attiva.att_cerchi_sett(0, 0, 0, 0, 0, 0, 0)
+                                        End Sub
+                         ' in alto a destra, poi in basso a sinistra: due settori su uno
+                         clic(320, 110)
+                         clic(220, 210)
+                         conferma()
+                         Respinta()
+                         clic(220, 210)
+                         conferma()
+                         Assert.Equal(3, sotto_es)
+                         Assert.Equal(Color.Orange.ToArgb(), CType(Forma.p.Image, Bitmap).GetPixel((270 + 40) * rs, (160 - 40) * rsh).ToArgb())
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProblemTextIsReadFromItsKeyToItsEndMarker()
         Assert.Equal("A newsagent buys a pen for €0.3 and sells it for €0.4." & vbCrLf & "What are the revenue, the expense and the profit?", prep_rtbox.testo_problema("probl_87", "f.i.n.e.87"))
         Assert.Equal("", prep_rtbox.testo_problema("probl_99", "f.i.n.e.99"))

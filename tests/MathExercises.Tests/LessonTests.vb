@@ -76,6 +76,8 @@ Public Class LessonTests
     <InlineData(2)>
     <InlineData(9)>
     <InlineData(10)>
+    <InlineData(11)>
+    <InlineData(13)>
     <InlineData(14)>
     <InlineData(21)>
     <InlineData(22)>
@@ -83,6 +85,7 @@ Public Class LessonTests
     <InlineData(33)>
     <InlineData(34)>
     <InlineData(42)>
+    <InlineData(44)>
     <InlineData(50)>
     <InlineData(52)>
     <InlineData(53)>

@@ -56,8 +56,13 @@ Public Module Programma
 
     ' un clic del tasto sinistro sul controllo
     Public Sub Clic(c As Control, Optional tasto As MouseButtons = MouseButtons.Left)
-        avviata.mouse_giu(c, New MouseEventArgs(tasto, 1, 2, 2, 0))
-        avviata.mouse_su(c, New MouseEventArgs(tasto, 1, 2, 2, 0))
+        Clic(c, New Point(2, 2), tasto)
+    End Sub
+
+    ' un clic nel punto del controllo
+    Public Sub Clic(c As Control, punto As Point, Optional tasto As MouseButtons = MouseButtons.Left)
+        avviata.mouse_giu(c, New MouseEventArgs(tasto, 1, punto.X, punto.Y, 0))
+        avviata.mouse_su(c, New MouseEventArgs(tasto, 1, punto.X, punto.Y, 0))
     End Sub
 
     ' il tasto Enter, come lo riceve la form
@@ -109,6 +114,8 @@ Public Module Programma
             Dim chiave = Campo(GetType(attiva), "chiave_a")
             Dim voci = Campo(GetType(attiva), "voci")
             Dim bersaglio As Decimal = Campo(GetType(attiva), "bersaglio")
+            Dim cerchi_x = Campo(GetType(attiva), "cerchi_x")
+            Dim strisce = l2_t.Skip(1).Concat(l3_t.Skip(1)).Where(Function(c) c.Visible And c.Tag = "marcato").ToArray()
             If risp IsNot Nothing AndAlso Not Campo(GetType(attiva_scrivi), "caselle_s")(0).ReadOnly Then
                 Dim casella As TextBox = Campo(GetType(attiva_scrivi), "caselle_s")(0)
                 If sbaglia Then casella.Text = "#" : Invio() : Respinta()
@@ -141,6 +148,33 @@ Public Module Programma
                     cifre = cifre \ 10
                 Next
                 Invio()
+            ElseIf cerchi_x IsNot Nothing Then
+                Dim colorare As Integer = Campo(GetType(attiva), "colorare")
+                Dim settori As Integer = Campo(GetType(attiva), "settori")
+                Dim r As Integer = Campo(GetType(attiva), "raggio")
+                ' una frazione che i cerchi non possono mostrare: si va avanti
+                If Campo(GetType(attiva), "sc_c") = colorare Then Invio() : azzera() : Continue For
+                If sbaglia Then Invio() : Respinta()
+                For k = 0 To colorare - 1
+                    ' il punto a metà del settore k Mod settori del cerchio k \ settori
+                    Dim a = (-90 + (k Mod settori + 0.5) * 360 / settori) * Math.PI / 180
+                    Dim c = k \ settori
+                    Clic(avviata.p, New Point((cerchi_x(c) + r / 2 * Math.Cos(a)) * rs, (Campo(GetType(attiva), "cerchi_y")(c) + r / 2 * Math.Sin(a)) * rsh))
+                Next
+                Invio()
+            ElseIf strisce.Any() Then
+                ' la lezione conta da sé le strisce colorate: si provano i numeri vicini a quello dato
+                Dim c0 = strisce.Count(Function(c) c.BackColor <> Color.White)
+                If sbaglia Then Invio() : Respinta()
+                For d = 1 To strisce.Length
+                    For Each n In {c0 + d, c0 - d}
+                        If n < 0 Or n > strisce.Length Or avviata.inizio.Enabled Then Continue For
+                        For k = 0 To strisce.Length - 1
+                            If k < n <> (strisce(k).BackColor <> Color.White) Then avviata.mouse_muove(avviata, New MouseEventArgs(If(k < n, MouseButtons.Left, MouseButtons.Right), 0, strisce(k).Left + 2, strisce(k).Top + 2, 0))
+                        Next
+                        Invio()
+                    Next
+                Next
             ElseIf chiave IsNot Nothing Then
                 Dim n = UBound(chiave) + 1
                 If sbaglia Then Trascina(l2_t(31), New Point(l2_t(chiave(0) Mod n + 1).Right, l2_t(chiave(0) Mod n + 1).Top)) : Respinta()
@@ -162,6 +196,7 @@ Public Module Programma
         GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("voci", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        GetType(attiva).GetField("cerchi_x", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("bersaglio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, -1D)
     End Sub
 
