@@ -48,6 +48,7 @@ Module ExerciseSession
         prep_la.n_l1 = 0
         prep_la.n_lt = 0
         prep_fraz.n_fraz = 0
+        MainForm.BackgroundImage = Nothing
     End Sub
 
     ''' <summary>

@@ -178,7 +178,23 @@ Module attiva
         If k >= 0 And k <= UBound(messaggi_o) Then prep_cons.p_cons1(messaggi_o(k))
     End Sub
 
+    ' le carte che si spostano
+    Private carte_s As Object
+
+    ''' <summary>
+    ''' The pupil drags the cards l1_t(carte(k)); 'Enter' hands the check to the lesson, at sotto_es 4.
+    ''' </summary>
     Public Sub att_spost_l1(carte As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        If sotto_es = 1 Then
+            carte_s = carte
+            arma()
+        ElseIf ev = "f" Then
+            trascina(CType(carte_s, IEnumerable).Cast(Of Object).Select(Function(k) l1_t(k)))
+        ElseIf ev = "ok" Then
+            sotto_es = 4
+            entrata.ritorno()
+        End If
     End Sub
 
     ' il numero che l'abaco deve mostrare
@@ -216,13 +232,33 @@ Module attiva
         End Select
     End Sub
 
-    ' abbinamento: la chiave, le carte da portare, dove stanno, quali sono a posto, quella presa
+    ' la carta presa col tasto sinistro e il punto in cui fu presa
+    Private presa As Label
+    Private presa_da As Size
+
+    ' trascina una delle carte; restituisce quella lasciata, quando è lasciata
+    Private Function trascina(carte As IEnumerable(Of Label)) As Label
+        Dim punto As New Point(ExerciseSession.memorizza(, , , , , , , , , , , , , , True), ExerciseSession.memorizza(, , , , , , , , , , , , , , , True))
+        Dim nome As String = ExerciseSession.memorizza(, , , , , , , , True)
+        Select Case ExerciseSession.memorizza(, , , , , , , , , , , , , True)
+            Case "mousedown"
+                presa = carte.FirstOrDefault(Function(c) c.Name = nome And c.Visible)
+                If presa Is Nothing Then Return Nothing
+                presa_da = punto - presa.Location
+                presa.BringToFront()
+            Case "mousemove"
+                If presa IsNot Nothing Then presa.Location = punto - presa_da
+            Case "mouseup"
+                trascina = presa
+                presa = Nothing
+        End Select
+    End Function
+
+    ' abbinamento: la chiave, le carte da portare, dove stanno, quali sono a posto
     Private chiave_a As Object
     Private n_a As Integer
     Private casa() As Point
     Private posta() As Boolean
-    Private presa As Integer
-    Private presa_da As Size
 
     ''' <summary>
     ''' Matching by dragging (p_ass_vert_l2_12): green card j, l2_t(30 + j), is dropped beside the
@@ -240,51 +276,34 @@ Module attiva
                     casa(j) = l2_t(30 + j).Location
                 Next
                 posta(0) = True
-                presa = 0
                 arma()
             Case 2
                 If ev = "ok" Then ExerciseSession.errore()
                 If ev <> "f" Then Exit Sub
-                Dim punto As New Point(ExerciseSession.memorizza(, , , , , , , , , , , , , , True), ExerciseSession.memorizza(, , , , , , , , , , , , , , , True))
-                Select Case ExerciseSession.memorizza(, , , , , , , , , , , , , True)
-                    Case "mousedown"
-                        presa = 0
-                        For j = 1 To n_a
-                            If l2_t(30 + j).Name = ExerciseSession.memorizza(, , , , , , , , True) And Not posta(j) Then presa = j
-                        Next
-                        If presa = 0 Then Exit Sub
-                        presa_da = punto - l2_t(30 + presa).Location
-                        l2_t(30 + presa).BringToFront()
-                    Case "mousemove"
-                        If presa > 0 Then l2_t(30 + presa).Location = punto - presa_da
-                    Case "mouseup"
-                        If presa > 0 Then lascia()
-                End Select
+                Dim c = trascina(Enumerable.Range(1, n_a).Where(Function(j) Not posta(j)).Select(Function(j) l2_t(30 + j)))
+                If c IsNot Nothing Then lascia(Array.IndexOf(l2_t, c) - 30)
             Case 3
                 If ev = "inizio" Then ExerciseSession.fine()
         End Select
     End Sub
 
-    ' la carta presa va accanto alla carta gialla della sua riga, se è quella giusta: è lasciata
+    ' la carta j va accanto alla carta gialla della sua riga, se è quella giusta: è lasciata
     ' accanto a una carta gialla quando è più vicina a lei che al suo posto
-    Private Sub lascia()
-        Dim c As Label = l2_t(30 + presa)
+    Private Sub lascia(j As Integer)
+        Dim c As Label = l2_t(30 + j)
         Dim riga = 0
         For i = 1 To 30
-            If l2_t(i).Visible And Math.Abs(c.Left - l2_t(i).Right) < Math.Abs(c.Left - casa(presa).X) And Math.Abs(c.Top + c.Height \ 2 - l2_t(i).Top - l2_t(i).Height \ 2) < l2_t(i).Height Then riga = i
+            If l2_t(i).Visible And Math.Abs(c.Left - l2_t(i).Right) < Math.Abs(c.Left - casa(j).X) And Math.Abs(c.Top + c.Height \ 2 - l2_t(i).Top - l2_t(i).Height \ 2) < l2_t(i).Height Then riga = i
         Next
-        If riga > 0 And riga = chiave_a(presa - 1) Then
+        If riga > 0 And riga = chiave_a(j - 1) Then
             c.Location = New Point(l2_t(riga).Right, l2_t(riga).Top)
-            posta(presa) = True
+            posta(j) = True
             prep_cons.suggerimento(prep_cons.sugg)
-            If Array.TrueForAll(posta, Function(b) b) Then
-                giusta()
-            End If
+            If Array.TrueForAll(posta, Function(b) b) Then giusta()
         Else
-            c.Location = casa(presa)
+            c.Location = casa(j)
             If riga > 0 Then ExerciseSession.errore()
         End If
-        presa = 0
     End Sub
 
     ' i cerchi da colorare: centri, raggio, settori, quelli colorati, quanti ne vanno colorati
@@ -342,13 +361,87 @@ Module attiva
     Public Sub att_linea_spezz(spessore As Object, punto As Object, colore As Object)
     End Sub
 
+    ' le carte da mescolare: in che ordine, e a quali posti
+    Private ordine_m, posto_m As Object
+
+    ''' <summary>
+    ''' 'Enter' shuffles and deals: card ordine(i) goes to the place of card posto(i), and every
+    ''' card is turned face down.
+    ''' </summary>
     Public Sub att_mesc_carte(ordine As Object, posto As Object, coperte As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        If sotto_es = 1 Then
+            ordine_m = ordine
+            posto_m = posto
+            arma()
+        ElseIf ev = "ok" Then
+            Dim posti = CType(posto_m, IEnumerable).Cast(Of Object).Select(Function(k) p2_t(k).Location).ToArray()
+            For i = 0 To UBound(ordine_m)
+                p2_t(ordine_m(i)).Location = posti(i)
+                gira(ordine_m(i), False)
+            Next
+            ExerciseSession.fine()
+        End If
     End Sub
 
+    ' le carte ancora da girare
+    Private carte_g As New List(Of Integer)
+
+    ' un clic gira ogni carta; girate tutte, si va avanti
     Public Sub att_gira_carte(carte As Object, coperte As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                carte_g = CType(carte, IEnumerable).Cast(Of Integer).ToList()
+                arma()
+            Case 2
+                If ev <> "f" OrElse ExerciseSession.memorizza(, , , , , , , , , , , , , True) <> "mousedown" Then Exit Sub
+                Dim nome As String = ExerciseSession.memorizza(, , , , , , , , True)
+                Dim k = carte_g.FirstOrDefault(Function(c) p2_t(c).Name = nome)
+                If k = 0 Then Exit Sub
+                gira(k, True)
+                carte_g.Remove(k)
+                If carte_g.Count = 0 Then Preparation.p_inizio(3, True)
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
 
+    ' gli elementi degli insiemi A e B
+    Private ins_a_s, ins_b_s As Object
+
+    ''' <summary>
+    ''' The pupil drags the cards l1_t into the sets A and B of p_2elliss and confirms: a card must
+    ''' lie in A exactly when its number is in ins_a, and in B exactly when it is in ins_b.
+    ''' </summary>
     Public Sub att_spost_cart_ins1_ins2_ok(ins_a As Object, ins_b As Object, trascina As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                ins_a_s = ins_a
+                ins_b_s = ins_b
+                arma()
+            Case 2
+                If ev = "f" Then attiva.trascina(l1_t.Skip(1).Take(prep_la.n_l1))
+                If ev <> "ok" Then Exit Sub
+                For k = 1 To prep_la.n_l1
+                    Dim c As New PointF(l1_t(k).Left + l1_t(k).Width / 2, l1_t(k).Top + l1_t(k).Height / 2)
+                    If dentro(ellissi(0), c) <> (Array.IndexOf(ins_a_s, k) >= 0) Or dentro(ellissi(1), c) <> (Array.IndexOf(ins_b_s, k) >= 0) Then
+                        ExerciseSession.errore()
+                        Exit Sub
+                    End If
+                Next
+                giusta()
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
+
+    ' se il punto è dentro l'ellisse
+    Public Function dentro(r As RectangleF, p As PointF) As Boolean
+        Dim x = (p.X - r.X - r.Width / 2) / (r.Width / 2)
+        Dim y = (p.Y - r.Y - r.Height / 2) / (r.Height / 2)
+        Return x * x + y * y <= 1
+    End Function
 
 End Module

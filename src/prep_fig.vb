@@ -60,8 +60,27 @@ Module prep_fig
         disegna_cerchio(x, y, r, sett)
     End Sub
 
+    ' gli insiemi A e B, in pixel della form
+    Public ellissi(1) As RectangleF
+
+    ' gli insiemi A e B disegnati sullo sfondo della form, che le carte trasparenti lasciano vedere
     Public Sub p_2elliss(xa As Object, xb As Object, ya As Object, yb As Object, alt_a As Object, alt_b As Object, larg_a As Object, larg_b As Object, col_a As Object, col_b As Object, spessore As Object)
+        ellissi(0) = New RectangleF(xa * rs, ya * rsh, larg_a * rs, alt_a * rsh)
+        ellissi(1) = New RectangleF(xb * rs, yb * rsh, larg_b * rs, alt_b * rsh)
+        Using g = sfondo(), pa As New Pen(CType(col_a, Color), spessore), pb As New Pen(CType(col_b, Color), spessore)
+            g.DrawEllipse(pa, ellissi(0))
+            g.DrawEllipse(pb, ellissi(1))
+        End Using
     End Sub
+
+    ' per disegnare sullo sfondo della form, in pixel; scarica_es lo toglie
+    Public Function sfondo() As Graphics
+        If MainForm.BackgroundImage Is Nothing Then MainForm.BackgroundImage = New Bitmap(MainForm.ClientSize.Width, MainForm.ClientSize.Height)
+        MainForm.Invalidate()
+        Dim g = Graphics.FromImage(MainForm.BackgroundImage)
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Return g
+    End Function
 
     ''' <summary>
     ''' Two columns of cards, one row each: the first column in l2_t(1..), the second, to be dragged
@@ -75,7 +94,22 @@ Module prep_fig
         prep_la.etichette(l2_t, 31, {alt}, {larg_b}, parole_b, {x_b}, ExerciseSession.calc_posy(y_a, passo, UBound(parole_b) + 1, 1), f, al, bordo, {Color.Black}, col_b)
     End Sub
 
+    ' le immagini pt(1..n)
     Public Sub p_im(alt As Object, larg As Object, x As Object, y As Object, immagini As Object, modo As Object, puls_am As Object)
+        figure(pt, alt, larg, x, y, immagini, modo, {Color.White})
+    End Sub
+
+    Public Sub figure(serie As Object, alt As Object, larg As Object, x As Object, y As Object, immagini As Object, modo As Object, col_sfondo As Object)
+        For k = 0 To UBound(immagini)
+            With serie(k + 1)
+                .Image = immagini(k)
+                .SizeMode = elem(modo, k)
+                .BackColor = elem(col_sfondo, k)
+                .Bounds = New Rectangle(elem(x, k) * rs, elem(y, k) * rsh, elem(larg, k) * rs, elem(alt, k) * rsh)
+                .Visible = True
+                .BringToFront()
+            End With
+        Next
     End Sub
 
     Public Sub p_im2(x As Object, y As Object, immagini As Object, scala As Object, tipo As Object)
@@ -170,7 +204,31 @@ Module prep_fig
     Public Sub p_graf2(a1 As Object, valori As Object, a3 As Object, a4 As Object, a5 As Object, colori As Object, note As Object, a8 As Object, a9 As Object, a10 As Object, a11 As Object, a12 As Object, a13 As Object)
     End Sub
 
+    ' le carte, scoperte: l'immagine di ognuna
+    Public facce(10) As Image
+
+    ''' <summary>
+    ''' The cards p2_t(1..n) face up, in nsx rows of ndx from x = pos, one every dinx, dsta; the
+    ''' first row ends at y = li. Card k shows the picture numeri(k - 1) of the image store.
+    ''' </summary>
     Public Sub p_carte(pos As Object, li As Object, sc As Object, ndx As Object, nsx As Object, dinx As Object, dsta As Object, numeri As Object)
+        For k = 0 To UBound(numeri)
+            facce(k + 1) = mag_imm_picturebox(numeri(k)).Image
+            With p2_t(k + 1)
+                .Bounds = New Rectangle((pos + (k Mod ndx) * dinx) * rs, (li - dsta + 10 + (k \ ndx) * dsta) * rsh, (dinx - 10) * rs, (dsta - 10) * rsh)
+                .BorderStyle = BorderStyle.FixedSingle
+                .SizeMode = PictureBoxSizeMode.StretchImage
+                .Visible = True
+                .BringToFront()
+            End With
+            gira(k + 1, True)
+        Next
+    End Sub
+
+    ' la carta k scoperta, o coperta
+    Public Sub gira(k As Integer, scoperta As Boolean)
+        p2_t(k).Image = If(scoperta, facce(k), Nothing)
+        p2_t(k).BackColor = If(scoperta, Color.White, Color.DarkBlue)
     End Sub
 
     Public Function val_fig_polig(tol As Object) As Boolean

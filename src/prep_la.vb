@@ -32,7 +32,15 @@ Module prep_la
         etichette(l2_t, 1, alt, larg, testi, x, y, {New Font("Arial", dim_car * rsh, FontStyle.Bold)}, {ContentAlignment.MiddleCenter}, {BorderStyle.FixedSingle}, {Color.Black}, col_sfondo)
     End Sub
 
+    ' i nomi degli insiemi, A e B, sullo sfondo della form
     Public Sub p_nome_ins(xa As Object, ya As Object, xb As Object, yb As Object, colore As Object)
+        Using g = prep_fig.sfondo(), f As New Font("Arial", 16 * rsh, FontStyle.Bold), b As New SolidBrush(CType(colore, Color))
+            For Each nome In {("A", xa, ya), ("B", xb, yb)}
+                Dim r As New RectangleF(nome.Item2 * rs, nome.Item3 * rsh, 30 * rs, 30 * rsh)
+                g.FillRectangle(b, r)
+                g.DrawString(nome.Item1, f, Brushes.Black, r, New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center})
+            Next
+        End Using
     End Sub
 
 End Module

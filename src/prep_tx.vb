@@ -29,7 +29,12 @@ Module prep_tx
     Public Sub p_t2_7(larg As Object, alt As Object, x As Object, y As Object, col_sfondo As Object, testi As Object, dim_car As Object)
     End Sub
 
+    ' le immagini p1_t(1..n) dal magazzino, dietro gli insiemi
     Public Sub p_p1_t_2(alt As Object, larg As Object, x As Object, y As Object, modo As Object, a6 As Object, col_sfondo As Object, immagini As Object)
+        prep_fig.figure(p1_t, alt, larg, x, y, CType(immagini, IEnumerable).Cast(Of Object).Select(Function(n) mag_imm_picturebox(n).Image).ToArray(), modo, col_sfondo)
+        For k = 1 To UBound(immagini) + 1
+            p1_t(k).SendToBack()
+        Next
     End Sub
 
     Public Sub p_testo3_7(x As Object, y As Object, testi As Object, caratteri As Object, pennelli As Object)

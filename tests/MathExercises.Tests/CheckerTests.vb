@@ -118,6 +118,29 @@ Public Class CheckerTests
     End Sub
 
     <Fact>
+    Public Sub ACardBelongsToEachSetWhoseEllipseHoldsItsCentre()
+        Programma.Su(Sub()
+                         n_intervento = -4
+                         scarica_es()
+                         p_2elliss(10, 190, 100, 100, 260, 260, 360, 360, Color.Red, Color.DeepSkyBlue, 4)
+                         p_l1_11({30}, {44}, {"1", "2", "3", "4"}, {0}, {0}, {New Font("arial", 18 * rsh)}, {2}, {0}, {Color.Black}, {Color.Transparent})
+                         sotto_es = 1
+                         attiva.att_spost_cart_ins1_ins2_ok({1, 2}, {2, 3}, True)
+                         ' 1 solo in A, 2 nella parte comune, 3 solo in B, 4 fuori
+                         For Each carta In {(1, 60), (2, 258), (3, 460), (4, 600)}
+                             l1_t(carta.Item1).Location = New Point(carta.Item2 * rs, 215 * rsh)
+                         Next
+                         ExerciseSession.memorizza(, , , , , , , , , , , "ok")
+                         attiva.att_spost_cart_ins1_ins2_ok(0, 0, 0)
+                         Assert.Equal(3, sotto_es)
+                         sotto_es = 2
+                         l1_t(2).Left = 60 * rs
+                         attiva.att_spost_cart_ins1_ins2_ok(0, 0, 0)
+                         Respinta()
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProblemTextIsReadFromItsKeyToItsEndMarker()
         Assert.Equal("A newsagent buys a pen for €0.3 and sells it for €0.4." & vbCrLf & "What are the revenue, the expense and the profit?", prep_rtbox.testo_problema("probl_87", "f.i.n.e.87"))
         Assert.Equal("", prep_rtbox.testo_problema("probl_99", "f.i.n.e.99"))

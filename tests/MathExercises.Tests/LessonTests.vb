@@ -74,6 +74,7 @@ Public Class LessonTests
 
     <Theory>
     <InlineData(2)>
+    <InlineData(5)>
     <InlineData(9)>
     <InlineData(10)>
     <InlineData(11)>
@@ -86,9 +87,11 @@ Public Class LessonTests
     <InlineData(34)>
     <InlineData(42)>
     <InlineData(44)>
+    <InlineData(45)>
     <InlineData(50)>
     <InlineData(52)>
     <InlineData(53)>
+    <InlineData(55)>
     <InlineData(57)>
     <InlineData(59)>
     <InlineData(60)>

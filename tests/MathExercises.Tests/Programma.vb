@@ -128,10 +128,44 @@ Public Module Programma
                     Invio()
                 Next
             ElseIf chiavi IsNot Nothing Then
-                Dim altra = Enumerable.Range(1, 80).FirstOrDefault(Function(k) CardTiles(k).Visible And Array.IndexOf(chiavi, k) < 0)
-                If sbaglia And altra > 0 Then Clic(CardTiles(altra)) : Respinta()
+                Dim serie As Control() = Campo(GetType(att_risp), "serie_c")
+                Dim altra = Enumerable.Range(1, UBound(serie)).FirstOrDefault(Function(k) serie(k).Visible And Array.IndexOf(chiavi, k) < 0)
+                If sbaglia And altra > 0 Then Clic(serie(altra)) : Respinta()
                 For Each k In chiavi
-                    Clic(CardTiles(k))
+                    Clic(serie(k))
+                Next
+            ElseIf Campo(GetType(attiva), "carte_s") IsNot Nothing Then
+                ' ogni frase sul blocco, prima di loro, che ha lo stesso testo
+                If sbaglia Then Invio() : Respinta()
+                Dim carte = Campo(GetType(attiva), "carte_s")
+                Dim blocchi = l1_t.Skip(1).Take(carte(0) - 1).ToList()
+                For Each k In carte
+                    Dim b = blocchi.First(Function(x) String.Equals(x.Text, l1_t(k).Text, StringComparison.OrdinalIgnoreCase))
+                    blocchi.Remove(b)
+                    Trascina(l1_t(k), b.Location)
+                Next
+                Invio()
+            ElseIf Campo(GetType(attiva), "ins_a_s") IsNot Nothing Then
+                ' ogni carta in un posto libero della parte giusta del diagramma
+                If sbaglia Then Invio() : Respinta()
+                Dim a = Campo(GetType(attiva), "ins_a_s"), b = Campo(GetType(attiva), "ins_b_s")
+                Dim usati As New List(Of Point)
+                For k = 1 To prep_la.n_l1
+                    Dim c = l1_t(k)
+                    Dim posto = Function(q As Point) attiva.dentro(prep_fig.ellissi(0), q + New Size(c.Width / 2, c.Height / 2)) = (Array.IndexOf(a, k) >= 0) And attiva.dentro(prep_fig.ellissi(1), q + New Size(c.Width / 2, c.Height / 2)) = (Array.IndexOf(b, k) >= 0)
+                    Dim p = (From y In Enumerable.Range(0, 30) From x In Enumerable.Range(0, 30) Select New Point(x * c.Width * 1.1, y * c.Height * 1.2)).First(Function(q) posto(q) And Not usati.Contains(q))
+                    usati.Add(p)
+                    Trascina(c, p)
+                Next
+                Invio()
+            ElseIf Campo(GetType(attiva), "ordine_m") IsNot Nothing Then
+                ' dopo aver distribuito le carte, la lezione va avanti da sé
+                Invio()
+                GetType(attiva).GetField("ordine_m", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+                Continue For
+            ElseIf Campo(GetType(attiva), "carte_g") IsNot Nothing Then
+                For Each k In Campo(GetType(attiva), "carte_g").ToArray()
+                    Clic(p2_t(k))
                 Next
             ElseIf voci IsNot Nothing Then
                 If sbaglia Then Batti("#") : Respinta()
@@ -196,7 +230,9 @@ Public Module Programma
         GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("voci", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
-        GetType(attiva).GetField("cerchi_x", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        For Each nome In {"cerchi_x", "carte_s", "ins_a_s", "ordine_m", "carte_g"}
+            GetType(attiva).GetField(nome, BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+        Next
         GetType(attiva).GetField("bersaglio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, -1D)
     End Sub
 
