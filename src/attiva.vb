@@ -355,7 +355,36 @@ Module attiva
         End Select
     End Sub
 
+    ' la colonna da alzare e il valore, in unità, che deve raggiungere
+    Private barra_g As Integer
+    Private bersaglio_g As Object
+
+    ''' <summary>
+    ''' The pupil raises or lowers the bar barra of the chart with the left button held over the
+    ''' sheet, and confirms: its value must be within 0.4 units of valore.
+    ''' </summary>
     Public Sub att_graf_ok(a1 As Object, a2 As Object, barra As Object, nbarre As Object, a5 As Object, valore As Object, a7 As Object, prima As Object, a9 As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Select Case sotto_es
+            Case 1
+                barra_g = barra
+                bersaglio_g = valore
+                arma()
+            Case 2
+                If ev = "f" And ExerciseSession.memorizza(, , , , , , , True) = MouseButtons.Left And ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
+                    Dim y = (ExerciseSession.memorizza(, , , , , , , , , , , , , , , True) - MainForm.p.Top) / rsh + cima_g
+                    valori_g(barra_g - 1) = Math.Max(0, Math.Min(unita_n, (base_g - y) / unita_g))
+                    disegna_grafico()
+                ElseIf ev = "ok" Then
+                    If Math.Abs(valori_g(barra_g - 1) - bersaglio_g) > 0.4 Then
+                        ExerciseSession.errore()
+                        Exit Sub
+                    End If
+                    giusta()
+                End If
+            Case 3
+                If ev = "inizio" Then ExerciseSession.fine()
+        End Select
     End Sub
 
     Public Sub att_linea_spezz(spessore As Object, punto As Object, colore As Object)

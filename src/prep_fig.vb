@@ -38,22 +38,54 @@ Module prep_fig
         MainForm.p.Invalidate()
     End Sub
 
+    ' l'ultimo poligono disegnato, che p_sett_circ_pol colora senza coprirne il contorno
+    Private vertici() As PointF
+    Private contorno As Pen
+
+    ' un poligono chiuso; le y sono già moltiplicate per RPV
     Public Sub p_pol(x As Object, y As Object, colore1 As Object, colore2 As Object, spessore As Object)
+        p_pol_bis(x, CType(y, IEnumerable).Cast(Of Object).Select(Function(v) v / RPV).ToArray(), colore1, spessore)
     End Sub
 
     Public Sub p_pol_bis(x As Object, y As Object, colore As Object, spessore As Object)
+        poligono(Enumerable.Range(0, UBound(x) + 1).Select(Function(k) New PointF(x(k), y(k))).ToArray(), colore, Nothing, spessore)
     End Sub
 
+    ' colora il poligono appena disegnato (le y già moltiplicate per RPV)
     Public Sub p_sett_circ_pol(x As Object, y As Object, r As Object, n As Object, colore As Object, k As Object)
+        poligono(vertici, contorno.Color, colore, contorno.Width)
     End Sub
 
+    ' un poligono regolare di centro (xc, yc) e raggio lato, con un lato orizzontale in basso
     Public Sub p_pol_reg(xc As Object, yc As Object, linea As Object, riempi As Object, spessore As Object, lato As Object, nlati As Object, rot As Object)
+        poligono(Enumerable.Range(0, nlati).Select(Function(i) New PointF(xc + lato * Math.Cos((90 + 180 / nlati + i * 360 / nlati) * Math.PI / 180), yc + lato * Math.Sin((90 + 180 / nlati + i * 360 / nlati) * Math.PI / 180))).ToArray(), linea, riempi, spessore)
     End Sub
 
     Public Sub p_pol_reg_vuoto(xc As Object, yc As Object, linea As Object, riempi As Object, spessore As Object, lato As Object, nlati As Object, rot As Object)
+        p_pol_reg(xc, yc, linea, Nothing, spessore, lato, nlati, rot)
     End Sub
 
+    Private Sub poligono(punti() As PointF, linea As Color, riempi As Object, spessore As Single)
+        vertici = punti
+        contorno = New Pen(linea, spessore)
+        Using g = foglio()
+            If riempi IsNot Nothing Then g.FillPolygon(New SolidBrush(riempi), punti)
+            g.DrawPolygon(New Pen(linea, spessore / rs), punti)
+        End Using
+        MainForm.p.Invalidate()
+    End Sub
+
+    ' la quadrettatura: ncol x nrig quadretti di dx x dy dal punto (x, y - nrig * dy)
     Public Sub p_reticolo(x As Object, y As Object, dx As Object, dy As Object, nrig As Object, ncol As Object, a7 As Object, a8 As Object, colore As Object, spessore As Object)
+        Using g = foglio(), penna As New Pen(CType(colore, Color), spessore / rs)
+            For i = 0 To ncol
+                g.DrawLine(penna, x + i * dx, y - nrig * dy, x + i * dx, y)
+            Next
+            For j = 0 To nrig
+                g.DrawLine(penna, x, y - j * dy, x + ncol * dx, y - j * dy)
+            Next
+        End Using
+        MainForm.p.Invalidate()
     End Sub
 
     Public Sub p_cerchio_sett_2(x As Object, y As Object, r As Object, sett As Object, riempi As Object)
@@ -198,10 +230,72 @@ Module prep_fig
         lt(aste_i + aste_d + 1).Text = valore_abaco().ToString(If(aste_d = 0, "0", "0.00"), Globalization.CultureInfo.InvariantCulture)
     End Sub
 
+    ' il grafico a colonne: l'asse, la base, l'altezza di un'unità, quante unità, dove comincia il
+    ' foglio, le colonne (x, larghezza, valore in unità, colore)
+    Public asse_g, base_g, unita_g, cima_g As Single
+    Public unita_n As Integer
+    Public x_g() As Single
+    Public larg_g As Single
+    Public valori_g() As Double
+    Private colori_g As Object
+
+    ''' <summary>
+    ''' A bar chart: bar k from x = a1, one every (560 - a1) / n and spazio apart, from the baseline
+    ''' a5 up to valori(k) units of numcol, under the console; the axis at a4 is labelled i * pos in
+    ''' l1_t(1..numcol + 1), and the captions under the bars are l1_t(numcol + 2..).
+    ''' </summary>
     Public Sub p_graf(a1 As Object, valori As Object, a3 As Object, a4 As Object, a5 As Object, colori As Object, didascalie As Object, numcol As Object, spazio As Object, rot As Object, altef As Object, limfr As Object, pos As Object)
+        Dim n = UBound(valori) + 1
+        Dim passo As Single = (560 - a1) / n
+        Dim cima = Math.Max(a3, MainForm.Controls("cons").Bottom / rsh + 15)
+        grafico(a4, a5, (a5 - cima) / numcol, numcol, pos, Enumerable.Range(0, n).Select(Function(k) CSng(a1 + k * passo)).ToArray(), passo - spazio, valori, colori, limfr)
+        prep_la.etichette(l1_t, numcol + 2, {30}, {passo}, didascalie, x_g.Select(Function(x) x - spazio / 2).ToArray(), {a5 + 4}, {New Font("Arial", altef * rsh, FontStyle.Bold)}, {ContentAlignment.TopCenter}, {BorderStyle.None}, {Color.Black}, {Color.Transparent})
+        prep_la.n_l1 = numcol + 1 + n
     End Sub
 
+    ''' <summary>
+    ''' A bar chart with a colour legend: bar k, a3 wide, from x = a1 + k * (a3 + a12), a8 units of
+    ''' a9 each above the baseline a5, every unit worth a13; the legend of note is beside the bars.
+    ''' </summary>
     Public Sub p_graf2(a1 As Object, valori As Object, a3 As Object, a4 As Object, a5 As Object, colori As Object, note As Object, a8 As Object, a9 As Object, a10 As Object, a11 As Object, a12 As Object, a13 As Object)
+        Dim n = UBound(valori) + 1
+        grafico(a1 - 25, a5, a9, a8, a13, Enumerable.Range(0, n).Select(Function(k) CSng(a1 + k * (a3 + a12))).ToArray(), a3, valori, colori, a11)
+        prep_la.etichette(l1_t, a8 + 2, {24}, {120}, note, {x_g(n - 1) + a3 + 40}, ExerciseSession.calc_posy(cima_g + 10, 30, n, 1), {New Font("Arial", a11 * rsh, FontStyle.Bold)}, {ContentAlignment.MiddleCenter}, {BorderStyle.FixedSingle}, {Color.Black}, colori)
+        prep_la.n_l1 = a8 + 1 + n
+    End Sub
+
+    ' le colonne sul foglio da disegno, sotto la console, e i numeri dell'asse in l1_t(1..numcol + 1)
+    Private Sub grafico(asse As Single, base As Single, unita As Single, numcol As Integer, pos As Object, xs() As Single, larg As Single, valori As Object, colori As Object, dim_car As Object)
+        asse_g = asse
+        base_g = base
+        unita_g = unita
+        unita_n = numcol
+        cima_g = base - numcol * unita - 10
+        x_g = xs
+        larg_g = larg
+        valori_g = CType(valori, IEnumerable).Cast(Of Object).Select(Function(v) CDbl(v)).ToArray()
+        colori_g = colori
+        p_foglio_dis_6(base - cima_g + 2, 560, 0, cima_g, Color.Transparent, False)
+        prep_la.etichette(l1_t, 1, {20}, {asse - 4}, Enumerable.Range(0, numcol + 1).Select(Function(i) i * pos).ToArray(), {0}, Enumerable.Range(0, numcol + 1).Select(Function(i) base - i * unita - 10).ToArray(), {New Font("Arial", dim_car * rsh)}, {ContentAlignment.MiddleRight}, {BorderStyle.None}, {Color.Black}, {Color.Transparent})
+        disegna_grafico()
+    End Sub
+
+    Public Sub disegna_grafico()
+        Using g = foglio()
+            g.Clear(Color.Transparent)
+            g.TranslateTransform(0, -cima_g)
+            For i = 1 To unita_n
+                g.DrawLine(Pens.LightGray, asse_g, base_g - i * unita_g, 555, base_g - i * unita_g)
+            Next
+            For k = 0 To UBound(valori_g)
+                Dim r As New RectangleF(x_g(k), base_g - valori_g(k) * unita_g, larg_g, valori_g(k) * unita_g)
+                g.FillRectangle(New SolidBrush(elem(colori_g, k)), r)
+                g.DrawRectangle(New Pen(Color.Black, 1 / rs), r.X, r.Y, r.Width, r.Height)
+            Next
+            g.DrawLine(New Pen(Color.Black, 2 / rs), asse_g, base_g, asse_g, cima_g)
+            g.DrawLine(New Pen(Color.Black, 2 / rs), asse_g, base_g, 555, base_g)
+        End Using
+        MainForm.p.Invalidate()
     End Sub
 
     ' le carte, scoperte: l'immagine di ognuna

@@ -26,7 +26,9 @@ Module prep_tx
         p_t_7(alt, larg, x, y, testi, elem(dim_car, 0), col_sfondo)
     End Sub
 
+    ' le caselle t2_t, dove si scrive liberamente; la larghezza prima dell'altezza
     Public Sub p_t2_7(larg As Object, alt As Object, x As Object, y As Object, col_sfondo As Object, testi As Object, dim_car As Object)
+        caselle(t2_t, 1, alt, larg, testi, x, y, col_sfondo, {Color.Black}, {New Font("Arial", dim_car * rsh, FontStyle.Bold)})
     End Sub
 
     ' le immagini p1_t(1..n) dal magazzino, dietro gli insiemi
@@ -37,10 +39,19 @@ Module prep_tx
         Next
     End Sub
 
+    ' scritte sul foglio da disegno, ognuna col suo angolo in alto a sinistra nel punto (x, y)
     Public Sub p_testo3_7(x As Object, y As Object, testi As Object, caratteri As Object, pennelli As Object)
+        Using g = Graphics.FromImage(MainForm.p.Image)
+            For k = 0 To UBound(testi)
+                g.DrawString(testi(k), elem(caratteri, k), elem(pennelli, k), x(k) * rs, y(k) * rsh)
+            Next
+        End Using
+        MainForm.p.Invalidate()
     End Sub
 
+    ' come sopra, con le y già moltiplicate per RPV
     Public Sub p_testo3_8(x As Object, y As Object, testi As Object, caratteri As Object, pennelli As Object)
+        p_testo3_7(x, CType(y, IEnumerable).Cast(Of Object).Select(Function(v) v / RPV).ToArray(), testi, caratteri, pennelli)
     End Sub
 
     ' le caselle (o le tessere, le etichette) serie(da..), una per testo, col testo dato com'è: gli

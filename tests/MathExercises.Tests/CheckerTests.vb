@@ -141,6 +141,40 @@ Public Class CheckerTests
     End Sub
 
     <Fact>
+    Public Sub ABarIsRightWithinFourTenthsOfAUnit()
+        Programma.Su(Sub()
+                         n_intervento = -4
+                         scarica_es()
+                         prep_cons.p_cons1("")
+                         p_graf(90, {0.5, 0.5}, 50, 50, 400, {Color.Red, Color.Cyan}, {"Ortles", "Etna"}, 10, 28, 0, 12, 12, 500)
+                         sotto_es = 1
+                         attiva.att_graf_ok(50, 400, 2, 2, 10, 3269 / 500, 28, False, 90)
+                         For Each valore In {3269 / 500 + 0.5, 3269 / 500 + 0.3}
+                             ExerciseSession.memorizza(, , , , , , , MouseButtons.Left, "p", , , "f", , "mousedown", 0, Forma.p.Top + (prep_fig.base_g - valore * prep_fig.unita_g - prep_fig.cima_g) * rsh)
+                             attiva.att_graf_ok(0, 0, 0, 0, 0, 0, 0, 0, 0)
+                             ExerciseSession.memorizza(, , , , , , , , , , , "ok")
+                             attiva.att_graf_ok(0, 0, 0, 0, 0, 0, 0, 0, 0)
+                             If valore > 7 Then Respinta()
+                         Next
+                         Assert.Equal(3, sotto_es)
+                         Assert.Equal(0.5, prep_fig.valori_g(0))
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheFigureAndTheGridShareTwentyUnitsToTheCentimetre()
+        Programma.Su(Sub()
+                         ApriLezione(30)
+                         Forma.inizio.PerformClick()
+                         Dim foglio = CType(Forma.p.Image, Bitmap)
+                         ' AC, da (160, 300) a (360, 300): 10 cm; una riga della quadrettatura ogni 20
+                         Assert.Equal(Color.Red.ToArgb(), foglio.GetPixel(260 * rs, 300 * rsh).ToArgb())
+                         Assert.NotEqual(0, foglio.GetPixel(400 * rs, 310 * rsh).A)
+                         Assert.Equal(0, foglio.GetPixel(410 * rs, 310 * rsh).A)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProblemTextIsReadFromItsKeyToItsEndMarker()
         Assert.Equal("A newsagent buys a pen for €0.3 and sells it for €0.4." & vbCrLf & "What are the revenue, the expense and the profit?", prep_rtbox.testo_problema("probl_87", "f.i.n.e.87"))
         Assert.Equal("", prep_rtbox.testo_problema("probl_99", "f.i.n.e.99"))

@@ -82,9 +82,13 @@ Public Class LessonTests
     <InlineData(14)>
     <InlineData(21)>
     <InlineData(22)>
+    <InlineData(25)>
+    <InlineData(30)>
     <InlineData(32)>
     <InlineData(33)>
     <InlineData(34)>
+    <InlineData(35)>
+    <InlineData(39)>
     <InlineData(42)>
     <InlineData(44)>
     <InlineData(45)>

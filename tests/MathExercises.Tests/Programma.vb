@@ -182,6 +182,12 @@ Public Module Programma
                     cifre = cifre \ 10
                 Next
                 Invio()
+            ElseIf Campo(GetType(attiva), "bersaglio_g") IsNot Nothing Then
+                ' la colonna all'altezza del valore chiesto
+                If sbaglia Then Invio() : Respinta()
+                Dim valore As Double = Campo(GetType(attiva), "bersaglio_g")
+                Clic(avviata.p, New Point((prep_fig.asse_g + 5) * rs, (prep_fig.base_g - valore * prep_fig.unita_g - prep_fig.cima_g) * rsh))
+                Invio()
             ElseIf cerchi_x IsNot Nothing Then
                 Dim colorare As Integer = Campo(GetType(attiva), "colorare")
                 Dim settori As Integer = Campo(GetType(attiva), "settori")
@@ -230,7 +236,7 @@ Public Module Programma
         GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("voci", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
-        For Each nome In {"cerchi_x", "carte_s", "ins_a_s", "ordine_m", "carte_g"}
+        For Each nome In {"cerchi_x", "carte_s", "ins_a_s", "ordine_m", "carte_g", "bersaglio_g"}
             GetType(attiva).GetField(nome, BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         Next
         GetType(attiva).GetField("bersaglio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, -1D)
