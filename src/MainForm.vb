@@ -95,6 +95,11 @@ Public Class MainForm
             End If
             Return True
         End If
+        ' la barra spaziatrice corregge il disegno: non preme il pulsante che ha il fuoco
+        If keyData = Keys.Space And TypeOf ActiveControl Is Button Then
+            registra("t", , , " ")
+            Return True
+        End If
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 

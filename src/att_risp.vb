@@ -56,7 +56,9 @@ Module att_risp
         att_risposte_c(New Integer() {chiave}, grassetto)
     End Sub
 
+    ' le immagini giuste tra quelle di p_im2
     Public Sub att_risposte_im(immagini As Object, chiavi As Object, a3 As Object, a4 As Object)
+        risposte(chiavi, pt)
     End Sub
 
 End Module

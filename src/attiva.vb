@@ -211,7 +211,7 @@ Module attiva
                 bersaglio = CDec(numero)
                 arma()
             Case 2
-                If ev = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
+                If ev = "f" AndAlso ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     For k = 1 To aste_i + aste_d
                         If pt(k).Name = ExerciseSession.memorizza(, , , , , , , , True) Then
                             Dim tasti = ExerciseSession.memorizza(, , , , , , , True)
@@ -332,7 +332,7 @@ Module attiva
                 Next
                 arma()
             Case 2
-                If ev = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" And ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
+                If ev = "f" AndAlso ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" AndAlso ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
                     Dim x = (ExerciseSession.memorizza(, , , , , , , , , , , , , , True) - MainForm.p.Left) / rs
                     Dim y = (ExerciseSession.memorizza(, , , , , , , , , , , , , , , True) - MainForm.p.Top) / rsh
                     For i = 0 To UBound(cerchi_x)
@@ -371,7 +371,7 @@ Module attiva
                 bersaglio_g = valore
                 arma()
             Case 2
-                If ev = "f" And ExerciseSession.memorizza(, , , , , , , True) = MouseButtons.Left And ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
+                If ev = "f" AndAlso ExerciseSession.memorizza(, , , , , , , True) = MouseButtons.Left AndAlso ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
                     Dim y = (ExerciseSession.memorizza(, , , , , , , , , , , , , , , True) - MainForm.p.Top) / rsh + cima_g
                     valori_g(barra_g - 1) = Math.Max(0, Math.Min(unita_n, (base_g - y) / unita_g))
                     disegna_grafico()
@@ -387,7 +387,47 @@ Module attiva
         End Select
     End Sub
 
+    ' lo spessore e il colore della spezzata
+    Private spessore_l As Single
+    Private colore_l As Color
+
+    ''' <summary>
+    ''' The pupil draws a broken line on the sheet, a click for each vertex; a click near the first
+    ''' point closes the figure on it, and the space bar takes away the last point. The lesson checks
+    ''' the figure.
+    ''' </summary>
     Public Sub att_linea_spezz(spessore As Object, punto As Object, colore As Object)
+        Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
+        Dim punti = prep_fig.punti_linea
+        If sotto_es = 1 Then
+            spessore_l = spessore
+            colore_l = colore
+            punti.Clear()
+            N_PUNTI = 0
+            arma()
+            Exit Sub
+        End If
+        If ev = "f" AndAlso ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" AndAlso ExerciseSession.memorizza(, , , , , , , , True) = "p" Then
+            Dim p As New PointF(ExerciseSession.memorizza(, , , , , , , , , , , , , , True) - MainForm.p.Left, ExerciseSession.memorizza(, , , , , , , , , , , , , , , True) - MainForm.p.Top)
+            If punti.Count > 2 AndAlso punti(0) = punti(punti.Count - 1) Then Exit Sub
+            If punti.Count > 2 AndAlso Math.Abs(p.X - punti(0).X) < 10 * rs AndAlso Math.Abs(p.Y - punti(0).Y) < 10 * rsh Then p = punti(0)
+            punti.Add(p)
+        ElseIf ev = "t" AndAlso ExerciseSession.memorizza(, , , , , , , True) = " " AndAlso punti.Count > 0 Then
+            punti.RemoveAt(punti.Count - 1)
+        Else
+            Exit Sub
+        End If
+        N_PUNTI = punti.Count
+        MainForm.ok.Enabled = True
+        Using g = Graphics.FromImage(MainForm.p.Image), penna As New Pen(colore_l, spessore_l)
+            g.Clear(Color.Transparent)
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            If punti.Count > 1 Then g.DrawLines(penna, punti.ToArray())
+            For Each q In punti
+                g.FillEllipse(Brushes.Red, q.X - 2 * spessore_l, q.Y - 2 * spessore_l, 4 * spessore_l, 4 * spessore_l)
+            Next
+        End Using
+        MainForm.p.Invalidate()
     End Sub
 
     ' le carte da mescolare: in che ordine, e a quali posti

@@ -144,7 +144,13 @@ Module prep_fig
         Next
     End Sub
 
+    ' le immagini del magazzino in pt(1..n), ognuna con l'angolo in basso a sinistra in (x, y) e
+    ' grande quanto l'immagine per la scala
     Public Sub p_im2(x As Object, y As Object, immagini As Object, scala As Object, tipo As Object)
+        Dim n = UBound(immagini)
+        Dim imm = Enumerable.Range(0, n + 1).Select(Function(k) mag_imm_picturebox(immagini(k)).Image).ToArray()
+        Dim s = Enumerable.Range(0, n + 1).Select(Function(k) CSng(If(UBound(scala) = n, scala(k), scala(0)))).ToArray()
+        figure(pt, imm.Select(Function(im, k) im.Height * s(k)).ToArray(), imm.Select(Function(im, k) im.Width * s(k)).ToArray(), x, imm.Select(Function(im, k) y(k) - im.Height * s(k)).ToArray(), imm, {PictureBoxSizeMode.StretchImage}, {Color.White})
     End Sub
 
     ' l'abaco: le palline di ogni asta da sinistra, le aste intere e decimali
@@ -325,20 +331,68 @@ Module prep_fig
         p2_t(k).BackColor = If(scoperta, Color.White, Color.DarkBlue)
     End Sub
 
+    ' i punti della spezzata che l'allievo disegna, in pixel del foglio
+    Public punti_linea As New List(Of PointF)
+
+    ' i vertici: i punti senza quello che chiude la figura sul primo
+    Private Function vertici_linea() As List(Of PointF)
+        Dim v = punti_linea.ToList()
+        If v.Count > 1 AndAlso v(v.Count - 1) = v(0) Then v.RemoveAt(v.Count - 1)
+        Return v
+    End Function
+
+    ''' <summary>
+    ''' Whether the pupil's line is a polygon: closed on its first point (within tol), three
+    ''' vertices or more, and no side crossing another.
+    ''' </summary>
     Public Function val_fig_polig(tol As Object) As Boolean
-        Return False
+        Dim v = vertici_linea()
+        Dim n = v.Count
+        If n < 3 OrElse distanza(punti_linea(punti_linea.Count - 1), v(0)) > tol And punti_linea.Count = n Then Return False
+        For i = 0 To n - 1
+            For j = i + 2 To n - 1
+                If (j + 1) Mod n <> i AndAlso si_tagliano(v(i), v((i + 1) Mod n), v(j), v((j + 1) Mod n)) Then Return False
+            Next
+        Next
+        Return True
     End Function
 
+    ' se è un poligono convesso: tutte le svolte dalla stessa parte (salvo i vertici allineati)
     Public Function val_fig_polig_conv(tol As Object) As Boolean
-        Return False
+        Dim v = vertici_linea()
+        If Not val_fig_polig(tol) Then Return False
+        Dim segni As New List(Of Integer)
+        For i = 0 To v.Count - 1
+            Dim a = v((i + v.Count - 1) Mod v.Count), b = v(i), c = v((i + 1) Mod v.Count)
+            Dim z = (b.X - a.X) * (c.Y - b.Y) - (b.Y - a.Y) * (c.X - b.X)
+            If Math.Abs(z) / distanza(a, c) > tol Then segni.Add(Math.Sign(z))
+        Next
+        Return segni.Distinct().Count() = 1
     End Function
 
+    ' l'angolo a ogni vertice, in gradi, sempre dalla stessa parte del giro
     Public Function calc_fig_ang() As Object
-        Return New Double() {}
+        Dim v = vertici_linea()
+        If v.Count < 3 Then Return New Double() {}
+        Return Enumerable.Range(0, v.Count).Select(Function(i)
+                                                       Dim u = v((i + v.Count - 1) Mod v.Count) - New SizeF(v(i))
+                                                       Dim w = v((i + 1) Mod v.Count) - New SizeF(v(i))
+                                                       Return ((Math.Atan2(u.Y, u.X) - Math.Atan2(w.Y, w.X)) * 180 / Math.PI + 720) Mod 360
+                                                   End Function).ToArray()
     End Function
 
     Public Function calc_fig_somma_ang() As Double
-        Return 0
+        Return CType(calc_fig_ang(), Double()).Sum()
+    End Function
+
+    Private Function distanza(a As PointF, b As PointF) As Double
+        Return Math.Sqrt((a.X - b.X) ^ 2 + (a.Y - b.Y) ^ 2)
+    End Function
+
+    ' se i segmenti ab e cd si tagliano
+    Private Function si_tagliano(a As PointF, b As PointF, c As PointF, d As PointF) As Boolean
+        Dim lato = Function(p As PointF, q As PointF, r As PointF) Math.Sign((q.X - p.X) * (r.Y - p.Y) - (q.Y - p.Y) * (r.X - p.X))
+        Return lato(a, b, c) * lato(a, b, d) < 0 And lato(c, d, a) * lato(c, d, b) < 0
     End Function
 
 End Module

@@ -12,6 +12,7 @@ Module prep_tx
     End Sub
 
     Public Sub p_t4(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
+        caselle(t4_t, 1, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
     End Sub
 
     Public Sub p_t1_10(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)

@@ -175,6 +175,32 @@ Public Class CheckerTests
     End Sub
 
     <Fact>
+    Public Sub TheDrawnLineIsToldConvexConcaveOrNoPolygon()
+        Dim linea = Sub(punti() As Integer)
+                        prep_fig.punti_linea.Clear()
+                        For k = 0 To UBound(punti) Step 2
+                            prep_fig.punti_linea.Add(New PointF(punti(k), punti(k + 1)))
+                        Next
+                    End Sub
+        ' un quadrato in senso orario, chiuso sul primo punto
+        linea({0, 0, 100, 0, 100, 100, 0, 100, 0, 0})
+        Assert.True(prep_fig.val_fig_polig(5) And prep_fig.val_fig_polig_conv(5))
+        Assert.Equal({90.0, 90.0, 90.0, 90.0}, prep_fig.calc_fig_ang())
+        ' una punta di freccia, in senso orario: un solo angolo rientrante, di 270 gradi
+        linea({0, 0, 50, 50, 100, 0, 50, 100, 0, 0})
+        Assert.True(prep_fig.val_fig_polig(5))
+        Assert.False(prep_fig.val_fig_polig_conv(5))
+        Assert.Equal(270, CType(prep_fig.calc_fig_ang(), Double()).Max(), 6)
+        Assert.Equal(1, CType(prep_fig.calc_fig_ang(), Double()).Count(Function(a) a >= 180))
+        Assert.Equal(360, prep_fig.calc_fig_somma_ang(), 6)
+        ' una linea aperta e un nodo a farfalla non sono poligoni
+        linea({0, 0, 100, 0, 100, 100, 0, 100})
+        Assert.False(prep_fig.val_fig_polig(5))
+        linea({0, 0, 100, 100, 100, 0, 0, 100, 0, 0})
+        Assert.False(prep_fig.val_fig_polig(5))
+    End Sub
+
+    <Fact>
     Public Sub AProblemTextIsReadFromItsKeyToItsEndMarker()
         Assert.Equal("A newsagent buys a pen for €0.3 and sells it for €0.4." & vbCrLf & "What are the revenue, the expense and the profit?", prep_rtbox.testo_problema("probl_87", "f.i.n.e.87"))
         Assert.Equal("", prep_rtbox.testo_problema("probl_99", "f.i.n.e.99"))

@@ -80,6 +80,7 @@ Public Class LessonTests
     <InlineData(11)>
     <InlineData(13)>
     <InlineData(14)>
+    <InlineData(19)>
     <InlineData(21)>
     <InlineData(22)>
     <InlineData(25)>

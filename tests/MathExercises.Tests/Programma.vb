@@ -188,6 +188,19 @@ Public Module Programma
                 Dim valore As Double = Campo(GetType(attiva), "bersaglio_g")
                 Clic(avviata.p, New Point((prep_fig.asse_g + 5) * rs, (prep_fig.base_g - valore * prep_fig.unita_g - prep_fig.cima_g) * rsh))
                 Invio()
+            ElseIf Campo(GetType(attiva), "spessore_l") > 0 Then
+                ' si disegnano poligoni, convessi o con uno, due o tre vertici rientranti, finché uno va
+                For Each lati In {3, 4, 5, 6, 7, 8}
+                    For Each rientranti As Integer() In {New Integer() {}, New Integer() {0}, New Integer() {0, 3}, New Integer() {0, 2, 4}}
+                        If avviata.inizio.Enabled Or rientranti.Any(Function(i) i >= lati) Then Continue For
+                        Dim vertici = Enumerable.Range(0, lati + 1).Select(Function(i) Poligono(lati, i Mod lati, rientranti.Contains(i Mod lati))).ToArray()
+                        For Each v In vertici
+                            Clic(avviata.p, v)
+                        Next
+                        Invio()
+                        If Not avviata.inizio.Enabled Then Batti(New String(" "c, vertici.Length))
+                    Next
+                Next
             ElseIf cerchi_x IsNot Nothing Then
                 Dim colorare As Integer = Campo(GetType(attiva), "colorare")
                 Dim settori As Integer = Campo(GetType(attiva), "settori")
@@ -231,7 +244,15 @@ Public Module Programma
         Assert.Fail("The lesson did not end")
     End Sub
 
+    ' il vertice i di un poligono di centro (280, 250) sul foglio, rientrante o no, in pixel del foglio
+    Private Function Poligono(lati As Integer, i As Integer, rientrante As Boolean) As Point
+        Dim a = (-90 + i * 360 / lati) * Math.PI / 180
+        Dim r = If(rientrante, 50, 150)
+        Return New Point((280 + r * Math.Cos(a)) * rs, (250 + r * Math.Sin(a)) * rsh)
+    End Function
+
     Private Sub azzera()
+        GetType(attiva).GetField("spessore_l", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, 0)
         GetType(attiva_scrivi).GetField("risp", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
