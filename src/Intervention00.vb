@@ -44,6 +44,23 @@ Module Intervention00
         End With
     End Sub
 
+    ' le lezioni date, una per tessera CardTiles(1..), in due colonne come nel menu
+    Public Sub elenco(lezioni As IList(Of Integer))
+        prep_cb.p_c({46}, {393}, lezioni.Select(Function(i) i & ". " & contenuto(i)).ToArray(), ExerciseSession.calc_posx(5, 397, 10, 2), ExerciseSession.calc_posy(120, 48, 10, 2), {Color.White}, {New Font("Arial", 8.5 * rsh)})
+    End Sub
+
+    ' un clic su una tessera di elenco apre la sua lezione
+    Public Sub apri(lezioni As IList(Of Integer))
+        If ExerciseSession.memorizza(, , , , , , , , , , , True) <> "f" OrElse ExerciseSession.memorizza(, , , , , , , , , , , , , True) <> "mousedown" Then Exit Sub
+        For k = 1 To lezioni.Count
+            If CardTiles(k).Name = ExerciseSession.memorizza(, , , , , , , , True) Then
+                n_intervento = lezioni(k - 1)
+                comincia()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
     Public Sub ritorno_int()
         If ExerciseSession.memorizza(, , , , , , , , , , , True) = "f" And ExerciseSession.memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
             Dim nome As Object = ExerciseSession.memorizza(, , , , , , , , True)

@@ -18,6 +18,14 @@ Module InterventionMinus1
         ExerciseSession.scarica_tutto()
     End Sub
 
+    ' le schermate aperte da qui: il loro nome in alto e 'Return'
+    Public Sub schermata(titolo As String)
+        ExerciseSession.scarica_tutto()
+        MainForm.disponi()
+        prep_cons.p_cons8(titolo, 110, 18, 10, 0, True, "", 0)
+        MainForm.ReturnButton.Visible = True
+    End Sub
+
     Public Sub prep_int()
         ExerciseSession.scarica_tutto()
         MainForm.disponi()

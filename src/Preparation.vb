@@ -9,6 +9,7 @@ Module Preparation
     ''' start frame, through the lesson's own inizio.
     ''' </summary>
     Public Sub prep_intervento()
+        If Not ReviewIntervention.aperte.Contains(n_intervento) Then ReviewIntervention.aperte.Add(n_intervento)
         ExerciseSession.scarica_es()
         ExerciseSession.memorizza(, , , , , , , , , , , "")
         MainForm.ReturnButton.Visible = False

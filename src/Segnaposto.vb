@@ -1,16 +1,8 @@
 ''' <summary>
-''' What the screens and lessons still to be written share: a screen shows its name and
-''' 'Return'; a lesson opens on its start frame with no exercise, and 'Return' leads back to
-''' the menu.
+''' What the lessons still to be written share: a lesson opens on its start frame with no
+''' exercise, and 'Return' leads back to the menu.
 ''' </summary>
 Module Segnaposto
-
-    Public Sub prep_schermata(titolo As String)
-        ExerciseSession.scarica_tutto()
-        MainForm.disponi()
-        prep_cons.p_cons8(titolo, 110, 24, 10, 0, True, "", 0)
-        MainForm.ReturnButton.Visible = True
-    End Sub
 
     Public Sub inizio_lezione()
         Select Case MainForm.ReturnButton.Visible

@@ -6,6 +6,11 @@ Module prep_rtbox
     Private rtb As RichTextBox
 
     Public Sub p_rtb(alt As Object, larg As Object, x As Object, y As Object, col_sfondo As Object, chiave As Object, fine_testo As Object)
+        mostra_testo(alt, larg, x, y, col_sfondo, testo_problema(chiave, fine_testo))
+    End Sub
+
+    ' un testo da leggere, che scorre se è lungo
+    Public Sub mostra_testo(alt As Object, larg As Object, x As Object, y As Object, col_sfondo As Object, testo As String)
         If rtb Is Nothing Then
             rtb = New RichTextBox With {.ReadOnly = True, .BorderStyle = BorderStyle.FixedSingle}
             caricamento.aggiungi(rtb, "rtb")
@@ -13,7 +18,7 @@ Module prep_rtbox
         rtb.Bounds = New Rectangle(x * rs, y * rsh, larg * rs, alt * rsh)
         rtb.BackColor = col_sfondo
         rtb.Font = New Font("Arial", 12 * rsh, FontStyle.Bold)
-        rtb.Text = testo_problema(chiave, fine_testo)
+        rtb.Text = testo
         rtb.Visible = True
         rtb.BringToFront()
     End Sub

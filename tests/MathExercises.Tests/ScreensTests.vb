@@ -41,6 +41,71 @@ Public Class ScreensTests
                      End Sub)
     End Sub
 
+    ' dalla schermata -1 a quella del pulsante k
+    Private Sub ApriSchermata(k As Integer)
+        n_intervento = -1
+        comincia()
+        Clic(CardTiles(k))
+    End Sub
+
+    <Fact>
+    Public Sub ObjectivesAndInstructionsShowTheirTextsAndReturnLeadsBack()
+        Programma.Su(Sub()
+                         ApriSchermata(2)
+                         Assert.Equal(-2, n_intervento)
+                         Assert.Contains("60. " & contenuto(60), Forma.Controls("rtb").Text)
+                         Forma.ReturnButton.PerformClick()
+                         Assert.Equal(-1, n_intervento)
+                         ApriSchermata(5)
+                         Assert.Contains("Return: leaves the lesson", Forma.Controls("rtb").Text)
+                         Assert.Contains(spieg_linea_spezz, Forma.Controls("rtb").Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReviewListsTheLessonsOpenedAndReopensOne()
+        Programma.Su(Sub()
+                         ReviewIntervention.aperte.Clear()
+                         ApriSchermata(3)
+                         Assert.Contains("No lesson", Forma.Controls("cons").Text)
+                         ApriLezione(18)
+                         ApriSchermata(3)
+                         Assert.Equal("18. " & contenuto(18), CardTiles(1).Text)
+                         Clic(CardTiles(1))
+                         Assert.Equal(18, n_intervento)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CodeOpensTheLessonTypedAndRefusesAnEmptyEntryOrNoLesson()
+        Programma.Su(Sub()
+                         ApriSchermata(4)
+                         Invio()
+                         Assert.Contains("first", Forma.Controls("cons").Text)
+                         t2_t(1).Text = "61"
+                         Invio()
+                         Assert.Contains("There is no lesson 61", Forma.Controls("cons").Text)
+                         Assert.Equal(-5, n_intervento)
+                         t2_t(1).Text = "38"
+                         Invio()
+                         Assert.Equal(38, n_intervento)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CardsListTheLessonsOfTheAreaChosen()
+        Programma.Su(Sub()
+                         ApriSchermata(6)
+                         Dim tabelle = Enumerable.Range(1, 80).First(Function(k) CardTiles(k).Text = "Tables")
+                         Clic(CardTiles(tabelle))
+                         Assert.Equal("18. " & contenuto(18), CardTiles(1).Text)
+                         Assert.True(Enumerable.Range(1, 3).All(Function(k) CardTiles(k).Text.Contains("Tables")))
+                         Assert.False(CardTiles(4).Visible)
+                         Clic(CardTiles(1))
+                         Assert.Equal(18, n_intervento)
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub MouseIsRecordedWithTheControlUnderThePointerDisabledOrNot()
         Programma.Su(Sub()
