@@ -74,7 +74,10 @@ Public Class LessonTests
 
     <Theory>
     <InlineData(2)>
+    <InlineData(3)>
+    <InlineData(4)>
     <InlineData(5)>
+    <InlineData(8)>
     <InlineData(9)>
     <InlineData(10)>
     <InlineData(11)>
@@ -84,6 +87,7 @@ Public Class LessonTests
     <InlineData(21)>
     <InlineData(22)>
     <InlineData(25)>
+    <InlineData(28)>
     <InlineData(30)>
     <InlineData(32)>
     <InlineData(33)>

@@ -127,6 +127,14 @@ Public Module Programma
                     Batti(risp(k))
                     Invio()
                 Next
+            ElseIf Campo(GetType(attiva), "risp") IsNot Nothing Then
+                ' la colonna a tempo, dalla cella attesa in giù
+                Dim cella = Campo(GetType(attiva), "cella")
+                If sbaglia Then tt(cella).Text &= "#" : Invio() : Respinta() : tt(cella).Text = tt(cella).Tag
+                For k = cella To 10
+                    tt(k).Text &= Campo(GetType(attiva), "risp")(k - 1)
+                    Invio()
+                Next
             ElseIf chiavi IsNot Nothing Then
                 Dim serie As Control() = Campo(GetType(att_risp), "serie_c")
                 Dim altra = Enumerable.Range(1, UBound(serie)).FirstOrDefault(Function(k) serie(k).Visible And Array.IndexOf(chiavi, k) < 0)
@@ -257,7 +265,7 @@ Public Module Programma
         GetType(att_risp).GetField("chiavi_c", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("chiave_a", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         GetType(attiva).GetField("voci", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
-        For Each nome In {"cerchi_x", "carte_s", "ins_a_s", "ordine_m", "carte_g", "bersaglio_g"}
+        For Each nome In {"cerchi_x", "carte_s", "ins_a_s", "ordine_m", "carte_g", "bersaglio_g", "risp"}
             GetType(attiva).GetField(nome, BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         Next
         GetType(attiva).GetField("bersaglio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, -1D)
