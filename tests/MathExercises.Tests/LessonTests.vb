@@ -73,6 +73,7 @@ Public Class LessonTests
     End Sub
 
     <Theory>
+    <InlineData(1)>
     <InlineData(2)>
     <InlineData(3)>
     <InlineData(4)>
@@ -81,6 +82,7 @@ Public Class LessonTests
     <InlineData(9)>
     <InlineData(10)>
     <InlineData(11)>
+    <InlineData(12)>
     <InlineData(13)>
     <InlineData(14)>
     <InlineData(19)>
