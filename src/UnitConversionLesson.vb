@@ -323,7 +323,7 @@ Module UnitConversionLesson
                     Dim dim_y = {120}
                     Dim pos_x = calc_posx(300, 180, 2, 1)
                     Dim pos_y = calc_posy(230, 120, 2, 1)
-                    Dim dim_segni = {11}
+                    Dim dim_segni = {1}
                     Dim scriv = parole
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)

@@ -78,6 +78,8 @@ Public Class LessonTests
     <InlineData(3)>
     <InlineData(4)>
     <InlineData(5)>
+    <InlineData(6)>
+    <InlineData(7)>
     <InlineData(8)>
     <InlineData(9)>
     <InlineData(10)>
@@ -85,10 +87,14 @@ Public Class LessonTests
     <InlineData(12)>
     <InlineData(13)>
     <InlineData(14)>
+    <InlineData(16)>
+    <InlineData(17)>
     <InlineData(19)>
     <InlineData(21)>
     <InlineData(22)>
     <InlineData(25)>
+    <InlineData(26)>
+    <InlineData(27)>
     <InlineData(28)>
     <InlineData(30)>
     <InlineData(32)>

@@ -140,6 +140,7 @@ Public Module Programma
                 Dim altra = Enumerable.Range(1, UBound(serie)).FirstOrDefault(Function(k) serie(k).Visible And Array.IndexOf(chiavi, k) < 0)
                 If sbaglia And altra > 0 Then Clic(serie(altra)) : Respinta()
                 For Each k In chiavi
+                    Assert.True(serie(k).Visible, "The right answer " & k & " is not on screen at exercise " & esercx & ", variant " & [Variant])
                     Clic(serie(k))
                 Next
             ElseIf Campo(GetType(attiva), "carte_s") IsNot Nothing Then
