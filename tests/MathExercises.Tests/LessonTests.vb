@@ -97,18 +97,24 @@ Public Class LessonTests
     <InlineData(27)>
     <InlineData(28)>
     <InlineData(30)>
+    <InlineData(31)>
     <InlineData(32)>
     <InlineData(33)>
     <InlineData(34)>
     <InlineData(35)>
+    <InlineData(36)>
+    <InlineData(37)>
     <InlineData(39)>
     <InlineData(42)>
     <InlineData(44)>
     <InlineData(45)>
+    <InlineData(46)>
+    <InlineData(47)>
     <InlineData(50)>
     <InlineData(52)>
     <InlineData(53)>
     <InlineData(55)>
+    <InlineData(56)>
     <InlineData(57)>
     <InlineData(59)>
     <InlineData(60)>
