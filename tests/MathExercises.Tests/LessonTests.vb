@@ -87,15 +87,19 @@ Public Class LessonTests
     <InlineData(12)>
     <InlineData(13)>
     <InlineData(14)>
+    <InlineData(15)>
     <InlineData(16)>
     <InlineData(17)>
     <InlineData(19)>
+    <InlineData(20)>
     <InlineData(21)>
     <InlineData(22)>
+    <InlineData(23)>
     <InlineData(25)>
     <InlineData(26)>
     <InlineData(27)>
     <InlineData(28)>
+    <InlineData(29)>
     <InlineData(30)>
     <InlineData(31)>
     <InlineData(32)>
@@ -105,11 +109,13 @@ Public Class LessonTests
     <InlineData(36)>
     <InlineData(37)>
     <InlineData(39)>
+    <InlineData(40)>
     <InlineData(42)>
     <InlineData(44)>
     <InlineData(45)>
     <InlineData(46)>
     <InlineData(47)>
+    <InlineData(49)>
     <InlineData(50)>
     <InlineData(52)>
     <InlineData(53)>

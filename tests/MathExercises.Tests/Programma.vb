@@ -162,7 +162,9 @@ Public Module Programma
                 For k = 1 To prep_la.n_l1
                     Dim c = l1_t(k)
                     Dim posto = Function(q As Point) attiva.dentro(prep_fig.ellissi(0), q + New Size(c.Width / 2, c.Height / 2)) = (Array.IndexOf(a, k) >= 0) And attiva.dentro(prep_fig.ellissi(1), q + New Size(c.Width / 2, c.Height / 2)) = (Array.IndexOf(b, k) >= 0)
-                    Dim p = (From y In Enumerable.Range(0, 30) From x In Enumerable.Range(0, 30) Select New Point(x * c.Width * 1.1, y * c.Height * 1.2)).First(Function(q) posto(q) And Not usati.Contains(q))
+                    If posto(c.Location) Then Continue For
+                    Dim r = RectangleF.Union(prep_fig.ellissi(0), prep_fig.ellissi(1))
+                    Dim p = (From y In Enumerable.Range(0, 30) From x In Enumerable.Range(0, 30) Select New Point(r.X + x * c.Width * 1.1, r.Y + y * c.Height * 1.2)).First(Function(q) posto(q) And Not usati.Contains(q))
                     usati.Add(p)
                     Trascina(c, p)
                 Next
