@@ -95,6 +95,7 @@ Public Class LessonTests
     <InlineData(21)>
     <InlineData(22)>
     <InlineData(23)>
+    <InlineData(24)>
     <InlineData(25)>
     <InlineData(26)>
     <InlineData(27)>
@@ -111,17 +112,22 @@ Public Class LessonTests
     <InlineData(39)>
     <InlineData(40)>
     <InlineData(42)>
+    <InlineData(43)>
     <InlineData(44)>
     <InlineData(45)>
     <InlineData(46)>
     <InlineData(47)>
+    <InlineData(48)>
     <InlineData(49)>
     <InlineData(50)>
+    <InlineData(51)>
     <InlineData(52)>
     <InlineData(53)>
+    <InlineData(54)>
     <InlineData(55)>
     <InlineData(56)>
     <InlineData(57)>
+    <InlineData(58)>
     <InlineData(59)>
     <InlineData(60)>
     Public Sub LessonRunsToItsEndWithOneWrongAnswerRefused(n As Integer)
