@@ -5,109 +5,19 @@
 Module Intervention17
 
     Private Sub esercizio01()
-        Select Case sotto_es
-            Case 1
-                If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                    scarica_es()
-                    p_cons8("Read the problem and complete its diagram: drag each number on the right into its box, then press 'Enter'.", 90, 14, 12, 2, True, spieg_spost_im, 2)
-                    prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_110", "f.i.n.e.110")
-                    ' le caselle vuote del diagramma: il loro testo, bianco su bianco, è il numero che
-                    ' vi va messo
-                    p_l1_11({36}, {90}, {"8", "6", "5"}, {40, 200, 280}, {260, 260, 350}, {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.White}, {Color.White})
-                    p_l1_11({36}, {90}, {"5", "8", "6"}, {440}, calc_posy(260, 60, 3, 1), {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.Black}, {Color.LightGreen})
-                    ' il resto del diagramma: cosa contiene ogni casella, le operazioni e i risultati
-                    p_l1_11({20, 20, 20, 36, 36, 36, 36}, {150, 150, 150, 40, 90, 40, 90}, {"packets", "biscuits per packet", "biscuits eaten", "x", "?", "-", "?"}, {10, 170, 250, 140, 120, 230, 190}, {238, 238, 328, 260, 350, 350, 430}, {New Font("Arial", 10 * rsh, FontStyle.Bold)}, {32}, {0, 0, 0, 1, 1, 1, 1}, {Color.Black}, {Color.Transparent})
-                    att_spost_l1({4, 5, 6})
-                End If
-            Case 2, 3
-                att_spost_l1({4, 5, 6})
-            Case 4
-                If memorizza(, , , , , , , , , , , True) = "ok" Then
-                    ' la casella k vuole la carta 3 + posto(k)
-                    Dim posto = {2, 3, 1}
-                    Dim giuste = 0
-                    For CardIndex = 1 To 3
-                        If Math.Abs(l1_t(CardIndex).Top - l1_t(posto(CardIndex - 1) + 3).Top) < 15 And Math.Abs(l1_t(CardIndex).Left - l1_t(posto(CardIndex - 1) + 3).Left) < 50 Then giuste += 1
-                    Next
-                    If giuste <> 3 Then
-                        errore()
-                        sotto_es = 2
-                    Else
-                        esatto()
-                        p_inizio(5, True)
-                    End If
-                End If
-            Case 5
-                If memorizza(, , , , , , , , , , , True) = "inizio" Then fine()
-        End Select
+        diagramma("probl_110", {"8", "6", "5"}, {"5", "8", "6"}, {"packets", "biscuits per packet", "biscuits eaten"}, {"x", "-"}, {2, 3, 1})
     End Sub
 
     Private Sub esercizio02()
-        Select Case sotto_es
-            Case 1
-                If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                    scarica_es()
-                    prep_cons.p_cons8("Now work out the operations of the diagram and write their results.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
-                    prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_110", "f.i.n.e.110")
-                    prep_tx.p_t({35}, {520}, {"Result of the first operation = ", "Result of the second operation = "}, ExerciseSession.calc_posx(20, 0, 2, 1), ExerciseSession.calc_posy(270, 60, 2, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
-                    attiva_scrivi.att_scrivi_tab_t_3({"48", "43"}, {1, 2}, tt, True)
-                End If
-            Case Is > 1
-                attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
-        End Select
+        risultati("probl_110", {"48", "43"})
     End Sub
 
     Private Sub esercizio03()
-        Select Case sotto_es
-            Case 1
-                If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                    scarica_es()
-                    p_cons8("Read the problem and complete its diagram: drag each number on the right into its box, then press 'Enter'.", 90, 14, 12, 2, True, spieg_spost_im, 2)
-                    prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_111", "f.i.n.e.111")
-                    ' le caselle vuote del diagramma: il loro testo, bianco su bianco, è il numero che
-                    ' vi va messo
-                    p_l1_11({36}, {90}, {"3", "40", "25"}, {40, 200, 280}, {260, 260, 350}, {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.White}, {Color.White})
-                    p_l1_11({36}, {90}, {"40", "25", "3"}, {440}, calc_posy(260, 60, 3, 1), {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.Black}, {Color.LightGreen})
-                    ' il resto del diagramma: cosa contiene ogni casella, le operazioni e i risultati
-                    p_l1_11({20, 20, 20, 36, 36, 36, 36}, {150, 150, 150, 40, 90, 40, 90}, {"albums", "photos per album", "loose photos", "x", "?", "+", "?"}, {10, 170, 250, 140, 120, 230, 190}, {238, 238, 328, 260, 350, 350, 430}, {New Font("Arial", 10 * rsh, FontStyle.Bold)}, {32}, {0, 0, 0, 1, 1, 1, 1}, {Color.Black}, {Color.Transparent})
-                    att_spost_l1({4, 5, 6})
-                End If
-            Case 2, 3
-                att_spost_l1({4, 5, 6})
-            Case 4
-                If memorizza(, , , , , , , , , , , True) = "ok" Then
-                    ' la casella k vuole la carta 3 + posto(k)
-                    Dim posto = {3, 1, 2}
-                    Dim giuste = 0
-                    For CardIndex = 1 To 3
-                        If Math.Abs(l1_t(CardIndex).Top - l1_t(posto(CardIndex - 1) + 3).Top) < 15 And Math.Abs(l1_t(CardIndex).Left - l1_t(posto(CardIndex - 1) + 3).Left) < 50 Then giuste += 1
-                    Next
-                    If giuste <> 3 Then
-                        errore()
-                        sotto_es = 2
-                    Else
-                        esatto()
-                        p_inizio(5, True)
-                    End If
-                End If
-            Case 5
-                If memorizza(, , , , , , , , , , , True) = "inizio" Then fine()
-        End Select
+        diagramma("probl_111", {"3", "40", "25"}, {"40", "25", "3"}, {"albums", "photos per album", "loose photos"}, {"x", "+"}, {3, 1, 2})
     End Sub
 
     Private Sub esercizio04()
-        Select Case sotto_es
-            Case 1
-                If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                    scarica_es()
-                    prep_cons.p_cons8("Now work out the operations of the diagram and write their results.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
-                    prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_111", "f.i.n.e.111")
-                    prep_tx.p_t({35}, {520}, {"Result of the first operation = ", "Result of the second operation = "}, ExerciseSession.calc_posx(20, 0, 2, 1), ExerciseSession.calc_posy(270, 60, 2, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
-                    attiva_scrivi.att_scrivi_tab_t_3({"120", "145"}, {1, 2}, tt, True)
-                End If
-            Case Is > 1
-                attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
-        End Select
+        risultati("probl_111", {"120", "145"})
     End Sub
 
     Private Sub esercizio05()
@@ -132,6 +42,63 @@ Module Intervention17
     End Sub
 
     Private Sub esercizio12()
+    End Sub
+
+    ''' <summary>
+    ''' The diagram of a problem with two operations (also for lessons 26 and 27): the pupil drags
+    ''' the numbers carte into the empty boxes, whose hidden texts are dati; box k wants the card
+    ''' 3 + posto(k - 1). nomi tells what each box holds, segni are the two operations.
+    ''' </summary>
+    Public Sub diagramma(chiave As String, dati() As String, carte() As String, nomi() As String, segni() As String, posto() As Integer)
+        Select Case sotto_es
+            Case 1
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
+                    scarica_es()
+                    p_cons8("Read the problem and complete its diagram: drag each number on the right into its box, then press 'Enter'.", 90, 14, 12, 2, True, spieg_spost_im, 2)
+                    prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, chiave, chiave.Replace("probl_", "f.i.n.e."))
+                    ' le caselle vuote del diagramma: il loro testo, bianco su bianco, è il numero che
+                    ' vi va messo
+                    p_l1_11({36}, {90}, dati, {40, 200, 280}, {260, 260, 350}, {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.White}, {Color.White})
+                    p_l1_11({36}, {90}, carte, {440}, calc_posy(260, 60, 3, 1), {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.Black}, {Color.LightGreen})
+                    ' il resto del diagramma: cosa contiene ogni casella, le operazioni e i risultati
+                    p_l1_11({20, 20, 20, 36, 36, 36, 36}, {150, 150, 150, 40, 90, 40, 90}, {nomi(0), nomi(1), nomi(2), segni(0), "?", segni(1), "?"}, {10, 170, 250, 140, 120, 230, 190}, {238, 238, 328, 260, 350, 350, 430}, {New Font("Arial", 10 * rsh, FontStyle.Bold)}, {32}, {0, 0, 0, 1, 1, 1, 1}, {Color.Black}, {Color.Transparent})
+                    att_spost_l1({4, 5, 6})
+                End If
+            Case 2, 3
+                att_spost_l1({4, 5, 6})
+            Case 4
+                If memorizza(, , , , , , , , , , , True) = "ok" Then
+                    Dim giuste = 0
+                    For CardIndex = 1 To 3
+                        If Math.Abs(l1_t(CardIndex).Top - l1_t(posto(CardIndex - 1) + 3).Top) < 15 And Math.Abs(l1_t(CardIndex).Left - l1_t(posto(CardIndex - 1) + 3).Left) < 50 Then giuste += 1
+                    Next
+                    If giuste <> 3 Then
+                        errore()
+                        sotto_es = 2
+                    Else
+                        esatto()
+                        p_inizio(5, True)
+                    End If
+                End If
+            Case 5
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then fine()
+        End Select
+    End Sub
+
+    ' i risultati delle due operazioni del diagramma, scritti
+    Public Sub risultati(chiave As String, risposte() As String)
+        Select Case sotto_es
+            Case 1
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
+                    scarica_es()
+                    prep_cons.p_cons8("Now work out the operations of the diagram and write their results.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
+                    prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, chiave, chiave.Replace("probl_", "f.i.n.e."))
+                    prep_tx.p_t({35}, {520}, {"Result of the first operation = ", "Result of the second operation = "}, ExerciseSession.calc_posx(20, 0, 2, 1), ExerciseSession.calc_posy(270, 60, 2, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
+                    attiva_scrivi.att_scrivi_tab_t_3(risposte, {1, 2}, tt, True)
+                End If
+            Case Is > 1
+                attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
+        End Select
     End Sub
 
     Public Sub inizio()
