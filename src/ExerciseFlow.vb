@@ -189,7 +189,7 @@ Module ExerciseFlow
                                     End If
                                 End If
                                 If [Variant] = 4 Then
-                                    If figura_convessa = False Then
+                                    If pol_convesso = True And figura_convessa = False Then
                                         corretto = True
                                     Else
                                         corretto = False
@@ -210,14 +210,14 @@ Module ExerciseFlow
                                     End If
                                 End If
                                 If [Variant] = 7 Then
-                                    If figura_convessa = False And numero_lati = 6 Then
+                                    If pol_convesso = True And figura_convessa = False And numero_lati = 6 Then
                                         corretto = True
                                     Else
                                         corretto = False
                                     End If
                                 End If
                                 If [Variant] = 8 Then
-                                    If figura_convessa = False And numero_lati = 7 Then
+                                    If pol_convesso = True And figura_convessa = False And numero_lati = 7 Then
                                         corretto = True
                                     Else
                                         corretto = False

@@ -117,6 +117,7 @@ Module ExerciseSession
             MainForm.ReturnButton.Focus()
             Exit Sub
         End If
+        prep_cons.suggerimento(prep_cons.sugg)
         memorizza(, , , , , , , , , , , "inizio")
         entrata.ritorno()
     End Sub

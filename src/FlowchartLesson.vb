@@ -480,6 +480,7 @@ Module FlowchartLesson
                         sotto_es = 2
                     End If
                     If conta_ok = UBound(ordine) + 1 Then
+                        esatto()
                         p_inizio(5, True)
                     End If
                 End If
@@ -601,6 +602,7 @@ Module FlowchartLesson
                         sotto_es = 2
                     End If
                     If conta_ok = UBound(ordine) + 1 - 1 Then
+                        esatto()
                         p_inizio(5, True)
                     End If
                 End If
@@ -722,6 +724,7 @@ Module FlowchartLesson
                     End If
 
                     If conta_ok = UBound(ordine) + 1 - 1 Then
+                        esatto()
                         p_inizio(5, True)
 
                     End If
@@ -854,6 +857,7 @@ Module FlowchartLesson
                         sotto_es = 2
                     End If
                     If conta_ok = UBound(ordine) + 1 - 3 Then
+                        esatto()
                         p_inizio(5, True)
                     End If
                 End If

@@ -11,6 +11,10 @@ Module prep_cb
     ' CardTiles(1..n), una per testo: le chiavi delle risposte sono questi indici
     Public Sub p_c(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, caratteri As Object)
         prep_tx.caselle(CardTiles, 1, alt, larg, testi, x, y, col_sfondo, {Color.Black}, caratteri)
+        For k = 1 To UBound(CardTiles)
+            CardTiles(k).TextAlign = ContentAlignment.MiddleCenter
+            If k > UBound(testi) + 1 Then CardTiles(k).Visible = False
+        Next
     End Sub
 
 End Module

@@ -7,9 +7,7 @@ Module prep_cons
     ' ultima altezza, carattere e bordo dati a p_cons8
     Private alt_c As Integer = 110
     Private dim_c As Single = 14
-    Private car_c As Integer = 0
     Private bordo_c As Boolean = True
-    Private ReadOnly caratteri() As String = {"Arial", "Arial", "Times New Roman", "Courier New", "Verdana", "Tahoma", "Georgia", "Comic Sans MS", "Trebuchet MS", "Arial Black"}
     ' il suggerimento mostrato in t_spieg
     Public sugg As String = ""
 
@@ -17,7 +15,6 @@ Module prep_cons
     Public Sub p_cons8(testo As Object, alt As Object, dim_car As Object, direzione As Object, carattere As Object, bordo As Object, testo_sugg As Object, Optional nr_sugg As Object = 0)
         alt_c = alt
         dim_c = dim_car
-        car_c = carattere
         bordo_c = bordo
         mostra(testo)
         suggerimento(testo_sugg)
@@ -49,10 +46,10 @@ Module prep_cons
             caricamento.aggiungi(cons, "cons")
         End If
         cons.Bounds = New Rectangle(0, 0, 560 * rs, alt_c * rsh)
-        cons.Font = New Font(caratteri(car_c), dim_c * rsh, FontStyle.Bold)
+        cons.Font = New Font("Arial", dim_c * rsh)
         cons.BorderStyle = If(bordo_c, BorderStyle.FixedSingle, BorderStyle.None)
         cons.BackColor = Color.White
-        cons.Padding = New Padding(4 * rs)
+        cons.Padding = New Padding(2 * rs)
         cons.Text = If(testo, "")
         cons.Visible = True
         cons.BringToFront()

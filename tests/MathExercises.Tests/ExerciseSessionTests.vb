@@ -22,7 +22,10 @@ Public Class ExerciseSessionTests
                          n_intervento = -4
                          eserc(1) = 1 : eserc(2) = 0 : eserc(3) = 2
                          ult_eserc = 3 : esercx = 1 : [Variant] = 1 : sotto_es = 3
+                         ExerciseSession.esatto()
                          ExerciseSession.fine()
+                         Assert.Equal(Color.LightYellow, Forma.t_spieg.BackColor)
+                         Assert.DoesNotContain("Right", Forma.t_spieg.Text)
                          Assert.Equal({3, 1, 1}, {esercx, [Variant], sotto_es})
                          Assert.Equal("inizio", ExerciseSession.memorizza(, , , , , , , , , , , True))
                          ExerciseSession.fine()

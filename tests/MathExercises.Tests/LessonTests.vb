@@ -141,6 +141,31 @@ Public Class LessonTests
     End Sub
 
     <Fact>
+    Public Sub Lesson19RefusesAnOpenLineForAConcavePolygon()
+        Programma.Su(Sub()
+                         Salta(19, 3, 4)
+                         For Each v In {New Point(100, 400), New Point(250, 200), New Point(400, 400)}
+                             Clic(Forma.p, New Point(v.X * rs, v.Y * rsh))
+                         Next
+                         Invio()
+                         Respinta()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lesson59SecondSetOfTilesShowsOnlyItsOwnCentred()
+        Programma.Su(Sub()
+                         Salta(59, 3, 1)
+                         Assert.True(CardTiles(10).Visible)
+                         ExerciseSession.fine()
+                         Assert.Equal(2, [Variant])
+                         Assert.True(CardTiles(2).Visible)
+                         Assert.False(CardTiles(3).Visible)
+                         Assert.Equal(ContentAlignment.MiddleCenter, CardTiles(1).TextAlign)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Lesson41ShowsItsMessageAndReturnLeadsBack()
         Programma.Su(Sub()
                          ApriLezione(41)

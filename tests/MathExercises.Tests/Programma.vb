@@ -105,6 +105,11 @@ Public Module Programma
         avviata.inizio.PerformClick()
         For passo = 1 To 1000
             If Not avviata.inizio.Visible And Not avviata.ok.Visible Then Exit Sub
+            ' the instruction shows whole in the console
+            Dim cons = avviata.Controls("cons")
+            Using g = cons.CreateGraphics()
+                Assert.True(g.MeasureString(cons.Text, cons.Font, cons.ClientSize.Width - cons.Padding.Horizontal).Height <= cons.ClientSize.Height - cons.Padding.Vertical + 1, "The instruction is cut: " & cons.Text)
+            End Using
             If avviata.inizio.Enabled Then
                 avviata.inizio.PerformClick()
                 Continue For
@@ -248,9 +253,12 @@ Public Module Programma
             Else
                 Assert.Fail("No checker is armed at exercise " & esercx & ", variant " & [Variant])
             End If
+            ' the cards turned over are not praised
+            Dim lodata = Campo(GetType(attiva), "carte_g") Is Nothing
             sbaglia = False
             azzera()
             Assert.True(avviata.inizio.Enabled, "Exercise " & esercx & ", variant " & [Variant] & " did not pass: " & avviata.t_spieg.Text)
+            If lodata Then Assert.StartsWith("Right!", avviata.t_spieg.Text)
         Next
         Assert.Fail("The lesson did not end")
     End Sub
@@ -283,6 +291,16 @@ Public Module Programma
             Clic(CardTiles(61))
         Loop
         Clic(CardTiles(n))
+    End Sub
+
+    ' the lesson n at exercise e, variant v, as after 'Start'
+    Public Sub Salta(n As Integer, e As Integer, v As Integer)
+        ApriLezione(n)
+        avviata.inizio.PerformClick()
+        esercx = e : [Variant] = v : sotto_es = 1
+        ExerciseSession.scarica_es()
+        ExerciseSession.memorizza(, , , , , , , , , , , "inizio")
+        entrata.ritorno()
     End Sub
 
     ' scrive le risposte nelle celle da..da+n-1 della colonna, ognuna seguita da Enter
