@@ -47,7 +47,7 @@ Module ExerciseModule2
                     p_cons8("Complete the cards: how many sides, vertices and angles does a quadrilateral have?", 90, 14, 12, 1, True, spieg_scrivi_tab_mezzo_t_6, 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_130", "f.i.n.e.130")
                     p_t_7({35}, {400}, calc_posx(40, 0, 3, 1), calc_posy(250, 60, 3, 1), {"Sides of a quadrilateral = ..", "Vertices of a quadrilateral = ..", "Angles of a quadrilateral = .."}, 14, {Color.Yellow})
-                    ' ogni risposta va al posto dei ".." prima di "" / "" / ""
+                    ' each answer replaces the ".." before "" / "" / ""
                     att_scrivi_tab_mezzo_t_6({"4", "4", "4"}, {1, 2, 3}, tt, {"", "", ""}, {2, 2, 2}, True)
                 End If
             Case Is > 1
@@ -67,7 +67,7 @@ Module ExerciseModule2
             Case 2
                 att_linea_spezz(0, 0, 0)
                 If memorizza(, , , , , , , , , , , True) = "ok" And N_PUNTI > 1 Then
-                    ' un quadrilatero: una figura chiusa, senza lati che si tagliano, con quattro angoli
+                    ' a quadrilateral: a closed figure, no sides crossing, with four angles
                     If val_fig_polig(5 * rs) And UBound(calc_fig_ang()) + 1 = 4 Then
                         esatto()
                         p_inizio(4, True)

@@ -4,7 +4,7 @@
 ''' </summary>
 Module ExerciseSession
 
-    ' l'evento corrente: il campo k si legge con True nella posizione k
+    ' the current event: field k is read with True in position k
     Private evento(19) As Object
 
     ''' <summary>
@@ -100,14 +100,14 @@ Module ExerciseSession
         Do While [Variant] > eserc(esercx)
             esercx = esercx + 1
             [Variant] = 1
-            ' un nuovo esercizio comincia su un'area vuota
+            ' a new exercise starts on an empty area
             scarica_es()
             If esercx > ult_eserc Then Exit Do
         Loop
         sotto_es = 1
         sotto_sotto_es = 1
         If esercx > ult_eserc Then
-            ' la lezione è finita: Return riporta al menu
+            ' the lesson is over: Return goes to the menu
             sotto_es = 0
             prep_cons.p_cons1("The lesson is over. Press 'Return' to go back to the menu.")
             MainForm.t_spieg.Visible = False

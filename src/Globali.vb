@@ -3,7 +3,7 @@
 ''' </summary>
 Module Globali
 
-    ' percorso nelle schermate e negli esercizi
+    ' path through the screens and exercises
     Public n_intervento As Integer
     Public eserc(20) As Integer
     Public esercx As Integer
@@ -18,21 +18,21 @@ Module Globali
     Public Si As Boolean = True
     Public No As Boolean = False
 
-    ' titoli degli interventi
+    ' the lesson titles
     Public contenuto(60) As String
 
-    ' colori (rosso + verde*256 + blu*65536)
+    ' colors (red + green*256 + blue*65536)
     Public nero As Object
     Public blu, verde, ciano, rosso, magenta, giallo_scuro, grigio_chiaro, grigio_scuro As Integer
     Public azzurro, verde_chiaro, ciano_chiaro, rosso_chiaro, magenta_chiaro, giallo_chiaro, bianco As Integer
     Public verde1, verde2, rosa, rosa1, azzurro1, azzurro2, viola1, viola, giallo1, arancio As Integer
 
-    ' scala dal formato 800x600
+    ' scale from 800x600
     Public rs, rsh, rst As Single
     Public RPV As Single
     Public pigreco As Double
 
-    ' serie di controlli caricate da partenza
+    ' control sets loaded by partenza
     Public CardTiles(80) As Button
     Public lt(70) As Label
     Public l1_t(40) As Label
@@ -61,7 +61,7 @@ Module Globali
         End Get
     End Property
 
-    ' l'elemento i (da 0) di una serie di valori; una serie più corta ripete l'ultimo
+    ' element i (from 0) of a series of values; a shorter series repeats its last
     Public Function elem(serie As Object, i As Integer) As Object
         Return serie(Math.Min(i, UBound(serie)))
     End Function

@@ -4,7 +4,7 @@
 ''' </summary>
 Module Intervention00
 
-    ' 0: lezioni 1-20, 1: 21-40, 2: 41-60
+    ' 0: lessons 1-20, 1: 21-40, 2: 41-60
     Private pagina As Integer
 
     Public Sub inizio()
@@ -44,12 +44,12 @@ Module Intervention00
         End With
     End Sub
 
-    ' le lezioni date, una per tessera CardTiles(1..), in due colonne come nel menu
+    ' the given lessons, one per tile CardTiles(1..), in two columns as in the menu
     Public Sub elenco(lezioni As IList(Of Integer))
         prep_cb.p_c({46}, {393}, lezioni.Select(Function(i) i & ". " & contenuto(i)).ToArray(), ExerciseSession.calc_posx(5, 397, 10, 2), ExerciseSession.calc_posy(120, 48, 10, 2), {Color.White}, {New Font("Arial", 8.5 * rsh)})
     End Sub
 
-    ' un clic su una tessera di elenco apre la sua lezione
+    ' a click on a tile of elenco opens its lesson
     Public Sub apri(lezioni As IList(Of Integer))
         If ExerciseSession.memorizza(, , , , , , , , , , , True) <> "f" OrElse ExerciseSession.memorizza(, , , , , , , , , , , , , True) <> "mousedown" Then Exit Sub
         For k = 1 To lezioni.Count

@@ -27,7 +27,7 @@ Module Intervention01
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Which number do the blocks represent? Choose the right answer.", 110, 14, 12, 1, True, "", 2)
-                    ' la risposta giusta è la seconda, la prima e la terza tessera
+                    ' the right answer is the second, first and third tile
                     blocchi(Choose([Variant], 3052, 2407, 1111))
                     SetupChoices({40}, {150}, calc_posx(50, 170, 1, 3), calc_posy(540, 40, 1, 3), 16, Choose([Variant], {"3520", "3052", "3502"}, {"2407", "2470", "2047"}, {"1110", "1011", "1111"}))
                     att_risposta_c(Choose([Variant], 2, 1, 3), True)
@@ -78,7 +78,7 @@ Module Intervention01
     Private Sub esercizio12()
     End Sub
 
-    ' i blocchi del numero, fatti di etichette: una riga di cubi, di quadrati, di barre e di unità
+    ' the number's blocks, made of labels: a row of cubes, of squares, of bars and of units
     Private Sub blocchi(numero As Integer)
         Dim alt, larg, x, y As New List(Of Integer)
         Dim testi As New List(Of String)

@@ -12,7 +12,7 @@ Module Intervention06
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_101", "f.i.n.e.101")
                     prep_la.p_l1_11({30}, {550}, {"What is the unknown?", "Which operation do you perform?", "What is the result?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({55}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 10, {"The pencils given to the pupils", "The pencils left in the box", "The pencils at the beginning", "Addition", "Subtraction", "Multiplication", "33 pencils", "15 pencils", "14 pencils"})
                     att_risp.att_risposte_c({2, 5, 8}, True)
                 End If
@@ -44,7 +44,7 @@ Module Intervention06
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_103", "f.i.n.e.103")
                     prep_la.p_l1_11({30}, {550}, {"Which operations do you perform?", "How many euros does Marco spend?", "How many euros are left?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({55}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 10, {"Two additions", "An addition and a subtraction", "Two multiplications", "15 euros", "47 euros", "9 euros", "23 euros", "20 euros", "50 euros"})
                     att_risp.att_risposte_c({2, 4, 8}, True)
                 End If

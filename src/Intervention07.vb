@@ -12,7 +12,7 @@ Module Intervention07
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_105", "f.i.n.e.105")
                     prep_la.p_l1_11({30}, {550}, {"What do you find with the first operation?", "Which is the first operation?", "Which is the second operation?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({55}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 10, {"The free seats", "All the seats in the theatre", "The seats taken", "12 x 20 = 240", "20 - 12 = 8", "185 + 20 = 205", "240 + 185 = 425", "240 - 185 = 55", "185 - 12 = 173"})
                     att_risp.att_risposte_c({2, 4, 8}, True)
                 End If

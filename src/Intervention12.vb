@@ -5,12 +5,12 @@
 Module Intervention12
 
     Private Sub esercizio01()
-        ' 3, 7 e 10 decimi: l'ultima variante colora la tavoletta intera
+        ' 3, 7 and 10 tenths: the last variant colors the whole tablet
         colora_tavoletta(Choose([Variant], "Color 3 tenths of this tablet and then press 'Enter'.", "Color 7 tenths of this tablet.", "Color 10 tenths of this tablet: how much of the tablet is it?"), False, Choose([Variant], 3, 7, 10))
     End Sub
 
     Private Sub esercizio02()
-        ' 25, 40 e 5 centesimi
+        ' 25, 40, 5 hundredths
         colora_tavoletta(Choose([Variant], "Color 25 hundredths of this tablet and then press 'Enter'.", "Color 40 hundredths of this tablet.", "Color 5 hundredths of this tablet."), True, Choose([Variant], 25, 40, 5))
     End Sub
 
@@ -20,8 +20,8 @@ Module Intervention12
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Write in the yellow card the number represented by the colored part of the two tablets and then press 'Enter'.", 110, 14, 12, 8, True, spieg_scrivi_tab_t_3, 1)
-                    ' la tavoletta dei decimi a sinistra e quella dei centesimi a destra, colorate
-                    ' insieme: 0.6 e 0.35 in tutto fanno 0.95, 0.2 e 0.07 fanno 0.27
+                    ' the tenths tablet on the left and the hundredths one on the right, colored
+                    ' together: 0.6 and 0.35 make 0.95, 0.2 and 0.07 make 0.27
                     p_tavolette_dec(50, 150, 1, 1, 200, 20, 250, 250, Choose([Variant], 0.6, 0.2), Color.Cyan)
                     p_tavolette_cent(300, 150, 1, 1, 20, 20, 250, 250, Choose([Variant], 0.35, 0.07), Color.Cyan)
                     prep_tx.p_t8({50}, {120}, {""}, {220}, {450}, {Color.Yellow}, {Color.Black}, {New Font("arial", 20 * rsh, FontStyle.Bold)})
@@ -37,7 +37,7 @@ Module Intervention12
             Case 1
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
-                    ' 3 decimi e 30 centesimi coprono la stessa parte; 5 decimi e 5 centesimi no
+                    ' 3/10 and 30/100 cover the same part; 5/10 and 5/100 do not
                     p_cons8(Choose([Variant], "The first tablet shows 3 tenths, the second 30 hundredths. Is the colored part the same?", "The first tablet shows 5 tenths, the second 5 hundredths. Is the colored part the same?"), 110, 14, 12, 8, True, "", 2)
                     p_tavolette_dec(50, 150, 1, 1, 200, 20, 250, 250, Choose([Variant], 0.3, 0.5), Color.Cyan)
                     p_tavolette_cent(300, 150, 1, 1, 20, 20, 250, 250, Choose([Variant], 0.3, 0.05), Color.Cyan)

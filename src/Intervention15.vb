@@ -71,8 +71,8 @@ Module Intervention15
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Which of these sentences are true? Indicate them with a click.", 90, 14, 12, 1, True, "", 3)
-                    ' vere la seconda e la quarta: con "or" basta una delle due qualità, con "and"
-                    ' ci vogliono tutte e due
+                    ' the second and fourth are true: "or" needs one of the two qualities, "and"
+                    ' needs both
                     SetupChoices({45}, {500}, calc_posx(30, 0, 4, 1), calc_posy(130, 60, 4, 1), 14, {"The blue cube is red or a ball.", "The green ball is red or a ball.", "The red hat is red and a ball.", "The big red ball is red and a ball."})
                     att_risposte_c({2, 4}, True)
                 End If

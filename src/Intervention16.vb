@@ -11,7 +11,7 @@ Module Intervention16
                     scarica_es()
                     prep_cons.p_cons8("Read the problem and write on the white label, in one line, the operations that solve it (do not write the result), then press 'Enter'.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_108", "f.i.n.e.108")
-                    ' ogni ordine giusto degli addendi e dei fattori vale, con o senza "="
+                    ' any right order of addends and factors counts, with or without "="
                     prep_tx.p_t2_7({300}, {40}, {60}, {300}, {Color.White}, {""}, 18)
                     attiva_scrivi.att_scrivi_etich_mult_t2_2({"5x24+3x12=", "3x12+5x24=", "24x5+3x12=", "5x24+12x3=", "24x5+12x3=", "3x12+24x5=", "12x3+5x24=", "12x3+24x5=", "5x24+3x12", "3x12+5x24", "24x5+3x12", "5x24+12x3", "24x5+12x3", "3x12+24x5", "12x3+5x24", "12x3+24x5"}, 1)
                 End If
@@ -43,7 +43,7 @@ Module Intervention16
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_109", "f.i.n.e.109")
                     prep_la.p_l1_11({30}, {550}, {"Which is the first operation?", "Which is the second operation?", "How many pages are left?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({55}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 10, {"18 x 5 = 90", "120 - 18 = 102", "120 + 5 = 125", "120 + 90 = 210", "120 - 90 = 30", "90 - 18 = 72", "102 pages", "72 pages", "30 pages"})
                     att_risp.att_risposte_c({1, 5, 9}, True)
                 End If

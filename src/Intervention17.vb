@@ -56,11 +56,11 @@ Module Intervention17
                     scarica_es()
                     p_cons8("Read the problem and complete its diagram: drag each number on the right into its box, then press 'Enter'.", 90, 14, 12, 2, True, spieg_spost_im, 2)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, chiave, chiave.Replace("probl_", "f.i.n.e."))
-                    ' le caselle vuote del diagramma: il loro testo, bianco su bianco, è il numero che
-                    ' vi va messo
+                    ' the diagram's empty boxes: their text, white on white, is the number that goes
+                    ' in them
                     p_l1_11({36}, {90}, dati, {40, 200, 280}, {260, 260, 350}, {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.White}, {Color.White})
                     p_l1_11({36}, {90}, carte, {440}, calc_posy(260, 60, 3, 1), {New Font("Arial", 14 * rsh, FontStyle.Bold)}, {32}, {1}, {Color.Black}, {Color.LightGreen})
-                    ' il resto del diagramma: cosa contiene ogni casella, le operazioni e i risultati
+                    ' the rest of the diagram: what each box holds, the operations and the results
                     p_l1_11({20, 20, 20, 36, 36, 36, 36}, {150, 150, 150, 40, 90, 40, 90}, {nomi(0), nomi(1), nomi(2), segni(0), "?", segni(1), "?"}, {10, 170, 250, 140, 120, 230, 190}, {238, 238, 328, 260, 350, 350, 430}, {New Font("Arial", 10 * rsh, FontStyle.Bold)}, {32}, {0, 0, 0, 1, 1, 1, 1}, {Color.Black}, {Color.Transparent})
                     att_spost_l1({4, 5, 6})
                 End If
@@ -85,7 +85,7 @@ Module Intervention17
         End Select
     End Sub
 
-    ' i risultati delle due operazioni del diagramma, scritti
+    ' the results of the diagram's two operations, written
     Public Sub risultati(chiave As String, risposte() As String)
         Select Case sotto_es
             Case 1

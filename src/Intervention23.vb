@@ -56,7 +56,7 @@ Module Intervention23
                             scarica_es()
                             p_cons8("Which fraction of the circle is colored? Choose the correct answer.", 110, 14, 12, 9, True, "", 3)
                             p_foglio_dis_6(280, 560, 0, 110, Color.White, True)
-                            ' 2 settori colorati su 5
+                            ' 2 of 5 sectors colored
                             prep_fig.disegna_cerchio(280, 140, 120, 5, {True, True, False, False, False})
                             SetupChoices({50}, {120}, calc_posx(90, 140, 1, 3), calc_posy(420, 0, 1, 3), 18, {"2/5", "3/5", "2/3"})
                             att_risposta_c(1, True)
@@ -71,7 +71,7 @@ Module Intervention23
                             scarica_es()
                             p_cons8("Which fraction of the circle is colored?", 110, 14, 12, 9, True, "", 3)
                             p_foglio_dis_6(280, 560, 0, 110, Color.White, True)
-                            ' 5 settori colorati su 6
+                            ' 5 of 6 sectors colored
                             prep_fig.disegna_cerchio(280, 140, 120, 6, {True, True, True, True, True, False})
                             SetupChoices({50}, {120}, calc_posx(90, 140, 1, 3), calc_posy(420, 0, 1, 3), 18, {"1/6", "5/6", "6/5"})
                             att_risposta_c(2, True)
@@ -91,7 +91,7 @@ Module Intervention23
                     p_foglio_dis_6(280, 560, 0, 110, Color.White, True)
                     prep_fig.disegna_cerchio(280, 140, 120, 8, {True, True, True, False, False, False, False, False})
                     p_t_7({40}, {260}, {150}, calc_posy(410, 60, 2, 1), {"Colored part = ../8", "White part = ../8"}, 18, {Color.Yellow})
-                    ' il numeratore va al posto dei ".." prima di "/8"
+                    ' the numerator replaces the ".." before "/8"
                     att_scrivi_tab_mezzo_t_6({"3", "5"}, {1, 2}, tt, {"/8", "/8"}, {2, 2}, True)
                 End If
             Case Is > 1

@@ -43,7 +43,7 @@ Module Intervention24
                     p_cons8("These are 8 flowers: 3 are yellow and the others are purple. Write the fractions.", 90, 14, 12, 1, True, spieg_scrivi_tab_mezzo_t_6, 1)
                     p_l1_11({40}, {40}, {"●", "●", "●", "●", "●", "●", "●", "●"}, calc_posx(60, 60, 1, 8), calc_posy(130, 60, 1, 8), {New Font("arial", 22 * rsh, FontStyle.Bold)}, {32}, {0}, {Color.Gold, Color.Purple, Color.Purple, Color.Gold, Color.Purple, Color.Purple, Color.Gold, Color.Purple}, {Color.Transparent})
                     p_t_7({40}, {300}, {120}, calc_posy(330, 60, 2, 1), {"Yellow flowers = ../8", "Purple flowers = ../8"}, 18, {Color.Yellow})
-                    ' il numeratore va al posto dei ".." prima di "/8"
+                    ' the numerator replaces the ".." before "/8"
                     att_scrivi_tab_mezzo_t_6({"3", "5"}, {1, 2}, tt, {"/8", "/8"}, {2, 2}, True)
                 End If
             Case Is > 1

@@ -10,7 +10,7 @@ Module Intervention31
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("The additions in the right column have their addends swapped. Does the result change? Choose the correct answer.", 90, 14, 12, 1, True, "", 3)
-                    ' le addizioni a sinistra e, accanto, le stesse con gli addendi scambiati
+                    ' additions on the left and, beside them, the same with addends swapped
                     p_l1_11({40}, {150}, {"27+15", "15+27", "134+48", "48+134", "9+76", "76+9"}, calc_posx(60, 200, 3, 2), calc_posy(130, 60, 3, 2), {New Font("arial", 24 * rsh, FontStyle.Bold)}, {1}, New Integer(0) {}, {Color.Black}, {Color.Transparent})
                     p_c({30}, {100}, {"Yes", "No"}, calc_posx(150, 70, 2, 1), calc_posy(400, 30, 2, 1), {Color.DarkGray}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
                     att_risposta_c(2, True)
@@ -57,7 +57,7 @@ Module Intervention31
                             scarica_es()
                             p_cons8("Perform the addition in columns: write the result digit by digit where the red cursor is, from right to left, and follow the messages.", 90, 14, 12, 9, True, spieg_operaz, 1)
                             p_operaz(150, 150, 40, 40, 6, 5, {"3", "4", "6", "+", "2", "5", "9", "="}, {2, 3, 4, 5, 2, 3, 4, 5}, {2, 2, 2, 2, 3, 3, 3, 3}, {2}, {4}, {5}, 20, 1)
-                            ' il risultato da destra a sinistra, con il messaggio di ogni colonna
+                            ' the result from right to left, with each column's message
                             att_operaz_2({"5", "0", "6"}, {4, 3, 2}, {4, 4, 4}, {0}, New Object() {"6 + 9 = 15: write 5 and carry 1.", "4 + 5 + 1 = 10: write 0 and carry 1.", "3 + 2 + 1 = 6: write 6."}, {0, 1, 2}, 6, 5, 1)
                         End If
                     Case Is > 1
@@ -70,7 +70,7 @@ Module Intervention31
                             scarica_es()
                             p_cons8("Perform this addition in columns in the same way.", 90, 14, 12, 9, True, spieg_operaz, 1)
                             p_operaz(150, 150, 40, 40, 7, 5, {"1", "2", "7", "8", "+", "6", "4", "5", "="}, {2, 3, 4, 5, 6, 3, 4, 5, 6}, {2, 2, 2, 2, 2, 3, 3, 3, 3}, {2}, {4}, {6}, 20, 1)
-                            ' il risultato da destra a sinistra, con il messaggio di ogni colonna
+                            ' the result from right to left, with each column's message
                             att_operaz_2({"3", "2", "9", "1"}, {5, 4, 3, 2}, {4, 4, 4, 4}, {0}, New Object() {"8 + 5 = 13: write 3 and carry 1.", "7 + 4 + 1 = 12: write 2 and carry 1.", "2 + 6 + 1 = 9: write 9.", "1 + 0 = 1: write 1."}, {0, 1, 2, 3}, 7, 5, 1)
                         End If
                     Case Is > 1

@@ -12,7 +12,7 @@ Module Intervention36
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_116", "f.i.n.e.116")
                     prep_la.p_l1_11({30}, {550}, {"How many bottles of water does the shop receive?", "How many bottles does it receive in all?", "How many bottles are left?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({40}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 12, {"29", "100", "75", "100 + 60 = 160", "100 + 20 = 120", "100 - 60 = 40", "245", "85", "75"})
                     att_risp.att_risposte_c({2, 4, 9}, True)
                 End If

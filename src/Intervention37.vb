@@ -10,7 +10,7 @@ Module Intervention37
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Match each weight on the yellow cards with the way it is found.", 90, 14, 12, 1, True, spieg_ass, 2)
-                    ' la carta verde k va accanto alla carta gialla chiave(k)
+                    ' green card k goes beside yellow card chiave(k)
                     p_ass_vert_l2_12(10, 180, 170, 220, 36, 330, 90, 14, {"gross weight =", "net weight =", "tare ="}, {"gross weight - tare", "gross weight - net weight", "net weight + tare"}, {Color.Yellow}, {Color.LawnGreen})
                     att_ass_l2({2, 3, 1})
                 End If
@@ -27,7 +27,7 @@ Module Intervention37
                     p_cons8("Read the problem and complete the cards with the weights.", 90, 14, 12, 1, True, spieg_scrivi_tab_mezzo_t_6, 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_119", "f.i.n.e.119")
                     p_t_7({35}, {400}, calc_posx(40, 0, 3, 1), calc_posy(250, 60, 3, 1), {"Gross weight = .. g", "Tare = .. g", "Net weight = .. g"}, 14, {Color.Yellow})
-                    ' ogni risposta va al posto dei ".." prima di " g" / " g" / " g"
+                    ' each answer replaces the ".." before " g" / " g" / " g"
                     att_scrivi_tab_mezzo_t_6({"550", "50", "500"}, {1, 2, 3}, tt, {" g", " g", " g"}, {2, 2, 2}, True)
                 End If
             Case Is > 1
@@ -43,7 +43,7 @@ Module Intervention37
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_120", "f.i.n.e.120")
                     prep_la.p_l1_11({30}, {550}, {"What is the gross weight?", "What is the net weight?", "What is the tare?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({40}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 12, {"12 kg", "10 kg", "2 kg", "12 kg", "10 kg", "22 kg", "22 kg", "10 kg", "2 kg"})
                     att_risp.att_risposte_c({1, 5, 9}, True)
                 End If

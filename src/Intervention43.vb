@@ -43,7 +43,7 @@ Module Intervention43
                     scarica_es()
                     p_cons8("Complete: each fraction and its complementary fraction make the whole unit.", 90, 14, 12, 1, True, spieg_scrivi_tab_mezzo_t_6, 1)
                     p_t_7({40}, {300}, {120}, calc_posy(130, 60, 4, 1), {"2/5 + ../5 = 5/5", "1/4 + ../4 = 4/4", "7/10 + ../10 = 10/10", "5/9 + ../9 = 9/9"}, 18, {Color.Yellow})
-                    ' il numeratore va al posto dei "..": dopo, il resto della riga
+                    ' the numerator replaces the "..": the rest of the line follows
                     att_scrivi_tab_mezzo_t_6({"3", "3", "3", "4"}, {1, 2, 3, 4}, tt, {"/5 = 5/5", "/4 = 4/4", "/10 = 10/10", "/9 = 9/9"}, {2, 2, 2, 2}, True)
                 End If
             Case Is > 1
@@ -57,7 +57,7 @@ Module Intervention43
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Which pairs of fractions are complementary, that is, together they make the whole unit? Indicate them with a click.", 90, 14, 12, 1, True, "", 3)
-                    ' complementari la prima e la terza coppia: 1/3 + 2/3 e 3/4 + 1/4
+                    ' complementary: first and third pairs, 1/3 + 2/3 and 3/4 + 1/4
                     SetupChoices({50}, {300}, calc_posx(130, 0, 4, 1), calc_posy(130, 60, 4, 1), 18, {"1/3 and 2/3", "2/5 and 2/5", "3/4 and 1/4", "5/6 and 2/6"})
                     att_risposte_c({1, 3}, True)
                 End If

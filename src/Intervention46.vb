@@ -26,7 +26,7 @@ Module Intervention46
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_122", "f.i.n.e.122")
                     prep_la.p_l1_11({30}, {550}, {"What is the net weight of one crate?", "Which operation gives the net weight of all the apples?", "What is the net weight of all the apples?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({40}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 12, {"27 kg", "23 kg", "25 kg", "25 x 30", "30 - 23", "23 x 30", "690 kg", "750 kg", "810 kg"})
                     att_risp.att_risposte_c({2, 6, 7}, True)
                 End If

@@ -12,7 +12,7 @@ Module Intervention47
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_124", "f.i.n.e.124")
                     prep_la.p_l1_11({30}, {550}, {"What must you find first (the intermediate unknown)?", "With which operation?", "How much change does Luca get?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({40}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 12, {"The change", "The cost of the comics", "The money Luca has", "3 x 4 = 12", "20 - 3 = 17", "20 + 4 = 24", "12 euros", "17 euros", "8 euros"})
                     att_risp.att_risposte_c({2, 4, 9}, True)
                 End If
@@ -44,7 +44,7 @@ Module Intervention47
                     prep_cons.p_cons8("Read the problem and answer the questions by choosing the correct answers.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_126", "f.i.n.e.126")
                     prep_la.p_l1_11({30}, {550}, {"What is the first intermediate unknown?", "How many cars are there at first?", "How many cars are there now?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
-                    ' tre risposte sotto ogni domanda, contate da 1 riga per riga
+                    ' three answers per question, counted from 1 row by row
                     prep_cb.SetupChoices({40}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 12, {"The cars that leave", "The cars at first", "The cars that arrive", "19", "45", "60", "71", "49", "37"})
                     att_risp.att_risposte_c({2, 6, 8}, True)
                 End If

@@ -24,7 +24,7 @@ Module Intervention49
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Which of these measures are obtuse angles? Indicate them with a click.", 90, 14, 12, 1, True, "", 3)
-                    ' ottusi: tra 90 e 180 gradi, cioè 100, 150 e 179
+                    ' obtuse: between 90 and 180, so 100, 150 and 179
                     SetupChoices({45}, {150}, calc_posx(60, 160, 2, 3), calc_posy(150, 70, 2, 3), 18, {"45°", "100°", "90°", "150°", "200°", "179°"})
                     att_risposte_c({2, 4, 6}, True)
                 End If

@@ -26,7 +26,7 @@ Module Intervention51
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("How many dots are there? Which operation tells you at once? Choose the correct answer.", 90, 14, 12, 1, True, "", 3)
-                            ' 3 righe di 5 punti
+                            ' 3 rows of 5 dots
                             p_l1_11({30}, {30}, {"●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●"}, calc_posx(60, 40, 3, 5), calc_posy(130, 40, 3, 5), {New Font("arial", 18 * rsh, FontStyle.Bold)}, {32}, {0}, {Color.Blue}, {Color.Transparent})
                             SetupChoices({50}, {150}, calc_posx(60, 170, 1, 3), calc_posy(420, 0, 1, 3), 18, {"3 x 5", "3 + 5", "5 - 3"})
                             att_risposta_c(1, True)
@@ -40,7 +40,7 @@ Module Intervention51
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("Which operation tells you how many dots there are?", 90, 14, 12, 1, True, "", 3)
-                            ' 4 righe di 6 punti
+                            ' 4 rows of 6 dots
                             p_l1_11({30}, {30}, {"●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●"}, calc_posx(60, 40, 4, 6), calc_posy(130, 40, 4, 6), {New Font("arial", 18 * rsh, FontStyle.Bold)}, {32}, {0}, {Color.Blue}, {Color.Transparent})
                             SetupChoices({50}, {150}, calc_posx(60, 170, 1, 3), calc_posy(420, 0, 1, 3), 18, {"4 + 6", "4 x 6", "6 x 6"})
                             att_risposta_c(2, True)

@@ -3,7 +3,7 @@
 ''' </summary>
 Module InterventionMinus1
 
-    ' schermate aperte dai pulsanti CardTiles(1..6)
+    ' screens opened by the buttons CardTiles(1..6)
     Private ReadOnly voci() As String = {"Lessons", "Objectives", "Review", "Code", "Instructions", "Cards"}
     Private ReadOnly schermate() As Integer = {0, -2, -3, -5, -6, -7}
 
@@ -18,7 +18,7 @@ Module InterventionMinus1
         ExerciseSession.scarica_tutto()
     End Sub
 
-    ' le schermate aperte da qui: il loro nome in alto e 'Return'
+    ' screens opened from here: their name on top and 'Return'
     Public Sub schermata(titolo As String)
         ExerciseSession.scarica_tutto()
         MainForm.disponi()

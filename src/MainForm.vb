@@ -13,7 +13,7 @@ Public Class MainForm
     Friend WithEvents p As New PictureBox With {.Name = "p", .Visible = False}
     Friend curs As New Label With {.Name = "curs", .Visible = False, .BackColor = Color.Red}
 
-    ' un evento alla volta
+    ' one event at a time
     Private occupato As Boolean
 
     Public Sub New()
@@ -58,7 +58,7 @@ Public Class MainForm
                End Sub)
     End Sub
 
-    ' gli eventi che arrivano mentre un altro è in corso sono ignorati
+    ' events that arrive while another is running are ignored
     Private Sub esegui(azione As Action)
         If occupato Then Exit Sub
         occupato = True
@@ -85,7 +85,7 @@ Public Class MainForm
                End Sub)
     End Sub
 
-    ' Enter vale come ok, o come inizio quando ok non c'è
+    ' Enter acts as ok, or as inizio when there is no ok
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         If keyData = Keys.Enter Then
             If ok.Visible And ok.Enabled Then
@@ -95,7 +95,7 @@ Public Class MainForm
             End If
             Return True
         End If
-        ' la barra spaziatrice corregge il disegno: non preme il pulsante che ha il fuoco
+        ' the space bar corrects the drawing: it does not press the focused button
         If keyData = Keys.Space And TypeOf ActiveControl Is Button Then
             registra("t", , , " ")
             Return True
@@ -103,8 +103,8 @@ Public Class MainForm
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    ' un carattere battuto: le caselle dei controlli di scrittura sono di sola lettura e lo
-    ' scrivono loro
+    ' a typed character: the typing checkers' boxes are read-only, and the checkers
+    ' write it
     Public Sub tasto(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         registra("t", , ActiveControl?.Name, e.KeyChar)
     End Sub
@@ -122,7 +122,7 @@ Public Class MainForm
                 Exit For
             End If
         Next
-        ' fuori da ogni controllo, l'evento resta a quello che ha il mouse (una carta trascinata)
+        ' outside every control, the event stays with the one that has the mouse (a dragged card)
         If nome Is Nothing And sender IsNot Me Then nome = CType(sender, Control).Name
         If nome IsNot Nothing Then registra("f", sotto, nome, e.Button, punto)
     End Sub

@@ -3,7 +3,7 @@
 ''' </summary>
 Module ReviewIntervention
 
-    ' le lezioni aperte, nell'ordine
+    ' the lessons opened, in order
     Public aperte As New List(Of Integer)
 
     Public Sub inizio()

@@ -3,7 +3,7 @@
 ''' </summary>
 Module att_risp
 
-    ' le tessere (o etichette) da scegliere, le giuste e quelle già trovate
+    ' tiles (or labels) to choose, the right ones, those already found
     Private serie_c As Control()
     Private chiavi_c As Object
     Private trovate As New List(Of Integer)
@@ -16,7 +16,7 @@ Module att_risp
         risposte(chiavi, CardTiles)
     End Sub
 
-    ' le etichette giuste tra quelle di p_l1_11
+    ' the right labels among those of p_l1_11
     Public Sub att_risposte_l1(chiavi As Object, flag As Object)
         risposte(chiavi, l1_t)
     End Sub
@@ -51,12 +51,12 @@ Module att_risp
         End Select
     End Sub
 
-    ' una sola tessera giusta
+    ' only one right tile
     Public Sub att_risposta_c(chiave As Object, grassetto As Object)
         att_risposte_c(New Integer() {chiave}, grassetto)
     End Sub
 
-    ' le immagini giuste tra quelle di p_im2
+    ' the right images among those of p_im2
     Public Sub att_risposte_im(immagini As Object, chiavi As Object, a3 As Object, a4 As Object)
         risposte(chiavi, pt)
     End Sub

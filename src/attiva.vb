@@ -4,7 +4,7 @@
 ''' </summary>
 Module attiva
 
-    ' prova a tempo: risposte attese, secondi, cella corrente, prima cella da scrivere, avvio
+    ' timed drill: expected answers, seconds, current cell, first cell to write, start time
     Private risp As Object
     Private limite_s As Double
     Private cella As Integer
@@ -90,13 +90,13 @@ Module attiva
         tt(k).SelectionStart = Len(tt(k).Text)
     End Sub
 
-    ' tutta la risposta è giusta: 'Continue' porta avanti
+    ' the whole answer is right: 'Continue' goes on
     Public Sub giusta()
         ExerciseSession.esatto()
         Preparation.p_inizio(3, True)
     End Sub
 
-    ' il controllo attende la risposta: ok al posto di inizio
+    ' the checker waits for the answer: ok in place of inizio
     Public Sub arma()
         With MainForm
             .inizio.Text = ""
@@ -107,8 +107,8 @@ Module attiva
         sotto_es = 2
     End Sub
 
-    ' operazione in colonna: le voci da battere in ordine, le loro caselle, i messaggi e le voci a
-    ' cui compaiono, la voce attesa
+    ' column operation: entries to type in order, their squares, messages and the entries they
+    ' appear at, the expected entry
     Private voci, colonne_o, righe_o, messaggi_o, posti_o As Object
     Private larg_o As Integer
     Private voce As Integer
@@ -165,7 +165,7 @@ Module attiva
         Return op_t((righe_o(voce) - 1) * larg_o + colonne_o(voce))
     End Function
 
-    ' il cursore sotto la casella della voce attesa, e il suo messaggio
+    ' the cursor under the expected entry's square, and its message
     Private Sub prossima_voce()
         Dim c = cella_voce()
         With MainForm.curs
@@ -178,7 +178,7 @@ Module attiva
         If k >= 0 And k <= UBound(messaggi_o) Then prep_cons.p_cons1(messaggi_o(k))
     End Sub
 
-    ' le carte che si spostano
+    ' the cards that move
     Private carte_s As Object
 
     ''' <summary>
@@ -197,7 +197,7 @@ Module attiva
         End If
     End Sub
 
-    ' il numero che l'abaco deve mostrare
+    ' the number the abacus must show
     Private bersaglio As Decimal
 
     ''' <summary>
@@ -232,11 +232,11 @@ Module attiva
         End Select
     End Sub
 
-    ' la carta presa col tasto sinistro e il punto in cui fu presa
+    ' the card held with the left button, and where it was grabbed
     Private presa As Label
     Private presa_da As Size
 
-    ' trascina una delle carte; restituisce quella lasciata, quando è lasciata
+    ' drags one of the cards; returns the dropped one, once it is dropped
     Private Function trascina(carte As IEnumerable(Of Label)) As Label
         Dim punto As New Point(ExerciseSession.memorizza(, , , , , , , , , , , , , , True), ExerciseSession.memorizza(, , , , , , , , , , , , , , , True))
         Dim nome As String = ExerciseSession.memorizza(, , , , , , , , True)
@@ -254,7 +254,7 @@ Module attiva
         End Select
     End Function
 
-    ' abbinamento: la chiave, le carte da portare, dove stanno, quali sono a posto
+    ' matching: the key, the cards to bring, where they stand, which are in place
     Private chiave_a As Object
     Private n_a As Integer
     Private casa() As Point
@@ -287,8 +287,8 @@ Module attiva
         End Select
     End Sub
 
-    ' la carta j va accanto alla carta gialla della sua riga, se è quella giusta: è lasciata
-    ' accanto a una carta gialla quando è più vicina a lei che al suo posto
+    ' card j goes beside the yellow card of its row, if that is the right one: it is dropped
+    ' beside a yellow card when it is nearer to it than to its place
     Private Sub lascia(j As Integer)
         Dim c As Label = l2_t(30 + j)
         Dim riga = 0
@@ -306,7 +306,7 @@ Module attiva
         End If
     End Sub
 
-    ' i cerchi da colorare: centri, raggio, settori, quelli colorati, quanti ne vanno colorati
+    ' the circles to color: centers, radius, sectors, those colored, how many to color
     Private cerchi_x, cerchi_y As Object
     Private raggio, settori, colorare, sc_c As Integer
     Private pieni()() As Boolean
@@ -355,7 +355,7 @@ Module attiva
         End Select
     End Sub
 
-    ' la colonna da alzare e il valore, in unità, che deve raggiungere
+    ' the bar to raise and the value, in units, it must reach
     Private barra_g As Integer
     Private bersaglio_g As Object
 
@@ -387,7 +387,7 @@ Module attiva
         End Select
     End Sub
 
-    ' lo spessore e il colore della spezzata
+    ' the width and color of the broken line
     Private spessore_l As Single
     Private colore_l As Color
 
@@ -430,7 +430,7 @@ Module attiva
         MainForm.p.Invalidate()
     End Sub
 
-    ' le carte da mescolare: in che ordine, e a quali posti
+    ' cards to shuffle: in which order, and to which places
     Private ordine_m, posto_m As Object
 
     ''' <summary>
@@ -453,10 +453,10 @@ Module attiva
         End If
     End Sub
 
-    ' le carte ancora da girare
+    ' the cards still to turn
     Private carte_g As New List(Of Integer)
 
-    ' un clic gira ogni carta; girate tutte, si va avanti
+    ' a click turns each card; all turned, it goes on
     Public Sub att_gira_carte(carte As Object, coperte As Object)
         Dim ev As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
         Select Case sotto_es
@@ -476,7 +476,7 @@ Module attiva
         End Select
     End Sub
 
-    ' gli elementi degli insiemi A e B
+    ' the elements of the sets A and B
     Private ins_a_s, ins_b_s As Object
 
     ''' <summary>
@@ -506,7 +506,7 @@ Module attiva
         End Select
     End Sub
 
-    ' se il punto è dentro l'ellisse
+    ' if the point is in the ellipse
     Public Function dentro(r As RectangleF, p As PointF) As Boolean
         Dim x = (p.X - r.X - r.Width / 2) / (r.Width / 2)
         Dim y = (p.Y - r.Y - r.Height / 2) / (r.Height / 2)

@@ -3,8 +3,8 @@
 ''' </summary>
 Module attiva_scrivi
 
-    ' le risposte, le caselle in ordine coi loro testi, la lunghezza del posto della risposta e
-    ' della parte dopo, la carta corrente e quanto vi è già scritto
+    ' the answers, the boxes in order with their texts, the length of the answer's place and
+    ' of the part after, the current card and what is already in it
     Private risp As Object
     Private caselle_s As New List(Of TextBox)
     Private testi As New List(Of String)
@@ -22,7 +22,7 @@ Module attiva_scrivi
         scrivi_tab(risposte, indici, caselle, Nothing, Nothing, True)
     End Sub
 
-    ' la risposta va al posto dei lung caratteri ".." che precedono gli ultimi Len(dopo(k))
+    ' the answer replaces the lung ".." characters before the last Len(dopo(k))
     Public Sub att_scrivi_tab_mezzo_t_6(Optional risposte As Object = Nothing, Optional indici As Object = Nothing, Optional caselle As Object = Nothing, Optional dopo As Object = Nothing, Optional lung As Object = Nothing, Optional flag As Object = Nothing)
         scrivi_tab(risposte, indici, caselle, dopo, lung, False)
     End Sub
@@ -92,18 +92,18 @@ Module attiva_scrivi
         caselle_s(carta).Focus()
     End Sub
 
-    ' il trattino che non va a capo e il punto dei decimali si battono anche come "-" e ","
+    ' the non-breaking hyphen and the decimal point can also be typed as "-" and ","
     Private Function uguale(tasto As String, atteso As String) As Boolean
         If maiuscole Then Return UCase(tasto) = UCase(atteso)
         Return tasto = atteso Or (atteso = ChrW(&H2011) And tasto = "-") Or (atteso = "." And tasto = ",")
     End Function
 
-    ' una risposta scritta liberamente nella casella t2_t(indice): vale ognuna delle forme date
+    ' an answer typed freely in the box t2_t(indice): any of the given forms counts
     Public Sub att_scrivi_etich_mult_t2_2(risposte As Object, indice As Object)
         scrivi_etich(risposte, t2_t(indice))
     End Sub
 
-    ' il numero scritto liberamente nella casella
+    ' the number typed freely in the box
     Public Sub att_scrivi_etich_t_3(numero As Object, flag As Object, casella As Object)
         scrivi_etich({CStr(numero)}, casella)
     End Sub

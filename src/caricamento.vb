@@ -13,7 +13,7 @@ Module caricamento
         AddHandler c.MouseUp, AddressOf MainForm.mouse_su
     End Sub
 
-    ' crea la serie una volta sola, dall'indice 1
+    ' makes the set only once, from index 1
     Private Sub carica(Of T As {Control, New})(serie() As T, nome As String)
         If serie(1) IsNot Nothing Then Exit Sub
         For i = 1 To UBound(serie)
@@ -99,7 +99,7 @@ Module caricamento
         carica(lin_t, "lin_t")
     End Sub
 
-    ' il magazzino delle immagini: non sta sulla form
+    ' the image store: it is not on the form
     Public Sub carica_mag_imm()
         If mag_imm_picturebox(1) IsNot Nothing Then Exit Sub
         Dim vuota As New Bitmap(140, 150)
@@ -108,7 +108,7 @@ Module caricamento
         Next
     End Sub
 
-    ' serie che nessuna schermata usa ancora
+    ' sets that no screen uses yet
     Public Sub carica_picturebox3()
     End Sub
 

@@ -4,7 +4,7 @@
 ''' </summary>
 Module int_schede
 
-    ' le aree, e le lezioni di quella scelta
+    ' areas, and the chosen one's lessons
     Private aree As List(Of String)
     Private lezioni As List(Of Integer)
 

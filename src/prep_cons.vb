@@ -4,16 +4,16 @@
 Module prep_cons
 
     Private cons As Label
-    ' ultima altezza, carattere e bordo dati a p_cons8
+    ' last height, font and border given to p_cons8
     Private alt_c As Integer = 110
     Private dim_c As Single = 14
     Private car_c As Integer = 0
     Private bordo_c As Boolean = True
     Private ReadOnly caratteri() As String = {"Arial", "Arial", "Times New Roman", "Courier New", "Verdana", "Tahoma", "Georgia", "Comic Sans MS", "Trebuchet MS", "Arial Black"}
-    ' il suggerimento mostrato in t_spieg
+    ' the hint shown in t_spieg
     Public sugg As String = ""
 
-    '(testo,altezza,dimensione carattere,direzione,carattere,bordo,testo_suggerimento,nr_suggerimento)
+    '(text,height,font size,direction,font,border,hint text,hint number)
     Public Sub p_cons8(testo As Object, alt As Object, dim_car As Object, direzione As Object, carattere As Object, bordo As Object, testo_sugg As Object, Optional nr_sugg As Object = 0)
         alt_c = alt
         dim_c = dim_car

@@ -17,7 +17,7 @@ Module prep_fig
         End With
     End Sub
 
-    ' per disegnare sul foglio, in unità del foglio
+    ' to draw on the sheet, in the sheet's units
     Public Function foglio() As Graphics
         Dim g = Graphics.FromImage(MainForm.p.Image)
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -25,8 +25,8 @@ Module prep_fig
         Return g
     End Function
 
-    ' un cerchio di centro (x, y) diviso in sett settori, il primo da mezzogiorno in senso orario;
-    ' i settori in pieni sono colorati
+    ' a circle centered at (x, y) in sett sectors, the first from twelve o'clock clockwise;
+    ' the sectors in pieni are colored
     Public Sub disegna_cerchio(x As Single, y As Single, r As Single, sett As Integer, Optional pieni() As Boolean = Nothing)
         Dim a As Single = 360 / sett
         Using g = foglio()
@@ -38,11 +38,11 @@ Module prep_fig
         MainForm.p.Invalidate()
     End Sub
 
-    ' l'ultimo poligono disegnato, che p_sett_circ_pol colora senza coprirne il contorno
+    ' the last polygon drawn, which p_sett_circ_pol fills without covering its outline
     Private vertici() As PointF
     Private contorno As Pen
 
-    ' un poligono chiuso; le y sono già moltiplicate per RPV
+    ' a closed polygon; y is already multiplied by RPV
     Public Sub p_pol(x As Object, y As Object, colore1 As Object, colore2 As Object, spessore As Object)
         p_pol_bis(x, CType(y, IEnumerable).Cast(Of Object).Select(Function(v) v / RPV).ToArray(), colore1, spessore)
     End Sub
@@ -51,12 +51,12 @@ Module prep_fig
         poligono(Enumerable.Range(0, UBound(x) + 1).Select(Function(k) New PointF(x(k), y(k))).ToArray(), colore, Nothing, spessore)
     End Sub
 
-    ' colora il poligono appena disegnato (le y già moltiplicate per RPV)
+    ' fills the polygon just drawn (y already multiplied by RPV)
     Public Sub p_sett_circ_pol(x As Object, y As Object, r As Object, n As Object, colore As Object, k As Object)
         poligono(vertici, contorno.Color, colore, contorno.Width)
     End Sub
 
-    ' un poligono regolare di centro (xc, yc) e raggio lato, con un lato orizzontale in basso
+    ' a regular polygon centered at (xc, yc), radius lato, a horizontal side at the bottom
     Public Sub p_pol_reg(xc As Object, yc As Object, linea As Object, riempi As Object, spessore As Object, lato As Object, nlati As Object, rot As Object)
         poligono(Enumerable.Range(0, nlati).Select(Function(i) New PointF(xc + lato * Math.Cos((90 + 180 / nlati + i * 360 / nlati) * Math.PI / 180), yc + lato * Math.Sin((90 + 180 / nlati + i * 360 / nlati) * Math.PI / 180))).ToArray(), linea, riempi, spessore)
     End Sub
@@ -75,7 +75,7 @@ Module prep_fig
         MainForm.p.Invalidate()
     End Sub
 
-    ' la quadrettatura: ncol x nrig quadretti di dx x dy dal punto (x, y - nrig * dy)
+    ' the grid: ncol x nrig squares of dx x dy from the point (x, y - nrig * dy)
     Public Sub p_reticolo(x As Object, y As Object, dx As Object, dy As Object, nrig As Object, ncol As Object, a7 As Object, a8 As Object, colore As Object, spessore As Object)
         Using g = foglio(), penna As New Pen(CType(colore, Color), spessore / rs)
             For i = 0 To ncol
@@ -92,10 +92,10 @@ Module prep_fig
         disegna_cerchio(x, y, r, sett)
     End Sub
 
-    ' gli insiemi A e B, in pixel della form
+    ' the sets A and B, in the form's pixels
     Public ellissi(1) As RectangleF
 
-    ' gli insiemi A e B disegnati sullo sfondo della form, che le carte trasparenti lasciano vedere
+    ' the sets A and B drawn on the form's background, which the transparent cards let show through
     Public Sub p_2elliss(xa As Object, xb As Object, ya As Object, yb As Object, alt_a As Object, alt_b As Object, larg_a As Object, larg_b As Object, col_a As Object, col_b As Object, spessore As Object)
         ellissi(0) = New RectangleF(xa * rs, ya * rsh, larg_a * rs, alt_a * rsh)
         ellissi(1) = New RectangleF(xb * rs, yb * rsh, larg_b * rs, alt_b * rsh)
@@ -105,7 +105,7 @@ Module prep_fig
         End Using
     End Sub
 
-    ' per disegnare sullo sfondo della form, in pixel; scarica_es lo toglie
+    ' to draw on the form's background, in pixels; scarica_es removes it
     Public Function sfondo() As Graphics
         If MainForm.BackgroundImage Is Nothing Then MainForm.BackgroundImage = New Bitmap(MainForm.ClientSize.Width, MainForm.ClientSize.Height)
         MainForm.Invalidate()
@@ -126,7 +126,7 @@ Module prep_fig
         prep_la.etichette(l2_t, 31, {alt}, {larg_b}, parole_b, {x_b}, ExerciseSession.calc_posy(y_a, passo, UBound(parole_b) + 1, 1), f, al, bordo, {Color.Black}, col_b)
     End Sub
 
-    ' le immagini pt(1..n)
+    ' the images pt(1..n)
     Public Sub p_im(alt As Object, larg As Object, x As Object, y As Object, immagini As Object, modo As Object, puls_am As Object)
         figure(pt, alt, larg, x, y, immagini, modo, {Color.White})
     End Sub
@@ -144,8 +144,8 @@ Module prep_fig
         Next
     End Sub
 
-    ' le immagini del magazzino in pt(1..n), ognuna con l'angolo in basso a sinistra in (x, y) e
-    ' grande quanto l'immagine per la scala
+    ' the image store's pictures in pt(1..n), each with its bottom-left corner at (x, y) and
+    ' as big as the picture times the scale
     Public Sub p_im2(x As Object, y As Object, immagini As Object, scala As Object, tipo As Object)
         Dim n = UBound(immagini)
         Dim imm = Enumerable.Range(0, n + 1).Select(Function(k) mag_imm_picturebox(immagini(k)).Image).ToArray()
@@ -153,7 +153,7 @@ Module prep_fig
         figure(pt, imm.Select(Function(im, k) im.Height * s(k)).ToArray(), imm.Select(Function(im, k) im.Width * s(k)).ToArray(), x, imm.Select(Function(im, k) y(k) - im.Height * s(k)).ToArray(), imm, {PictureBoxSizeMode.StretchImage}, {Color.White})
     End Sub
 
-    ' l'abaco: le palline di ogni asta da sinistra, le aste intere e decimali
+    ' the abacus: beads on each rod from the left, the whole and decimal rods
     Public grani(8) As Integer
     Public aste_i, aste_d As Integer
     Private ReadOnly nomi_aste() As String = {"Th", "H", "T", "U", "t", "h"}
@@ -196,7 +196,7 @@ Module prep_fig
         c.BringToFront()
     End Sub
 
-    ' il numero sull'abaco: un numero, o un testo con la virgola dei decimali ("22,6")
+    ' the number on the abacus: a number, or a text with a decimal comma ("22,6")
     Public Sub abaco_rappr_num(immagini As Object, aste_int As Object, aste_dec As Object, numero As Object)
         Dim v As Decimal = If(TypeOf numero Is String, Decimal.Parse(numero, Globalization.CultureInfo.GetCultureInfo("it-IT")), CDec(numero))
         Dim cifre = CLng(Math.Round(v * 10 ^ aste_dec))
@@ -209,7 +209,7 @@ Module prep_fig
         Next
     End Sub
 
-    ' il valore delle palline
+    ' the beads' value
     Public Function valore_abaco() As Decimal
         Dim v As Decimal = 0
         For k = 1 To aste_i + aste_d
@@ -218,7 +218,7 @@ Module prep_fig
         Return v / CDec(10 ^ aste_d)
     End Function
 
-    ' l'asta k con le sue palline dal basso, e il numero che l'abaco mostra
+    ' rod k with its beads from the bottom, and the number the abacus shows
     Public Sub disegna_asta(k As Integer)
         Dim p = pt(k)
         Dim img As New Bitmap(Math.Max(p.Width, 1), Math.Max(p.Height, 1))
@@ -236,8 +236,8 @@ Module prep_fig
         lt(aste_i + aste_d + 1).Text = valore_abaco().ToString(If(aste_d = 0, "0", "0.00"), Globalization.CultureInfo.InvariantCulture)
     End Sub
 
-    ' il grafico a colonne: l'asse, la base, l'altezza di un'unità, quante unità, dove comincia il
-    ' foglio, le colonne (x, larghezza, valore in unità, colore)
+    ' the bar chart: the axis, the baseline, one unit's height, how many units, where the sheet
+    ' starts, the bars (x, width, value in units, color)
     Public asse_g, base_g, unita_g, cima_g As Single
     Public unita_n As Integer
     Public x_g() As Single
@@ -270,7 +270,7 @@ Module prep_fig
         prep_la.n_l1 = a8 + 1 + n
     End Sub
 
-    ' le colonne sul foglio da disegno, sotto la console, e i numeri dell'asse in l1_t(1..numcol + 1)
+    ' the bars on the drawing sheet, under the console, and the axis numbers in l1_t(1..numcol + 1)
     Private Sub grafico(asse As Single, base As Single, unita As Single, numcol As Integer, pos As Object, xs() As Single, larg As Single, valori As Object, colori As Object, dim_car As Object)
         asse_g = asse
         base_g = base
@@ -304,7 +304,7 @@ Module prep_fig
         MainForm.p.Invalidate()
     End Sub
 
-    ' le carte, scoperte: l'immagine di ognuna
+    ' the cards, face up: the picture of each
     Public facce(10) As Image
 
     ''' <summary>
@@ -325,16 +325,16 @@ Module prep_fig
         Next
     End Sub
 
-    ' la carta k scoperta, o coperta
+    ' card k face up, or face down
     Public Sub gira(k As Integer, scoperta As Boolean)
         p2_t(k).Image = If(scoperta, facce(k), Nothing)
         p2_t(k).BackColor = If(scoperta, Color.White, Color.DarkBlue)
     End Sub
 
-    ' i punti della spezzata che l'allievo disegna, in pixel del foglio
+    ' the points of the pupil's broken line, in the sheet's pixels
     Public punti_linea As New List(Of PointF)
 
-    ' i vertici: i punti senza quello che chiude la figura sul primo
+    ' the vertices: the points but the one closing the figure
     Private Function vertici_linea() As List(Of PointF)
         Dim v = punti_linea.ToList()
         If v.Count > 1 AndAlso v(v.Count - 1) = v(0) Then v.RemoveAt(v.Count - 1)
@@ -357,7 +357,7 @@ Module prep_fig
         Return True
     End Function
 
-    ' se è un poligono convesso: tutte le svolte dalla stessa parte (salvo i vertici allineati)
+    ' whether it is a convex polygon: all turns to the same side (except collinear vertices)
     Public Function val_fig_polig_conv(tol As Object) As Boolean
         Dim v = vertici_linea()
         If Not val_fig_polig(tol) Then Return False
@@ -370,7 +370,7 @@ Module prep_fig
         Return segni.Distinct().Count() = 1
     End Function
 
-    ' l'angolo a ogni vertice, in gradi, sempre dalla stessa parte del giro
+    ' the angle at each vertex, in degrees, always on one side of the path
     Public Function calc_fig_ang() As Object
         Dim v = vertici_linea()
         If v.Count < 3 Then Return New Double() {}
@@ -389,7 +389,7 @@ Module prep_fig
         Return Math.Sqrt((a.X - b.X) ^ 2 + (a.Y - b.Y) ^ 2)
     End Function
 
-    ' se i segmenti ab e cd si tagliano
+    ' whether segments ab and cd cross
     Private Function si_tagliano(a As PointF, b As PointF, c As PointF, d As PointF) As Boolean
         Dim lato = Function(p As PointF, q As PointF, r As PointF) Math.Sign((q.X - p.X) * (r.Y - p.Y) - (q.Y - p.Y) * (r.X - p.X))
         Return lato(a, b, c) * lato(a, b, d) < 0 And lato(c, d, a) * lato(c, d, b) < 0

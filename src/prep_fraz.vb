@@ -3,7 +3,7 @@
 ''' </summary>
 Module prep_fraz
 
-    ' le frazioni già scritte: scarica_es le azzera
+    ' the fractions written: scarica_es resets them
     Public n_fraz As Integer
 
     ''' <summary>
@@ -14,7 +14,7 @@ Module prep_fraz
         tavolette(l2_t, 1, x, y, ncol, nrig, larg, alt, passo_x, passo_y, Math.Round(valore * 10), colore)
     End Sub
 
-    ' come sopra, con tavolette di 10 x 10 quadretti in l3_t(b * 100 + 1 .. b * 100 + 100)
+    ' as above, with tablets of 10 x 10 squares in l3_t(b * 100 + 1 .. b * 100 + 100)
     Public Sub p_tavolette_cent(x As Object, y As Object, ncol As Object, nrig As Object, larg As Object, alt As Object, passo_x As Object, passo_y As Object, valore As Object, colore As Object)
         tavolette(l3_t, 10, x, y, ncol, nrig, larg, alt, passo_x, passo_y, Math.Round(valore * 100), colore)
     End Sub
@@ -37,7 +37,7 @@ Module prep_fraz
         Next
     End Sub
 
-    ' una frazione: il numeratore t7_t(2k - 1) sopra il denominatore t7_t(2k), divisi da lin_t(k)
+    ' a fraction: the numerator t7_t(2k - 1) over the denominator t7_t(2k), split by lin_t(k)
     Public Sub p_fraz_t7(x As Object, y As Object, larg As Object, alt As Object, numeratore As Object, denominatore As Object, col_sfondo As Object, carattere As Object, col_testo As Object)
         n_fraz = n_fraz + 1
         prep_tx.caselle(t7_t, 2 * n_fraz - 1, {alt}, {larg}, {numeratore, denominatore}, {x}, {y, y + alt}, {col_sfondo}, {col_testo}, {carattere})

@@ -3,16 +3,16 @@
 ''' </summary>
 Module prep_la
 
-    ' le etichette l1_t e lt in uso: scarica_es le azzera
+    ' labels l1_t and lt in use: scarica_es resets them
     Public n_l1, n_lt As Integer
 
-    ' etichette l1_t, dopo quelle già in uso; a7 è l'allineamento del testo, a8 il bordo
+    ' labels l1_t, after those already in use; a7 is the text alignment, a8 the border
     Public Sub p_l1_11(alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, a7 As Object, a8 As Object, col_testo As Object, col_sfondo As Object)
         etichette(l1_t, n_l1 + 1, alt, larg, testi, x, y, caratteri, a7, a8, col_testo, col_sfondo)
         n_l1 = n_l1 + UBound(testi) + 1
     End Sub
 
-    ' le etichette serie(da..), una per testo
+    ' the labels serie(da..), one per text
     Public Sub etichette(serie As Object, da As Integer, alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, allinea As Object, bordi As Object, col_testo As Object, col_sfondo As Object)
         prep_tx.caselle(serie, da, alt, larg, testi, x, y, col_sfondo, col_testo, caratteri)
         For k = 0 To UBound(testi)
@@ -21,18 +21,18 @@ Module prep_la
         Next
     End Sub
 
-    ' etichette lt, dopo quelle già in uso (anche dall'abaco)
+    ' labels lt, after those in use (also by the abacus)
     Public Sub p_l(alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, caratteri As Object, bordi As Object, allinea As Object, col_testo As Object)
         etichette(lt, n_lt + 1, alt, larg, testi, x, y, caratteri, allinea, bordi, col_testo, col_sfondo)
         n_lt = n_lt + UBound(testi) + 1
     End Sub
 
-    ' un titolo sopra le risposte
+    ' a heading above the answers
     Public Sub p_l2_7(alt As Object, larg As Object, x As Object, y As Object, testi As Object, dim_car As Object, col_sfondo As Object)
         etichette(l2_t, 1, alt, larg, testi, x, y, {New Font("Arial", dim_car * rsh, FontStyle.Bold)}, {ContentAlignment.MiddleCenter}, {BorderStyle.FixedSingle}, {Color.Black}, col_sfondo)
     End Sub
 
-    ' i nomi degli insiemi, A e B, sullo sfondo della form
+    ' the sets' names, A and B, on the form's background
     Public Sub p_nome_ins(xa As Object, ya As Object, xb As Object, yb As Object, colore As Object)
         Using g = prep_fig.sfondo(), f As New Font("Arial", 16 * rsh, FontStyle.Bold), b As New SolidBrush(CType(colore, Color))
             For Each nome In {("A", xa, ya), ("B", xb, yb)}

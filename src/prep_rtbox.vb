@@ -9,7 +9,7 @@ Module prep_rtbox
         mostra_testo(alt, larg, x, y, col_sfondo, testo_problema(chiave, fine_testo))
     End Sub
 
-    ' un testo da leggere, che scorre se è lungo
+    ' a text to read, scrolling if it is long
     Public Sub mostra_testo(alt As Object, larg As Object, x As Object, y As Object, col_sfondo As Object, testo As String)
         If rtb Is Nothing Then
             rtb = New RichTextBox With {.ReadOnly = True, .BorderStyle = BorderStyle.FixedSingle}

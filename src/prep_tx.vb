@@ -27,12 +27,12 @@ Module prep_tx
         p_t_7(alt, larg, x, y, testi, elem(dim_car, 0), col_sfondo)
     End Sub
 
-    ' le caselle t2_t, dove si scrive liberamente; la larghezza prima dell'altezza
+    ' the boxes t2_t, for free typing; the width before the height
     Public Sub p_t2_7(larg As Object, alt As Object, x As Object, y As Object, col_sfondo As Object, testi As Object, dim_car As Object)
         caselle(t2_t, 1, alt, larg, testi, x, y, col_sfondo, {Color.Black}, {New Font("Arial", dim_car * rsh, FontStyle.Bold)})
     End Sub
 
-    ' le immagini p1_t(1..n) dal magazzino, dietro gli insiemi
+    ' the pictures p1_t(1..n) from the store, behind the sets
     Public Sub p_p1_t_2(alt As Object, larg As Object, x As Object, y As Object, modo As Object, a6 As Object, col_sfondo As Object, immagini As Object)
         prep_fig.figure(p1_t, alt, larg, x, y, CType(immagini, IEnumerable).Cast(Of Object).Select(Function(n) mag_imm_picturebox(n).Image).ToArray(), modo, col_sfondo)
         For k = 1 To UBound(immagini) + 1
@@ -40,7 +40,7 @@ Module prep_tx
         Next
     End Sub
 
-    ' scritte sul foglio da disegno, ognuna col suo angolo in alto a sinistra nel punto (x, y)
+    ' texts on the drawing sheet, each with its top-left corner at the point (x, y)
     Public Sub p_testo3_7(x As Object, y As Object, testi As Object, caratteri As Object, pennelli As Object)
         Using g = Graphics.FromImage(MainForm.p.Image)
             For k = 0 To UBound(testi)
@@ -50,13 +50,13 @@ Module prep_tx
         MainForm.p.Invalidate()
     End Sub
 
-    ' come sopra, con le y già moltiplicate per RPV
+    ' as above, with y already multiplied by RPV
     Public Sub p_testo3_8(x As Object, y As Object, testi As Object, caratteri As Object, pennelli As Object)
         p_testo3_7(x, CType(y, IEnumerable).Cast(Of Object).Select(Function(v) v / RPV).ToArray(), testi, caratteri, pennelli)
     End Sub
 
-    ' le caselle (o le tessere, le etichette) serie(da..), una per testo, col testo dato com'è: gli
-    ' spazi e i ".." sono il posto della risposta
+    ' the boxes (or tiles, labels) serie(da..), one per text, with the text as given: the spaces
+    ' and the ".." are where the answer goes
     Public Sub caselle(serie As Object, da As Integer, alt As Object, larg As Object, testi As Object, x As Object, y As Object, col_sfondo As Object, col_testo As Object, caratteri As Object)
         For k = 0 To UBound(testi)
             With serie(da + k)

@@ -105,7 +105,7 @@ Public Class CheckerTests
                                             ExerciseSession.memorizza(, , , , , , , , , , , "ok")
                                             attiva.att_cerchi_sett(0, 0, 0, 0, 0, 0, 0)
                                         End Sub
-                         ' in alto a destra, poi in basso a sinistra: due settori su uno
+                         ' top right, then bottom left: two sectors where one is asked
                          clic(320, 110)
                          clic(220, 210)
                          conferma()
@@ -126,7 +126,7 @@ Public Class CheckerTests
                          p_l1_11({30}, {44}, {"1", "2", "3", "4"}, {0}, {0}, {New Font("arial", 18 * rsh)}, {2}, {0}, {Color.Black}, {Color.Transparent})
                          sotto_es = 1
                          attiva.att_spost_cart_ins1_ins2_ok({1, 2}, {2, 3}, True)
-                         ' 1 solo in A, 2 nella parte comune, 3 solo in B, 4 fuori
+                         ' 1 only in A, 2 in both, 3 only in B, 4 outside
                          For Each carta In {(1, 60), (2, 258), (3, 460), (4, 600)}
                              l1_t(carta.Item1).Location = New Point(carta.Item2 * rs, 215 * rsh)
                          Next
@@ -167,7 +167,7 @@ Public Class CheckerTests
                          ApriLezione(30)
                          Forma.inizio.PerformClick()
                          Dim foglio = CType(Forma.p.Image, Bitmap)
-                         ' AC, da (160, 300) a (360, 300): 10 cm; una riga della quadrettatura ogni 20
+                         ' AC, from (160, 300) to (360, 300): 10 cm; a grid line every 20
                          Assert.Equal(Color.Red.ToArgb(), foglio.GetPixel(260 * rs, 300 * rsh).ToArgb())
                          Assert.NotEqual(0, foglio.GetPixel(400 * rs, 310 * rsh).A)
                          Assert.Equal(0, foglio.GetPixel(410 * rs, 310 * rsh).A)
@@ -182,18 +182,18 @@ Public Class CheckerTests
                             prep_fig.punti_linea.Add(New PointF(punti(k), punti(k + 1)))
                         Next
                     End Sub
-        ' un quadrato in senso orario, chiuso sul primo punto
+        ' a square, clockwise, closed on its first point
         linea({0, 0, 100, 0, 100, 100, 0, 100, 0, 0})
         Assert.True(prep_fig.val_fig_polig(5) And prep_fig.val_fig_polig_conv(5))
         Assert.Equal({90.0, 90.0, 90.0, 90.0}, prep_fig.calc_fig_ang())
-        ' una punta di freccia, in senso orario: un solo angolo rientrante, di 270 gradi
+        ' an arrowhead, clockwise: a single reflex angle, of 270 degrees
         linea({0, 0, 50, 50, 100, 0, 50, 100, 0, 0})
         Assert.True(prep_fig.val_fig_polig(5))
         Assert.False(prep_fig.val_fig_polig_conv(5))
         Assert.Equal(270, CType(prep_fig.calc_fig_ang(), Double()).Max(), 6)
         Assert.Equal(1, CType(prep_fig.calc_fig_ang(), Double()).Count(Function(a) a >= 180))
         Assert.Equal(360, prep_fig.calc_fig_somma_ang(), 6)
-        ' una linea aperta e un nodo a farfalla non sono poligoni
+        ' an open line and a bow tie are not polygons
         linea({0, 0, 100, 0, 100, 100, 0, 100})
         Assert.False(prep_fig.val_fig_polig(5))
         linea({0, 0, 100, 100, 100, 0, 0, 100, 0, 0})

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Threading
 
-' un solo programma, una prova alla volta
+' one program, one test at a time
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -13,7 +13,7 @@ Public Module Programma
     Private avviata As MainForm
     Private ui As Thread
 
-    ' la form del programma
+    ' the program's form
     Public ReadOnly Property Forma As MainForm
         Get
             Return Avvia()
@@ -25,8 +25,8 @@ Public Module Programma
             ui = New Thread(Sub() Global.MathExercises.My.MyApplication.Main(New String() {})) With {.IsBackground = True}
             ui.SetApartmentState(ApartmentState.STA)
             ui.Start()
-            ' la form ha il suo thread (prima Invoke girerebbe su questo): si attende che partenza
-            ' abbia aperto la schermata -1
+            ' the form has its own thread (before, Invoke would run here): wait until partenza
+            ' has opened screen -1
             Do Until Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).InvokeRequired
                 Thread.Sleep(100)
             Loop
@@ -38,14 +38,14 @@ Public Module Programma
         Return avviata
     End Function
 
-    ' chiude il programma, perché il suo thread non sia interrotto a metà all'uscita
+    ' closes the program, so that its thread is not cut off halfway at exit
     Public Sub Chiudi()
         If avviata Is Nothing Then Exit Sub
         avviata.Invoke(Sub() Application.Exit())
         ui.Join(10000)
     End Sub
 
-    ' esegue sul thread del programma
+    ' runs on the program's thread
     Public Sub Su(azione As Action)
         Avvia().Invoke(azione)
     End Sub
@@ -54,30 +54,30 @@ Public Module Programma
         Return CType(Avvia().Invoke(valore), T)
     End Function
 
-    ' un clic del tasto sinistro sul controllo
+    ' a left-button click on the control
     Public Sub Clic(c As Control, Optional tasto As MouseButtons = MouseButtons.Left)
         Clic(c, New Point(2, 2), tasto)
     End Sub
 
-    ' un clic nel punto del controllo
+    ' a click at punto in the control
     Public Sub Clic(c As Control, punto As Point, Optional tasto As MouseButtons = MouseButtons.Left)
         avviata.mouse_giu(c, New MouseEventArgs(tasto, 1, punto.X, punto.Y, 0))
         avviata.mouse_su(c, New MouseEventArgs(tasto, 1, punto.X, punto.Y, 0))
     End Sub
 
-    ' il tasto Enter, come lo riceve la form
+    ' the Enter key, as the form receives it
     Public Sub Invio()
         GetType(MainForm).GetMethod("ProcessCmdKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(avviata, New Object() {New Message(), Keys.Enter})
     End Sub
 
-    ' batte i caratteri, come li riceve la form
+    ' types the text, as the form receives it
     Public Sub Batti(testo As String)
         For Each c In testo
             avviata.tasto(avviata, New KeyPressEventArgs(c))
         Next
     End Sub
 
-    ' trascina il controllo, preso alla sua estremità destra, finché il suo angolo è nel punto
+    ' drags the control, held at its right end, until its corner is at the point
     Public Sub Trascina(c As Control, verso As Point)
         Dim presa As New Point(c.Width - 3, c.Height \ 2)
         avviata.mouse_giu(c, New MouseEventArgs(MouseButtons.Left, 1, presa.X, presa.Y, 0))
@@ -85,7 +85,7 @@ Public Module Programma
         avviata.mouse_su(c, New MouseEventArgs(MouseButtons.Left, 1, presa.X, presa.Y, 0))
     End Sub
 
-    ' lo stato privato di un modulo del programma
+    ' the private state of a program module
     Public Function Campo(modulo As Type, nome As String) As Object
         Return modulo.GetField(nome, BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
     End Function
@@ -100,7 +100,7 @@ Public Module Programma
     ''' armed checker expects. With sbaglia, the first answer is first given wrong and must be refused.
     ''' </summary>
     Public Sub Risolvi(sbaglia As Boolean)
-        ' lo stato dei controlli di risposta è letto solo dopo che l'esercizio li ha armati
+        ' the checkers' state is read only after the exercise has armed them
         azzera()
         avviata.inizio.PerformClick()
         For passo = 1 To 1000
@@ -128,7 +128,7 @@ Public Module Programma
                     Invio()
                 Next
             ElseIf Campo(GetType(attiva), "risp") IsNot Nothing Then
-                ' la colonna a tempo, dalla cella attesa in giù
+                ' the timed column, from the expected cell down
                 Dim cella = Campo(GetType(attiva), "cella")
                 If sbaglia Then tt(cella).Text &= "#" : Invio() : Respinta() : tt(cella).Text = tt(cella).Tag
                 For k = cella To 10
@@ -144,7 +144,7 @@ Public Module Programma
                     Clic(serie(k))
                 Next
             ElseIf Campo(GetType(attiva), "carte_s") IsNot Nothing Then
-                ' ogni frase sul blocco, prima di loro, che ha lo stesso testo
+                ' each phrase onto the block, before them, with the same text
                 If sbaglia Then Invio() : Respinta()
                 Dim carte = Campo(GetType(attiva), "carte_s")
                 Dim blocchi = l1_t.Skip(1).Take(carte(0) - 1).ToList()
@@ -155,7 +155,7 @@ Public Module Programma
                 Next
                 Invio()
             ElseIf Campo(GetType(attiva), "ins_a_s") IsNot Nothing Then
-                ' ogni carta in un posto libero della parte giusta del diagramma
+                ' each card to a free spot in the right part of the diagram
                 If sbaglia Then Invio() : Respinta()
                 Dim a = Campo(GetType(attiva), "ins_a_s"), b = Campo(GetType(attiva), "ins_b_s")
                 Dim usati As New List(Of Point)
@@ -170,7 +170,7 @@ Public Module Programma
                 Next
                 Invio()
             ElseIf Campo(GetType(attiva), "ordine_m") IsNot Nothing Then
-                ' dopo aver distribuito le carte, la lezione va avanti da sé
+                ' once the cards are dealt, the lesson goes on by itself
                 Invio()
                 GetType(attiva).GetField("ordine_m", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
                 Continue For
@@ -194,13 +194,13 @@ Public Module Programma
                 Next
                 Invio()
             ElseIf Campo(GetType(attiva), "bersaglio_g") IsNot Nothing Then
-                ' la colonna all'altezza del valore chiesto
+                ' the bar at the height of the value asked
                 If sbaglia Then Invio() : Respinta()
                 Dim valore As Double = Campo(GetType(attiva), "bersaglio_g")
                 Clic(avviata.p, New Point((prep_fig.asse_g + 5) * rs, (prep_fig.base_g - valore * prep_fig.unita_g - prep_fig.cima_g) * rsh))
                 Invio()
             ElseIf Campo(GetType(attiva), "spessore_l") > 0 Then
-                ' si disegnano poligoni, convessi o con uno, due o tre vertici rientranti, finché uno va
+                ' draws polygons, convex or with one, two or three reflex vertices, until one passes
                 For Each lati In {3, 4, 5, 6, 7, 8}
                     For Each rientranti As Integer() In {New Integer() {}, New Integer() {0}, New Integer() {0, 3}, New Integer() {0, 2, 4}}
                         If avviata.inizio.Enabled Or rientranti.Any(Function(i) i >= lati) Then Continue For
@@ -216,18 +216,18 @@ Public Module Programma
                 Dim colorare As Integer = Campo(GetType(attiva), "colorare")
                 Dim settori As Integer = Campo(GetType(attiva), "settori")
                 Dim r As Integer = Campo(GetType(attiva), "raggio")
-                ' una frazione che i cerchi non possono mostrare: si va avanti
+                ' a fraction the circles cannot show: go on
                 If Campo(GetType(attiva), "sc_c") = colorare Then Invio() : azzera() : Continue For
                 If sbaglia Then Invio() : Respinta()
                 For k = 0 To colorare - 1
-                    ' il punto a metà del settore k Mod settori del cerchio k \ settori
+                    ' the middle point of sector k Mod settori of circle k \ settori
                     Dim a = (-90 + (k Mod settori + 0.5) * 360 / settori) * Math.PI / 180
                     Dim c = k \ settori
                     Clic(avviata.p, New Point((cerchi_x(c) + r / 2 * Math.Cos(a)) * rs, (Campo(GetType(attiva), "cerchi_y")(c) + r / 2 * Math.Sin(a)) * rsh))
                 Next
                 Invio()
             ElseIf strisce.Any() Then
-                ' la lezione conta da sé le strisce colorate: si provano i numeri vicini a quello dato
+                ' the lesson counts the colored strips itself: numbers near the given one are tried
                 Dim c0 = strisce.Count(Function(c) c.BackColor <> Color.White)
                 If sbaglia Then Invio() : Respinta()
                 For d = 1 To strisce.Length
@@ -255,7 +255,7 @@ Public Module Programma
         Assert.Fail("The lesson did not end")
     End Sub
 
-    ' il vertice i di un poligono di centro (280, 250) sul foglio, rientrante o no, in pixel del foglio
+    ' vertex i of a polygon centered at (280, 250) on the sheet, reflex or not, in the sheet's pixels
     Private Function Poligono(lati As Integer, i As Integer, rientrante As Boolean) As Point
         Dim a = (-90 + i * 360 / lati) * Math.PI / 180
         Dim r = If(rientrante, 50, 150)
@@ -274,7 +274,7 @@ Public Module Programma
         GetType(attiva).GetField("bersaglio", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, -1D)
     End Sub
 
-    ' dalla schermata -1 al menu, poi alla lezione n
+    ' from screen -1 to the menu, then to lesson n
     Public Sub ApriLezione(n As Integer)
         n_intervento = -1
         comincia()
@@ -285,7 +285,7 @@ Public Module Programma
         Clic(CardTiles(n))
     End Sub
 
-    ' scrive le risposte nelle celle da..da+n-1 della colonna, ognuna seguita da Enter
+    ' writes the answers in cells da..da+n-1 of the column, each followed by Enter
     Public Sub Scrivi(da As Integer, ParamArray risposte() As String)
         For k = 0 To UBound(risposte)
             tt(da + k).Text &= risposte(k)
@@ -295,7 +295,7 @@ Public Module Programma
 
 End Module
 
-' tutte le prove in una raccolta, che alla fine chiude il programma
+' all tests in one collection, which closes the program at the end
 <CollectionDefinition("programma")>
 Public Class ProgrammaAperto
     Implements ICollectionFixture(Of Chiusura)

@@ -41,7 +41,7 @@ Public Class ScreensTests
                      End Sub)
     End Sub
 
-    ' dalla schermata -1 a quella del pulsante k
+    ' from screen -1 to that of button k
     Private Sub ApriSchermata(k As Integer)
         n_intervento = -1
         comincia()
