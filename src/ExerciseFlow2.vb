@@ -84,7 +84,7 @@ Module ExerciseFlow2
                     scarica_es()
                     p_cons8("Match each angle with its measure.", 90, 14, 12, 1, True, spieg_ass, 2)
                     ' green card k goes beside yellow card chiave(k)
-                    p_ass_vert_l2_12(10, 180, 150, 190, 36, 340, 90, 14, {"acute angle =", "right angle =", "obtuse angle =", "straight angle =", "concave angle =", "full angle ="}, {"180°", "less than 90°", "360°", "90°", "more than 180°", "between 90° and 180°"}, {Color.Yellow}, {Color.LawnGreen})
+                    p_ass_vert_l2_12(10, 180, 150, 220, 36, 340, 70, 14, {"acute angle =", "right angle =", "obtuse angle =", "straight angle =", "concave angle =", "full angle ="}, {"180°", "less than 90°", "360°", "90°", "more than 180°", "between 90° and 180°"}, {Color.Yellow}, {Color.LawnGreen})
                     att_ass_l2({4, 1, 6, 2, 5, 3})
                 End If
             Case Is > 1

@@ -11,7 +11,7 @@ Module ExerciseRunner4
                     scarica_es()
                     p_cons8("Match each quadrilateral with what tells it apart.", 90, 14, 12, 1, True, spieg_ass, 2)
                     ' green card k goes beside yellow card chiave(k)
-                    p_ass_vert_l2_12(10, 180, 140, 290, 36, 260, 90, 14, {"square =", "rectangle =", "rhombus =", "trapezium ="}, {"4 equal sides, no right angle", "4 equal sides and 4 right angles", "only two sides parallel", "opposite sides equal, 4 right angles"}, {Color.Yellow}, {Color.LawnGreen})
+                    p_ass_vert_l2_12(10, 180, 140, 290, 36, 260, 90, 12, {"square =", "rectangle =", "rhombus =", "trapezium ="}, {"4 equal sides, no right angle", "4 equal sides and 4 right angles", "only two sides parallel", "opposite sides equal, 4 right angles"}, {Color.Yellow}, {Color.LawnGreen})
                     att_ass_l2({3, 1, 4, 2})
                 End If
             Case Is > 1

@@ -13,7 +13,7 @@ Module Intervention04
                             scarica_es()
                             prep_cons.p_cons8("Find the decomposition of each number and match the two cards.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                             ' green card k is the decomposition of yellow number chiave(k)
-                            p_ass_vert_l2_12(10, 160, 70, 180, 30, 320, 80, 14, {"2345", "4523", "3452", "5234", "2543"}, {"3000+400+50+2", "2000+300+40+5", "2000+500+40+3", "4000+500+20+3", "5000+200+30+4"}, {Color.Yellow}, {Color.Magenta})
+                            p_ass_vert_l2_12(10, 160, 70, 180, 30, 320, 80, 14, {"2345", "4523", "3452", "5234", "2543"}, {"3000+400+50+2", "2000+300+40+5", "2000+500+40+3", "4000+500+20+3", "5000+200+30+4"}, {Color.Yellow}, {Color.LawnGreen})
                             att_ass_l2({3, 1, 5, 2, 4})
                         End If
                     Case Is > 1
@@ -31,7 +31,7 @@ Module Intervention04
                             scarica_es()
                             prep_cons.p_cons8("Find the decomposition of each number and match the two cards. Watch the zeros.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                             ' green card k is the decomposition of yellow number chiave(k)
-                            p_ass_vert_l2_12(10, 160, 70, 180, 30, 320, 80, 14, {"3040", "3400", "3004", "4300", "4030"}, {"3000+400", "4000+300", "3000+40", "4000+30", "3000+4"}, {Color.Yellow}, {Color.Magenta})
+                            p_ass_vert_l2_12(10, 160, 70, 180, 30, 320, 80, 14, {"3040", "3400", "3004", "4300", "4030"}, {"3000+400", "4000+300", "3000+40", "4000+30", "3000+4"}, {Color.Yellow}, {Color.LawnGreen})
                             att_ass_l2({2, 4, 1, 5, 3})
                         End If
                     Case Is > 1
@@ -49,7 +49,7 @@ Module Intervention04
                             scarica_es()
                             prep_cons.p_cons8("Break down the following numbers as in the example.", 90, 18, 12, 6, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                             ' the first card is the example: answers go from the second one down
-                            p_t({34}, {400}, {"4213 = 4000+200+10+3", "3521 =", "6054 =", "7306 =", "8040 =", "9005 =", "1234 ="}, ExerciseSession.calc_posx(80, 105, 7, 1), ExerciseSession.calc_posy(110, 45, 7, 1), {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
+                            p_t({34}, {400}, {"4213 = 4000+200+10+3", "3521 = ", "6054 = ", "7306 = ", "8040 = ", "9005 = ", "1234 = "}, ExerciseSession.calc_posx(80, 105, 7, 1), ExerciseSession.calc_posy(110, 45, 7, 1), {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
                             att_scrivi_tab_t_3({"3000+500+20+1", "6000+50+4", "7000+300+6", "8000+40", "9000+5", "1000+200+30+4"}, {2, 3, 4, 5, 6, 7}, tt, True)
                         End If
                     Case Is > 1
@@ -67,7 +67,7 @@ Module Intervention04
                             scarica_es()
                             prep_cons.p_cons8("Write the number that each decomposition makes, as in the example.", 90, 18, 12, 6, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                             ' the first card is the example: answers go from the second one down
-                            p_t({34}, {400}, {"4000+300+20+1 = 4321", "5000+600+70+8 =", "2000+50+3 =", "9000+900 =", "1000+1 =", "7000+80 ="}, ExerciseSession.calc_posx(80, 105, 6, 1), ExerciseSession.calc_posy(110, 45, 6, 1), {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
+                            p_t({34}, {400}, {"4000+300+20+1 = 4321", "5000+600+70+8 = ", "2000+50+3 = ", "9000+900 = ", "1000+1 = ", "7000+80 = "}, ExerciseSession.calc_posx(80, 105, 6, 1), ExerciseSession.calc_posy(110, 45, 6, 1), {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
                             att_scrivi_tab_t_3({"5678", "2053", "9900", "1001", "7080"}, {2, 3, 4, 5, 6}, tt, True)
                         End If
                     Case Is > 1

@@ -6,7 +6,7 @@ Module Intervention12
 
     Private Sub esercizio01()
         ' 3, 7 and 10 tenths: the last variant colors the whole tablet
-        colora_tavoletta(Choose([Variant], "Color 3 tenths of this tablet and then press 'Enter'.", "Color 7 tenths of this tablet.", "Color 10 tenths of this tablet: how much of the tablet is it?"), False, Choose([Variant], 3, 7, 10))
+        colora_tavoletta(Choose([Variant], "Color 3 tenths of this tablet and then press 'Enter'.", "Color 7 tenths of this tablet.", "Color 10 tenths of this tablet."), False, Choose([Variant], 3, 7, 10))
     End Sub
 
     Private Sub esercizio02()

@@ -17,7 +17,7 @@ Module Intervention15
                             lin_t(2).visible = False
                             p_p1_t_2({280}, {550}, {10}, {100}, {PictureBoxSizeMode.StretchImage}, {1}, {Color.Transparent}, {94})
                             p_nome_ins(30, 140, 500, 140, Color.Cyan)
-                            p_l1_11({30}, {100}, {"small red ball", "red cube", "blue ball", "red hat", "green ball", "blue cube", "big red ball", "yellow hat", "white ball", "red car"}, calc_posx(1, 104, 2, 5), calc_posy(400, 60, 2, 5), {New Font("arial", 12 * rsh, FontStyle.Bold)}, {2}, New Integer(0) {}, {Color.Black}, {Color.Transparent})
+                            p_l1_11({40}, {100}, {"small red ball", "red cube", "blue ball", "red hat", "green ball", "blue cube", "big red ball", "yellow hat", "white ball", "red car"}, calc_posx(1, 104, 2, 5), calc_posy(400, 60, 2, 5), {New Font("arial", 12 * rsh, FontStyle.Bold)}, {2}, New Integer(0) {}, {Color.Black}, {Color.Transparent})
                             att_spost_cart_ins1_ins2_ok({1, 2, 4, 7, 10}, {1, 3, 5, 7, 9}, True)
                         End If
                     Case Is > 1

@@ -9,11 +9,11 @@ Module Intervention16
             Case 1
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
-                    prep_cons.p_cons8("Read the problem and write on the white label, in one line, the operations that solve it (do not write the result), then press 'Enter'.", 90, 14, 12, 2, True, "", 1)
+                    prep_cons.p_cons8("Read the problem and write on the white label, in one line, the operations that solve it (write x for times, not the result), then press 'Enter'.", 90, 14, 12, 2, True, "", 1)
                     prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_108", "f.i.n.e.108")
                     ' any right order of addends and factors counts, with or without "="
                     prep_tx.p_t2_7({300}, {40}, {60}, {300}, {Color.White}, {""}, 18)
-                    attiva_scrivi.att_scrivi_etich_mult_t2_2({"5x24+3x12=", "3x12+5x24=", "24x5+3x12=", "5x24+12x3=", "24x5+12x3=", "3x12+24x5=", "12x3+5x24=", "12x3+24x5=", "5x24+3x12", "3x12+5x24", "24x5+3x12", "5x24+12x3", "24x5+12x3", "3x12+24x5", "12x3+5x24", "12x3+24x5"}, 1)
+                    attiva_scrivi.att_scrivi_etich_mult_t2_2({"5x24+36=", "36+5x24=", "24x5+36=", "36+24x5=", "5x24+36", "36+5x24", "24x5+36", "36+24x5"}, 1)
                 End If
             Case Is > 1
                 attiva_scrivi.att_scrivi_etich_mult_t2_2(0, 0)
@@ -27,8 +27,8 @@ Module Intervention16
                     scarica_es()
                     prep_cons.p_cons8("Read the problem and write the answers on the yellow cards. Press 'Enter' after each answer.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                     prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_108", "f.i.n.e.108")
-                    prep_tx.p_t({35}, {520}, {"Markers in the 5 boxes = ", "Markers in the 3 boxes = ", "Markers in all = "}, ExerciseSession.calc_posx(20, 0, 3, 1), ExerciseSession.calc_posy(270, 60, 3, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
-                    attiva_scrivi.att_scrivi_tab_t_3({"120", "36", "156"}, {1, 2, 3}, tt, True)
+                    prep_tx.p_t({35}, {520}, {"Markers in the 5 boxes = ", "Markers in all = "}, ExerciseSession.calc_posx(20, 0, 2, 1), ExerciseSession.calc_posy(270, 60, 2, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
+                    attiva_scrivi.att_scrivi_tab_t_3({"120", "156"}, {1, 2}, tt, True)
                 End If
             Case Is > 1
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)

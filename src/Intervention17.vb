@@ -54,7 +54,7 @@ Module Intervention17
             Case 1
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
-                    p_cons8("Read the problem and complete its diagram: drag each number on the right into its box, then press 'Enter'.", 90, 14, 12, 2, True, spieg_spost_im, 2)
+                    p_cons8("Read the problem and complete its diagram: drag each number on the right into its box, then press 'Enter'.", 90, 14, 12, 2, True, "Drag each green number into its box of the diagram, then press 'Enter'.", 2)
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, chiave, chiave.Replace("probl_", "f.i.n.e."))
                     ' the diagram's empty boxes: their text, white on white, is the number that goes
                     ' in them
@@ -91,7 +91,7 @@ Module Intervention17
             Case 1
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
-                    prep_cons.p_cons8("Now work out the operations of the diagram and write their results.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
+                    prep_cons.p_cons8("Now work out the two operations that solve the problem and write their results.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                     prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, chiave, chiave.Replace("probl_", "f.i.n.e."))
                     prep_tx.p_t({35}, {520}, {"Result of the first operation = ", "Result of the second operation = "}, ExerciseSession.calc_posx(20, 0, 2, 1), ExerciseSession.calc_posy(270, 60, 2, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
                     attiva_scrivi.att_scrivi_tab_t_3(risposte, {1, 2}, tt, True)

@@ -57,7 +57,7 @@ Module Intervention24
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("These are 12 apples in 4 equal groups of 3. How many apples are 3/4 of them?", 90, 14, 12, 1, True, "", 3)
-                    p_l1_11({40}, {40}, {"●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●"}, calc_posx(60, 60, 1, 12), calc_posy(130, 60, 1, 12), {New Font("arial", 22 * rsh, FontStyle.Bold)}, {32}, {0}, {Color.Red, Color.Red, Color.Red, Color.Green, Color.Green, Color.Green, Color.Red, Color.Red, Color.Red, Color.Green, Color.Green, Color.Green}, {Color.Transparent})
+                    p_l1_11({40}, {40}, {"●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●", "●"}, calc_posx(60, 60, 2, 6), calc_posy(130, 60, 2, 6), {New Font("arial", 22 * rsh, FontStyle.Bold)}, {32}, {0}, {Color.Red, Color.Red, Color.Red, Color.Green, Color.Green, Color.Green, Color.Red, Color.Red, Color.Red, Color.Green, Color.Green, Color.Green}, {Color.Transparent})
                     SetupChoices({50}, {120}, calc_posx(60, 140, 1, 3), calc_posy(420, 0, 1, 3), 18, {"9", "3", "4"})
                     att_risposta_c(1, True)
                 End If

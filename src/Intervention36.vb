@@ -28,8 +28,8 @@ Module Intervention36
                     scarica_es()
                     prep_cons.p_cons8("Read the problem and write the answers on the yellow cards. Press 'Enter' after each answer.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                     prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_117", "f.i.n.e.117")
-                    prep_tx.p_t({35}, {520}, {"Euros for the meat = ", "Euros for the fish = ", "Euros spent = ", "Change in euros = "}, ExerciseSession.calc_posx(20, 0, 4, 1), ExerciseSession.calc_posy(270, 60, 4, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
-                    attiva_scrivi.att_scrivi_tab_t_3({"36", "30", "66", "34"}, {1, 2, 3, 4}, tt, True)
+                    prep_tx.p_t({35}, {520}, {"Euros for the meat = ", "Euros spent = ", "Change in euros = "}, ExerciseSession.calc_posx(20, 0, 3, 1), ExerciseSession.calc_posy(270, 60, 3, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
+                    attiva_scrivi.att_scrivi_tab_t_3({"36", "66", "34"}, {1, 2, 3}, tt, True)
                 End If
             Case Is > 1
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
@@ -43,8 +43,8 @@ Module Intervention36
                     scarica_es()
                     prep_cons.p_cons8("Read the problem and write the answers on the yellow cards. Press 'Enter' after each answer.", 90, 14, 12, 2, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                     prep_rtbox.p_rtb(150, 560, 0, 90, Color.Yellow, "probl_118", "f.i.n.e.118")
-                    prep_tx.p_t({35}, {520}, {"Pupils in the 6 classes = ", "Pupils in the 4 classes = ", "Pupils in the school = ", "Pupils who stay at school = "}, ExerciseSession.calc_posx(20, 0, 4, 1), ExerciseSession.calc_posy(270, 60, 4, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
-                    attiva_scrivi.att_scrivi_tab_t_3({"132", "100", "232", "184"}, {1, 2, 3, 4}, tt, True)
+                    prep_tx.p_t({35}, {520}, {"Pupils in the 6 classes = ", "Pupils in the school = ", "Pupils who stay at school = "}, ExerciseSession.calc_posx(20, 0, 3, 1), ExerciseSession.calc_posy(270, 60, 3, 1), {Color.Yellow}, {Color.Black}, {New Font("Arial", 14 * rsh, FontStyle.Bold)})
+                    attiva_scrivi.att_scrivi_tab_t_3({"132", "232", "184"}, {1, 2, 3}, tt, True)
                 End If
             Case Is > 1
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)

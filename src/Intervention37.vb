@@ -11,7 +11,7 @@ Module Intervention37
                     scarica_es()
                     p_cons8("Match each weight on the yellow cards with the way it is found.", 90, 14, 12, 1, True, spieg_ass, 2)
                     ' green card k goes beside yellow card chiave(k)
-                    p_ass_vert_l2_12(10, 180, 170, 220, 36, 330, 90, 14, {"gross weight =", "net weight =", "tare ="}, {"gross weight - tare", "gross weight - net weight", "net weight + tare"}, {Color.Yellow}, {Color.LawnGreen})
+                    p_ass_vert_l2_12(10, 180, 170, 220, 36, 330, 90, 12, {"gross weight =", "net weight =", "tare ="}, {"gross weight - tare", "gross weight - net weight", "net weight + tare"}, {Color.Yellow}, {Color.LawnGreen})
                     att_ass_l2({2, 3, 1})
                 End If
             Case Is > 1

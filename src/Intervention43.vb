@@ -27,7 +27,7 @@ Module Intervention43
                             For CardIndex = 1 To 80
                                 CardTiles(CardIndex).Visible = False
                             Next
-                            SetupChoices({50}, {200}, calc_posx(130, 0, 3, 1), calc_posy(330, 60, 3, 1), 16, {"5/8", "3/5", "8/3"})
+                            SetupChoices({50}, {120}, calc_posx(430, 0, 3, 1), calc_posy(200, 60, 3, 1), 16, {"5/8", "3/5", "8/3"})
                             att_risposte_c({1}, True)
                         End If
                     Case Is > 1

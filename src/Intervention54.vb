@@ -11,10 +11,10 @@ Module Intervention54
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
-                            p_cons8("Perform the multiplication in columns: write the result digit by digit where the red cursor is, from right to left, and follow the messages.", 90, 14, 12, 9, True, spieg_operaz, 1)
+                            p_cons8("Perform the multiplication in columns: write the result digit by digit where the red cursor is, from right to left, and follow the messages." & vbCrLf & "4 x 5 = 20: write 0 and carry 2.", 120, 14, 12, 9, True, spieg_operaz, 1)
                             p_operaz(150, 150, 40, 40, 6, 5, {"2.", "3", "5", "x", "4", "="}, {2, 3, 4, 5, 4, 5}, {2, 2, 2, 2, 3, 3}, {2}, {4}, {4}, 20, 1)
                             ' the result from right to left; the decimal point reaches the units digit
-                            att_operaz_virgola({"0", "4", "9", "."}, {4, 3, 2, 2}, {4, 4, 4, 4}, {0}, New Object() {"4 x 5 = 20: write 0 and carry 2.", "4 x 3 + 2 = 14: write 4 and carry 1.", "4 x 2 + 1 = 9: write 9.", "Place the decimal point: the result has as many decimal digits as the factors, that is two."}, {0, 1, 2, 3}, 6, 5, 1)
+                            att_operaz_virgola({"0", "4", "9", "."}, {4, 3, 2, 2}, {4, 4, 4, 4}, {0}, New Object() {"4 x 3 + 2 = 14: write 4 and carry 1.", "4 x 2 + 1 = 9: write 9.", "Place the decimal point: the result has as many decimal digits as the factors, that is two."}, {1, 2, 3}, 6, 5, 1)
                         End If
                     Case Is > 1
                         att_operaz_virgola(0, 0, 0, 0, 0, 0, 0, 0, 0)
@@ -24,10 +24,10 @@ Module Intervention54
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
-                            p_cons8("Perform this multiplication in columns in the same way.", 90, 14, 12, 9, True, spieg_operaz, 1)
+                            p_cons8("Perform this multiplication in columns in the same way." & vbCrLf & "3 x 6 = 18: write 8 and carry 1.", 90, 14, 12, 9, True, spieg_operaz, 1)
                             p_operaz(150, 150, 40, 40, 5, 5, {"1.", "6", "x", "3", "="}, {2, 3, 4, 3, 4}, {2, 2, 2, 3, 3}, {2}, {4}, {3}, 20, 1)
                             ' the result from right to left; the decimal point reaches the units digit
-                            att_operaz_virgola({"8", "4", "."}, {3, 2, 2}, {4, 4, 4}, {0}, New Object() {"3 x 6 = 18: write 8 and carry 1.", "3 x 1 + 1 = 4: write 4.", "Place the decimal point: the result has one decimal digit, like the factor 1.6."}, {0, 1, 2}, 5, 5, 1)
+                            att_operaz_virgola({"8", "4", "."}, {3, 2, 2}, {4, 4, 4}, {0}, New Object() {"3 x 1 + 1 = 4: write 4.", "Place the decimal point: the result has one decimal digit, like the factor 1.6."}, {1, 2}, 5, 5, 1)
                         End If
                     Case Is > 1
                         att_operaz_virgola(0, 0, 0, 0, 0, 0, 0, 0, 0)
@@ -74,8 +74,8 @@ Module Intervention54
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Work out the multiplications and write the results.", 90, 14, 12, 1, True, spieg_scrivi_tab_t_3, 1)
-                    p_t({40}, {320}, {"2.5 x 3 = ", "0.5 x 8 = ", "1.2 x 4 = ", "3.05 x 2 = "}, calc_posx(100, 0, 4, 1), calc_posy(130, 60, 4, 1), {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
-                    att_scrivi_tab_t_3({"7.5", "4", "4.8", "6.1"}, {1, 2, 3, 4}, tt, True)
+                    p_t({40}, {320}, {"2.5 x 3 = ", "0.5 x 7 = ", "1.2 x 4 = ", "3.05 x 3 = "}, calc_posx(100, 0, 4, 1), calc_posy(130, 60, 4, 1), {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * rsh, FontStyle.Bold)})
+                    att_scrivi_tab_t_3({"7.5", "3.5", "4.8", "9.15"}, {1, 2, 3, 4}, tt, True)
                 End If
             Case Is > 1
                 att_scrivi_tab_t_3(0, 0, 0, 0)

@@ -12,7 +12,7 @@ Module Intervention56
                     prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_127", "f.i.n.e.127")
                     prep_la.p_l1_11({30}, {550}, {"Which intermediate unknowns must you find?", "How many euros does Anna spend?", "How many euros are left?"}, ExerciseSession.calc_posx(5, 200, 3, 1), ExerciseSession.calc_posy(220, 95, 3, 1), {New Font("Arial", 11 * rsh, FontStyle.Bold)}, {1}, {1}, {Color.Red}, {Color.Transparent})
                     ' three answers per question, counted from 1 row by row
-                    prep_cb.SetupChoices({40}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 12, {"Only the cost of the cap", "The cost of the T-shirts and the total spent", "The money Anna has", "24 euros", "21 euros", "33 euros", "26 euros", "17 euros", "41 euros"})
+                    prep_cb.SetupChoices({55}, {180}, ExerciseSession.calc_posx(5, 185, 3, 3), ExerciseSession.calc_posy(255, 95, 3, 3), 11, {"Only the cost of the cap", "The cost of the T-shirts and the total spent", "The money Anna has", "24 euros", "21 euros", "33 euros", "26 euros", "17 euros", "41 euros"})
                     att_risp.att_risposte_c({2, 6, 8}, True)
                 End If
             Case Is > 1

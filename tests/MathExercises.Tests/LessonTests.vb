@@ -165,6 +165,50 @@ Public Class LessonTests
                      End Sub)
     End Sub
 
+    <Theory>
+    <InlineData(15, 1)>
+    <InlineData(24, 3)>
+    <InlineData(29, 1)>
+    <InlineData(37, 1)>
+    <InlineData(40, 2)>
+    <InlineData(56, 1)>
+    Public Sub CardsShowTheirTextsWholeInTheExerciseArea(n As Integer, e As Integer)
+        Programma.Su(Sub()
+                         Salta(n, e, 1)
+                         For Each c As Control In Forma.Controls
+                             If Not c.Visible Or {Forma.inizio, Forma.ok, Forma.conta_es, Forma.t_spieg, Forma.ReturnButton}.Contains(c) Then Continue For
+                             Assert.True(c.Right <= 565 * rs And c.Bottom <= Forma.ClientSize.Height, c.Name & " lies outside the exercise area")
+                             If TypeOf c Is Label Or TypeOf c Is Button Then Assert.True(Intero(c), "The card is cut: " & c.Text)
+                         Next
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lesson54ShowsItsInstructionFirstAndProductsWithAllTheirDecimals()
+        Programma.Su(Sub()
+                         Salta(54, 1, 1)
+                         Assert.StartsWith("Perform the multiplication", Forma.Controls("cons").Text)
+                         Salta(54, 3, 1)
+                         Dim risp = Campo(GetType(attiva_scrivi), "risp")
+                         For k = 1 To 4
+                             Dim f() As String = Split(Replace(tt(k).Text, " =", ""), " x ")
+                             Dim prodotto As Decimal = Decimal.Parse(f(0), Globalization.CultureInfo.InvariantCulture) * Decimal.Parse(f(1), Globalization.CultureInfo.InvariantCulture)
+                             Assert.Equal(prodotto.ToString(Globalization.CultureInfo.InvariantCulture), risp(k - 1))
+                         Next
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lesson4CardsAreGreenAndDecompositionsWrittenAsInTheExample()
+        Programma.Su(Sub()
+                         Salta(4, 1, 1)
+                         Assert.Equal(Color.LawnGreen, l2_t(31).BackColor)
+                         Salta(4, 3, 1)
+                         Batti("3000+500+20+1")
+                         Assert.Equal("3521 = 3000+500+20+1", tt(2).Text)
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub Lesson41ShowsItsMessageAndReturnLeadsBack()
         Programma.Su(Sub()

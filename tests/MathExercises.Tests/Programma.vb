@@ -105,11 +105,7 @@ Public Module Programma
         avviata.inizio.PerformClick()
         For passo = 1 To 1000
             If Not avviata.inizio.Visible And Not avviata.ok.Visible Then Exit Sub
-            ' the instruction shows whole in the console
-            Dim cons = avviata.Controls("cons")
-            Using g = cons.CreateGraphics()
-                Assert.True(g.MeasureString(cons.Text, cons.Font, cons.ClientSize.Width - cons.Padding.Horizontal).Height <= cons.ClientSize.Height - cons.Padding.Vertical + 1, "The instruction is cut: " & cons.Text)
-            End Using
+            Assert.True(Intero(avviata.Controls("cons")), "The instruction is cut: " & avviata.Controls("cons").Text)
             If avviata.inizio.Enabled Then
                 avviata.inizio.PerformClick()
                 Continue For
@@ -292,6 +288,13 @@ Public Module Programma
         Loop
         Clic(CardTiles(n))
     End Sub
+
+    ' whether the text of the label or button shows whole, as the form draws it
+    Public Function Intero(c As Control) As Boolean
+        Using g = c.CreateGraphics()
+            Return g.MeasureString(c.Text, c.Font, c.ClientSize.Width - c.Padding.Horizontal - If(TypeOf c Is Button, 8, 0)).Height <= c.ClientSize.Height - c.Padding.Vertical + 1
+        End Using
+    End Function
 
     ' the lesson n at exercise e, variant v, as after 'Start'
     Public Sub Salta(n As Integer, e As Integer, v As Integer)
