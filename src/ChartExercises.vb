@@ -332,7 +332,7 @@ Module ChartExercises
                         Call p_cons2(testo, True)
 
                         l1_t([Variant] + 12).ForeColor = Color.Cyan
-                        Dim posye As Object = 90
+                        Dim posye As Object = 80
                         Dim posy As Object = 50
                         Dim detfr As Object = 400
                         Dim rx As Object = 6
@@ -694,7 +694,7 @@ Module ChartExercises
                                      spieg_graf_ok, 2)
                         ' The offset is 13 here: l1_t(15) for the first bar, then 16 onward.
                         l1_t([Variant] + 13).ForeColor = Color.Cyan
-                        Dim posye As Object = 10
+                        Dim posye As Object = 100
                         Dim posy As Object = 50
                         Dim detfr As Object = 400
                         Dim rx As Object = 9

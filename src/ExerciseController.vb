@@ -277,7 +277,7 @@ Module ExerciseController
                         End Select
                     Case Is > 1
                         'attivazione_risposte
-                        att_risposte_l1({4}, False)
+                        att_risposte_l1(0, 0)
                 End Select
 
 

@@ -311,7 +311,7 @@ Module ExerciseController5
                                 Dim ar_val = {"1 mm", "1 cm", "1 dm", "1 m"}
 
                                 ro = 50 : co = 180 : rx = 120 : cx = 120 : py = 40 : px = 300 : cw = 80 : su = 20
-                                sx = {"1", "2", "3", "4", "5"}
+                                sx = {"1", "2", "3", "4"}
                                 cs = {ar_val(3), ar_val(1), ar_val(0), ar_val(2)}
                                 Dim mg = {Color.Yellow}, mg2 = {Color.LawnGreen}
                                 p_ass_vert_l2_12(ro, co, rx, cx, py, px, cw, su, sx, cs, mg, mg2)

@@ -150,9 +150,8 @@ Module ExerciseFlow
                                 If Math.Abs(somma_ang - (UBound(dim_ang) + 1 - 2) * 180) >= 2 Then tipo_oraria = "a_oraria"
                                 For CardIndex = 0 To UBound(dim_ang)
                                     If tipo_oraria = "oraria" Then
-                                        ' In this orientation an angle of exactly 180 counts as
-                                        ' concave.
-                                        If dim_ang(CardIndex) >= 180 Then ang_conc += 1
+                                        ' An angle of exactly 180 is straight, not concave.
+                                        If dim_ang(CardIndex) > 180 Then ang_conc += 1
                                     End If
                                 Next CardIndex
                                 For CardIndex = 0 To UBound(dim_ang)
@@ -305,7 +304,7 @@ Module ExerciseFlow
                                 If Math.Abs(somma_ang - (UBound(dim_ang) + 1 - 2) * 180) >= 2 Then tipo_oraria = "a_oraria"
                                 For CardIndex = 0 To UBound(dim_ang)
                                     If tipo_oraria = "oraria" Then
-                                        If dim_ang(CardIndex) >= 180 Then ang_conc += 1
+                                        If dim_ang(CardIndex) > 180 Then ang_conc += 1
                                     End If
                                 Next CardIndex
                                 For CardIndex = 0 To UBound(dim_ang)

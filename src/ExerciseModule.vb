@@ -249,7 +249,6 @@ Private Sub esercizio01()
 					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					cella = memorizza(, , , , , , , , True)
 					ev = memorizza(, , , , , , , True)
-					Stop
 					If pro = "f" Then
 						If p_s_e = "mousemove" Then
 							If MainForm.Controls.Item(cella).tag = "marcato" Then 'solo celle marcato

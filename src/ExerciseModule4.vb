@@ -195,7 +195,7 @@ Module ExerciseModule4
                                 '                  larg rtb  alt rtb   pos x  pos y  colore     chiave    e-testo
                                 prep_rtbox.p_rtb(220, 560, 0, 80, Color.Yellow, "probl_84", "f.i.n.e.84")
                                 '                           larg lab  alt lab  pos x pos y                      testo   	         colore sfondo
-                                prep_la.p_l2_7({20}, {100}, {200}, {230}, {"Operations"}, 10, {Color.LightCyan})
+                                prep_la.p_l2_7({20}, {100}, {200}, {330}, {"Operations"}, 10, {Color.LightCyan})
                                 ' testo*********************************************************************************
                                 Dim risp_1 = "Probl. N°1       "
                                 Dim risp_2 = "Probl. N°2       "

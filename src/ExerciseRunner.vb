@@ -49,7 +49,7 @@ Module ExerciseRunner
 
                     End If
                 Case > 1
-                    att_ass_l2({2, 5, 3, 4, 6, 1})
+                    att_ass_l2({2, 3, 1})
 
             End Select
         End If
@@ -117,7 +117,7 @@ Module ExerciseRunner
 
                     End If
                 Case > 1
-                    att_ass_l2({2, 5, 3, 4, 6, 1})
+                    att_ass_l2({5, 2, 1, 4, 3})
             End Select
         End If
     End Sub
@@ -184,7 +184,7 @@ Module ExerciseRunner
 
                     End If
                 Case > 1
-                    att_ass_l2({2, 5, 3, 4, 6, 1})
+                    att_ass_l2({2, 4, 1, 3})
 
             End Select
         End If

@@ -475,7 +475,7 @@ Module ExerciseRunner10
                             att_risposte_c({3}, True)
                         End If
                     Case Is > 1
-                        att_risposte_c({1}, True)
+                        att_risposte_c({3}, True)
                 End Select
             Case 3
                 Select Case sotto_es

@@ -334,7 +334,7 @@ Module ExerciseRunner6
                             Dim altgraf As Object = 75
                             Dim alt_bar As Object = 5
                             Dim pos_bar_x As Object = 50
-                            Dim lar_bar As Object = 400
+                            Dim lar_bar As Object = 440
                             Dim lun_b As Object = 16
                             Dim dist_b As Object = 5
                             Dim al_b As Object = 20
@@ -367,7 +367,7 @@ Module ExerciseRunner6
                             Dim alt_bar As Object = 5
                             Dim altgraf As Object = 75
                             Dim pos_bar_x As Object = 50
-                            Dim lar_bar As Object = 400
+                            Dim lar_bar As Object = 440
                             Dim lun_b As Object = 16
                             Dim dist_b As Object = 5
                             Dim al_b As Object = 20

@@ -194,7 +194,7 @@ Module ExerciseRunner9
                     Dim testo As String() = {"3.", "5", "3", "4", "x", "2.", "4", "="}
                     Dim azioni As Integer() = {3, 4, 5, 6, 7, 5, 6, 7}
                     Dim ordini As Integer() = {2, 2, 2, 2, 2, 3, 3, 3}
-                    Dim riff1 As Integer() = {2, 2}
+                    Dim riff1 As Integer() = {3, 2}
                     Dim riff2 As Integer() = {4, 6}
                     Dim ris As Integer() = {5, 5}
                     Dim tipo = 1

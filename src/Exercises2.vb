@@ -247,7 +247,7 @@ Module Exercises2
                             Dim colore() = {Color.Black}
                             Dim fonts() = {New Font("arial", 22 * rsh, FontStyle.Bold)}
                             p_l({50}, {383}, {"7.8 + 6.25 + 0.01 ="}, {110}, {130}, {Color.Orange}, fonts, {2}, {1}, colore)
-                            p_operaz(150, 200, 40, 40, 7, 6, {"7.", "8,", "+"}, {3, 4, 6}, {2, 2, 2}, {2}, {5}, {5}, 20, 0)
+                            p_operaz(150, 200, 40, 40, 7, 6, {"7.", "8", "+"}, {3, 4, 6}, {2, 2, 2}, {2}, {5}, {5}, 20, 0)
                             att_operaz_2({"6", ".", "2", "5", "+", "0", ".", "0", "1", "=", "6", "0", "4", ".", "1"}, {3, 3, 4, 5, 6, 3, 3, 4, 5, 6, 5, 4, 3, 3, 2}, {3, 3, 3, 3, 3, 4, 4, 4, 4, 4, 5, 5, 5, 5, 5}, {10}, New Object() {"Insert the decimal comma.", "Now enter the other digits.", "Insert the decimal comma."}, {0}, 7, 6, 1)
                         End If
                     Case > 1

@@ -210,6 +210,24 @@ Public Class LessonTests
     End Sub
 
     <Fact>
+    Public Sub SlotsLabelsAndOperationsStandAsTheirExercisesDescribe()
+        Programma.Su(Sub()
+                         ' lesson 50, exercise 9: a yellow slot for each of the four green cards
+                         Salta(50, 9, 1)
+                         Assert.Equal(4, l2_t.Skip(1).Take(30).Count(Function(c) c IsNot Nothing AndAlso c.Visible))
+                         ' lesson 57, exercise 3: the Operations label below the problem
+                         Salta(57, 3, 1)
+                         Assert.True(l2_t(1).Top >= Forma.Controls("rtb").Bottom, "The label lies on the problem")
+                         ' lesson 53, exercise 6: the line under the factors starts at their first column
+                         Salta(53, 6, 1)
+                         Assert.Equal(op_t(3).Left, lin_t(1).Left)
+                         ' lesson 32, exercise 7: the first addend is 7.8
+                         Salta(32, 7, 1)
+                         Assert.Equal("7.8", op_t(10).Text & op_t(11).Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Lesson41ShowsItsMessageAndReturnLeadsBack()
         Programma.Su(Sub()
                          ApriLezione(41)
