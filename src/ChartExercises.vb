@@ -56,7 +56,7 @@ Module ChartExercises
                         ' has 5.
                         DIDASCALIEE = New String() {"Giulia", "Marco", "6", "5"}
                         Dim PosXE As Object = New Integer() {1, 2, 3, 4}
-                        Dim STR2 As Object = WriteTarget
+                        Dim STR2 As Object = tt
                         ' Each entry is the text that follows the '..' slot on the card with the
                         ' same index. The '.' completes the '...' of the first two cards, and the
                         ' last two cards end at the slot.
@@ -124,7 +124,7 @@ Module ChartExercises
                         ' 12 and employees 3, as in VALORI.
                         DIDASCALIEE = New String() {"housewife", "professional", "12", "3"}
                         Dim PosXE As Object = New Integer() {1, 2, 3, 4}
-                        Dim STR2 As Object = WriteTarget
+                        Dim STR2 As Object = tt
                         Dim PREPOS As Object = New String() {".", ".", "", ""}
                         Dim POSTOS As Object = New Integer() {2, 2, 2, 2}
                         Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, PosXE, STR2, PREPOS, POSTOS, True)
@@ -193,7 +193,7 @@ Module ChartExercises
                         ' answers are raw heights, not the scaled VALORI.
                         DIDASCALIEE = New String() {"Bianco", "Maiella", "4810", "3269"}
                         Dim PosXE As Object = New Integer() {1, 2, 3, 4}
-                        Dim STR2 As Object = WriteTarget
+                        Dim STR2 As Object = tt
                         ' The tails repeat the card text after the slot word for word, so a change
                         ' to a card must be made here too.
                         Dim PREPOS As Object = New String() {".", ".", " meters. (4810 – 3899 – 3269)", " meters. (4810 – 3899 – 3269)"}

@@ -464,7 +464,7 @@ Module ExerciseController
 
 
                                 'scrivi_risposte
-                                att_scrivi_tab_ucase_t_3({"No"}, {1}, WriteTarget, True)
+                                att_scrivi_tab_ucase_t_3({"No"}, {1}, tt, True)
                         End Select
                     Case Is > 1
                         'scrivi_risposte

@@ -82,7 +82,7 @@ Module ExerciseController5
                                 ' question in sx.
                                 a = {"10", "100", "1000"}
                                 b = {1, 2, 3}
-                                c = WriteTarget
+                                c = tt
                                 d = {"", "", ""}
                                 Dim e = {2, 2, 2}
                                 Dim f = True
@@ -362,7 +362,7 @@ Module ExerciseController5
                                 ' lists must keep the same order and length.
                                 a = {"30", "120", "1230", "600", "1200", "1000", "6000", "16000", "30000", "123000"}
                                 b = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                                c = WriteTarget
+                                c = tt
                                 d = {" xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx"}
                                 Dim e = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
                                 Dim f = True
@@ -492,7 +492,7 @@ Module ExerciseController5
                                 ' 34 dm = 3400 mm (times 100).
                                 a = {"30", "130", "40", "60", "1200", "1000", "600", "170", "3400", "1200"}
                                 b = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                                c = WriteTarget
+                                c = tt
                                 d = {" xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx"}
                                 Dim e = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
                                 Dim f = True

@@ -556,7 +556,7 @@ Module ExerciseFlow3
                                     "t"
                                 }
 
-                                att_scrivi_tab_t_3(sx2, num_psx, WriteTarget, True)
+                                att_scrivi_tab_t_3(sx2, num_psx, tt, True)
 
                         End Select
 

@@ -206,7 +206,7 @@ Module ExerciseRunner
 
                         ' Expected answers are strings in question order: 1 hm = 10 dam, 1 km =
                         ' 100 dam, 1 km = 10 hm, 1 hm = 100 m, 1 km = 1000 m.
-                        att_scrivi_tab_t_3({"10", "100", "10", "100", "1000"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"10", "100", "10", "100", "1000"}, {1, 2, 3, 4, 5}, tt, True)
 
 
                     End If
@@ -229,7 +229,7 @@ Module ExerciseRunner
                         p_t_7({35}, {500}, calc_posx(30, 68, 5, 1), calc_posy(140, 80, 5, 1), {"3 dam, how many meters do they correspond to?   ", "5 dam, how many meters do they correspond to?   ", "10 dam, how many meters do they correspond to?   ", "13 dam, how many meters do they correspond to?   ", "25 dam, how many meters do they correspond to?   "}, 12, {Color.Yellow})
 
                         ' Each answer is the decameter count times 10, e.g. 13 dam = 130 m.
-                        att_scrivi_tab_t_3({"30", "50", "100", "130", "250"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"30", "50", "100", "130", "250"}, {1, 2, 3, 4, 5}, tt, True)
 
                     End If
                 Case > 1
@@ -251,7 +251,7 @@ Module ExerciseRunner
                         p_t_7({35}, {400}, calc_posx(80, 68, 5, 1), calc_posy(140, 80, 5, 1), {"5 hm, how many meters do they correspond to?   ", "9 hm, how many meters do they correspond to?   ", "12 hm, how many meters do they correspond to?   ", "24 hm, how many meters do they correspond to?   ", "36 hm, how many meters do they correspond to?   "}, 14, {Color.Yellow})
 
                         ' Each answer is the hectometer count times 100, e.g. 12 hm = 1200 m.
-                        att_scrivi_tab_t_3({"500", "900", "1200", "2400", "3600"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"500", "900", "1200", "2400", "3600"}, {1, 2, 3, 4, 5}, tt, True)
 
                     End If
                 Case > 1
@@ -273,7 +273,7 @@ Module ExerciseRunner
                         p_t_7({35}, {400}, calc_posx(80, 68, 5, 1), calc_posy(140, 80, 5, 1), {"1 km, how many meters do they correspond to?   ", "4 km, how many meters do they correspond to?   ", "14 km, how many meters do they correspond to?   ", "37 km, how many meters do they correspond to?   ", "58 km, how many meters do they correspond to?   "}, 14, {Color.Yellow})
 
                         ' Each answer is the kilometre count times 1000, e.g. 37 km = 37000 m.
-                        att_scrivi_tab_t_3({"1000", "4000", "14000", "37000", "58000"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"1000", "4000", "14000", "37000", "58000"}, {1, 2, 3, 4, 5}, tt, True)
 
 
                     End If
@@ -296,7 +296,7 @@ Module ExerciseRunner
                         p_t_7({35}, {400}, calc_posx(80, 68, 5, 1), calc_posy(140, 80, 5, 1), {"1 hm, how many decameters do they correspond to?   ", "4 hm, how many decameters do they correspond to?   ", "14 hm, how many decameters do they correspond to?   ", "37 hm, how many decameters do they correspond to?   ", "58 hm, how many decameters do they correspond to?   "}, 14, {Color.Yellow})
 
                         ' Each answer is the hectometer count times 10, e.g. 37 hm = 370 dam.
-                        att_scrivi_tab_t_3({"10", "40", "140", "370", "580"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"10", "40", "140", "370", "580"}, {1, 2, 3, 4, 5}, tt, True)
 
 
                     End If
@@ -319,7 +319,7 @@ Module ExerciseRunner
                         p_t_7({35}, {400}, calc_posx(80, 68, 5, 1), calc_posy(140, 80, 5, 1), {"1 km, how many decameters do they correspond to?   ", "4 km, how many decameters do they correspond to?   ", "14 km, how many decameters do they correspond to?   ", "37 km, how many decameters do they correspond to?   ", "58 km, how many decameters do they correspond to?   "}, 14, {Color.Yellow})
 
                         ' Each answer is the kilometre count times 100, e.g. 14 km = 1400 dam.
-                        att_scrivi_tab_t_3({"100", "400", "1400", "3700", "5800"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"100", "400", "1400", "3700", "5800"}, {1, 2, 3, 4, 5}, tt, True)
 
 
                     End If
@@ -341,7 +341,7 @@ Module ExerciseRunner
                         p_t_7({35}, {400}, calc_posx(80, 68, 5, 1), calc_posy(140, 80, 5, 1), {"1 km, how many hectometers do they correspond to?   ", "4 km, how many hectometers do they correspond to?   ", "14 km, how many hectometers do they correspond to?   ", "37 km, how many hectometers do they correspond to?   ", "58 km, how many hectometers do they correspond to?   "}, 14, {Color.Yellow})
 
                         ' Each answer is the kilometre count times 10, e.g. 58 km = 580 hm.
-                        att_scrivi_tab_t_3({"10", "40", "140", "370", "580"}, {1, 2, 3, 4, 5}, WriteTarget, True)
+                        att_scrivi_tab_t_3({"10", "40", "140", "370", "580"}, {1, 2, 3, 4, 5}, tt, True)
 
                     End If
                 Case > 1

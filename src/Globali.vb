@@ -54,13 +54,6 @@ Module Globali
     Public lin_t(18) As Label
     Public mag_imm_picturebox(377) As PictureBox
 
-    ' the cells of p_t, p_t_7 and p_t_7_bis are read under both names
-    Public ReadOnly Property WriteTarget As Object
-        Get
-            Return tt
-        End Get
-    End Property
-
     ' element i (from 0) of a series of values; a shorter series repeats its last
     Public Function elem(serie As Object, i As Integer) As Object
         Return serie(Math.Min(i, UBound(serie)))
