@@ -5,7 +5,6 @@ Module AbacusExercises
                 Select Case sotto_es
                     Case 1
                         Dim state = memorizza(, , , , , , , , , , , True)
-                        Dim stored = memorizza(, , , , , , , , , , , , , True)
                         ' The setup runs only when the stored state is "inizio". Otherwise this
                         ' sub-step does nothing.
                         If state = "inizio" Then
@@ -43,7 +42,6 @@ Module AbacusExercises
     End Sub
     Private Sub esercizio02()
         Dim state = memorizza(, , , , , , , , , , , True)
-        Dim stored = memorizza(, , , , , , , , , , , , , True)
         Select Case [Variant]
             Case 1, 2, 3, 4
                 Select Case sotto_es
@@ -204,7 +202,6 @@ Module AbacusExercises
     End Sub
     Private Sub esercizio05()
         Dim state = memorizza(, , , , , , , , , , , True)
-        Dim stored = memorizza(, , , , , , , , , , , , , True)
         Select Case [Variant]
             Case 1, 2, 3, 4, 5, 6, 7, 8
                 Select Case sotto_es

@@ -9,7 +9,6 @@ Module ChartExercises
             Select Case sotto_es
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
-                    Dim uaa As Object = memorizza(, , , , , , , , , , , , , True)
 
                     ' The screen is built only when memorizza returns "inizio"; any other value
                     ' leaves sub-step 1 drawing nothing.
@@ -81,7 +80,6 @@ Module ChartExercises
             Select Case sotto_es
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
-                    Dim uaa As Object = memorizza(, , , , , , , , , , , , , True)
 
                     If str1 = "inizio" Then
                         Dim testo As Object
@@ -145,7 +143,6 @@ Module ChartExercises
             Select Case sotto_es
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
-                    Dim uaa As Object = memorizza(, , , , , , , , , , , , , True)
 
                     If str1 = "inizio" Then
                         Dim testo As Object

@@ -2,9 +2,8 @@ Module ExerciseController2
     Private Sub esercizio01()
         If [Variant] = 1 Or [Variant] = 3 Or [Variant] = 5 Or [Variant] = 7 Then
             If sotto_es = 1 Then
-                Dim t_lis, v As Object
+                Dim t_lis As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "inizio" Then
                     ' Clears what the previous exercise left on screen before the tablets are
                     ' drawn.
@@ -154,9 +153,8 @@ Module ExerciseController2
     Private Sub esercizio02()
         If [Variant] = 1 Or [Variant] = 3 Or [Variant] = 5 Or [Variant] = 7 Or [Variant] = 9 Or [Variant] = 11 Or [Variant] = 13 Or [Variant] = 15 Then
             If sotto_es = 1 Then
-                Dim t_lis, v As Object
+                Dim t_lis As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "inizio" Then
                     ExerciseSession.scarica_es()
                     Dim sc_1, sc_2 As Object
@@ -283,9 +281,8 @@ Module ExerciseController2
     Private Sub esercizio03()
         If [Variant] = 1 Or [Variant] = 3 Or [Variant] = 5 Or [Variant] = 7 Then
             If sotto_es = 1 Then
-                Dim t_lis, v As Object
+                Dim t_lis As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "inizio" Then
                     ExerciseSession.scarica_es()
                     Dim sc_1, sc_2 As Object
@@ -401,9 +398,8 @@ Module ExerciseController2
     Private Sub esercizio04()
         If [Variant] = 1 Or [Variant] = 3 Or [Variant] = 5 Or [Variant] = 7 Then
             If sotto_es = 1 Then
-                Dim t_lis, v As Object
+                Dim t_lis As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "inizio" Then
                     ExerciseSession.scarica_es()
                     Dim sc_1, sc_2 As Object
@@ -513,9 +509,8 @@ Module ExerciseController2
     Private Sub esercizio05()
         If [Variant] = 1 Or [Variant] = 3 Or [Variant] = 5 Or [Variant] = 7 Or [Variant] = 9 Or [Variant] = 11 Or [Variant] = 13 Or [Variant] = 15 Then
             If sotto_es = 1 Then
-                Dim t_lis, v As Object
+                Dim t_lis As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "inizio" Then
                     ExerciseSession.scarica_es()
                     Dim sc_1, sc_2 As Object
@@ -635,9 +630,8 @@ Module ExerciseController2
     Private Sub esercizio06()
         If [Variant] = 1 Or [Variant] = 3 Or [Variant] = 5 Or [Variant] = 7 Then
             If sotto_es = 1 Then
-                Dim t_lis, v As Object
+                Dim t_lis As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "inizio" Then
                     ExerciseSession.scarica_es()
                     Dim sc_1, sc_2 As Object

@@ -9,7 +9,6 @@ Module ExerciseController3
                         ' The grid is built only when this stored value reads "inizio"; any other
                         ' value leaves the current screen untouched.
                         Dim tem_inizio = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No, No, No)
-                        Dim tem_ans = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No)
                         If tem_inizio = "inizio" Then
                             prep_cons.p_cons8("Complete the rows by always adding 1 cent to the starting numbers, as you can see in the example already completed in the first row.", 90, 18, 12, 1, Si, prep_testo.spieg_scrivi, 1)
                             ' The 25 texts and the 25 colours are read in rows of five. A
@@ -55,7 +54,6 @@ Module ExerciseController3
                 Select Case sotto_es
                     Case 1
                         Dim tem_inizio = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No, No, No)
-                        Dim tem_ans = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No)
                         If tem_inizio = "inizio" Then
                             prep_cons.p_cons8("Complete the rows by always subtracting 1 cent from the starting numbers, as you can see in the example already completed in the first row.", 90, 18, 12, 2, Si, prep_testo.spieg_scrivi, 1)
                             prep_tx.p_t({45}, {95}, {"0.32", "0.31", "0.3", "0.29", "0.28",
@@ -90,7 +88,6 @@ Module ExerciseController3
                 Select Case sotto_es
                     Case 1
                         Dim tem_inizio = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No, No, No)
-                        Dim tem_ans = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No)
                         If tem_inizio = "inizio" Then
                             prep_cons.p_cons8("Complete the rows by always adding 1 tenth to the starting numbers, as you can see in the example already completed in the first row.", 90, 18, 12, 3, Si, prep_testo.spieg_scrivi, 1)
                             prep_tx.p_t({45}, {95}, {"0.7", "0.8", "0.9", "1", "1.1",
@@ -125,7 +122,6 @@ Module ExerciseController3
                 Select Case sotto_es
                     Case 1
                         Dim tem_inizio = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No, No, No)
-                        Dim tem_ans = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No)
                         If tem_inizio = "inizio" Then
                             prep_cons.p_cons8("Complete the rows by always subtracting 1 tenth from the starting numbers, as you can see in the example already completed in the first row.", 90, 18, 12, 4, Si, prep_testo.spieg_scrivi, 1)
                             prep_tx.p_t({45}, {95}, {"2.3", "2.2", "2.1", "2", "1.9",
@@ -160,7 +156,6 @@ Module ExerciseController3
                 Select Case sotto_es
                     Case 1
                         Dim tem_inizio = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No, No, No)
-                        Dim tem_ans = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No)
                         If tem_inizio = "inizio" Then
                             prep_cons.p_cons8("Complete the rows by always adding 1 to the starting numbers, as you can see in the example already completed in the first row.", 90, 18, 12, 4, Si, prep_testo.spieg_scrivi, 1)
                             prep_tx.p_t({45}, {95}, {"0.6", "1.6", "2.6", "3.6", "4.6",
@@ -194,7 +189,6 @@ Module ExerciseController3
                 Select Case sotto_es
                     Case 1
                         Dim tem_inizio = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No, No, No)
-                        Dim tem_ans = ExerciseSession.memorizza(No, No, No, No, No, No, No, No, No, No, No, No, No, Si, No, No, No, No, No)
                         If tem_inizio = "inizio" Then
                             prep_cons.p_cons8("Complete the rows by always subtracting 1 from the starting numbers, as you can see in the example already completed in the first row.", 90, 18, 12, 4, Si, prep_testo.spieg_scrivi, 1)
                             prep_tx.p_t({45}, {95}, {"6.3", "5.3", "4.3", "3.3", "2.3",
