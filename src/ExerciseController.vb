@@ -10,11 +10,10 @@ Module ExerciseController
             Case 1
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
-                        ' stato is read before the second memorizza call. Only the value "inizio"
+                        ' Only the stored value "inizio"
                         ' builds the screen; any other value builds nothing. Every Variant below
                         ' follows the same pattern.
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' Out of cards 1 to 16, set A is 1 to 11 (below 12) and set B is 8 to
                             ' 16 (above 7). Cards 8 to 11 appear in both key arrays, so they
@@ -57,7 +56,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -77,7 +75,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key is 8 to 16. Cards keep their positions from Variant 1, so
                             ' card index equals the number shown.
@@ -104,7 +101,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key is 8, 9, 10 and 11: the numbers that are both below 12 and
                             ' above 7.
@@ -128,7 +124,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key is all 16 cards, since every number from 1 to 16 is either
                             ' below 12 or above 7.
@@ -152,7 +147,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key is 1 to 7: numbers below 12 but not above 7.
                             Case "inizio"
@@ -175,7 +169,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key is 12 to 16: numbers above 7 but not below 12.
                             Case "inizio"
@@ -197,7 +190,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key is the union minus the intersection: 1 to 7 plus 12 to 16,
                             ' 12 cards in all.
@@ -227,7 +219,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' Of cards 1 to 24, A holds the 12 even numbers and B the 8 multiples
                             ' of 3; 6, 12, 18 and 24 are in both. The label list, the 3 and 8 grid
@@ -264,7 +255,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key 6, 12, 18, 24 is the multiples of 6 up to 24.
                             Case "inizio"
@@ -285,7 +275,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The key holds 12 + 8 − 4 = 16 cards: every number up to 24 that is a
                             ' multiple of 2 or of 3.
@@ -319,7 +308,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' 6 is in neither key array, because it is neither below 6 nor above
                             ' 6. A is 1 to 5 and B is 7 to 24, so the two sets share no element.
@@ -357,7 +345,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' Keys are card positions in the label list, not values: 1 is
                             ' "dolphin", 5 "frog", 8 "toad". Frog and toad are in both arrays,
@@ -395,7 +382,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -419,7 +405,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -453,7 +438,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -478,7 +462,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' Keys are positions in the 12-word list. Positions 5, 6 and 10 appear
                             ' in both arrays, which decides the answers to Variants 2 and 3.
@@ -512,7 +495,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -538,7 +520,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' Variants 3, 4 and 5 create no tiles. They only restyle and relabel
                             ' CardTiles(1) and CardTiles(2), and in this sub only Variant 2 calls
@@ -569,7 +550,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -597,7 +577,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -630,7 +609,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' The list alternates singular and plural, so the plural nouns sit at
                             ' the even positions 2 to 12, matching the B key.
@@ -664,7 +642,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -692,7 +669,6 @@ Module ExerciseController
                 Select Case sotto_es                        'sotto esercizio
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' Card 5 is the only card in both key arrays, so A and B are joined by
                             ' a single shared element.
@@ -726,7 +702,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             Case "inizio"
                                 'consegna_evidenziata_spiegazione
@@ -750,7 +725,6 @@ Module ExerciseController
                 Select Case sotto_es
                     Case 1
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        memorizza(, , , , , , , , , , , , , True)
                         Select Case stato
                             ' This Variant relabels the two tiles that p_c made in Variant 2
                             ' instead of creating new ones, so Variant 2 has to come first. The
