@@ -181,8 +181,7 @@ Module AbacusExercises
                             Dim posX = calc_posx(1, 185, 1, 3)
                             Dim posY = calc_posy(535, 60, 1, 3)
                             Dim colors(0) As Color : colors(0) = Color.DarkGray
-                            Dim buttonTexts As Object : buttonTexts = answers
-                            p_c(heights, widths, buttonTexts, posX, posY, colors, fonts)
+                            p_c(heights, widths, answers, posX, posY, colors, fonts)
                             ' The index is 1-based into the button order built above, and it
                             ' always lands on answerA, the correct reading of shownNumber. Variant
                             ' 2 lays out {B, C, A}, so 3 selects "twenty" for 20. Variant 3 lays

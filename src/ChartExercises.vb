@@ -36,7 +36,6 @@ Module ChartExercises
 
 
                         PosX = New Integer() {550}
-                        Dim PosYE As Object = New Integer() {30}
                         ' The last two arguments, 4 × 1, give one slot for each of the four cards.
                         POSXFR = calc_posx(2, 68, 4, 1)
                         POSYFR = calc_posy(450, 35, 4, 1)
@@ -46,22 +45,19 @@ Module ChartExercises
                                                                   "The smallest families are those of Luca and ...",
                                                                   "How many members are in Giulia’s family?   ..",
                                                                   "How many members are in Sara’s family?     .."}
-                        Dim ALTEFE As Object = New Integer() {12}
-                        Call p_t_7_bis(PosYE, PosX, POSXFR, POSYFR, DIDASCALIEE, ALTEFE, COLOREE)
+                        Call p_t_7_bis(New Integer() {30}, PosX, POSXFR, POSYFR, DIDASCALIEE, New Integer() {12}, COLOREE)
 
 
                         ' Answers line up with the cards by index and come from VALORI. Giulia has
                         ' the most (6), Marco ties Luca for the fewest (3), Giulia has 6 and Sara
                         ' has 5.
                         DIDASCALIEE = New String() {"Giulia", "Marco", "6", "5"}
-                        Dim PosXE As Object = New Integer() {1, 2, 3, 4}
-                        Dim STR2 As Object = tt
                         ' Each entry is the text that follows the '..' slot on the card with the
                         ' same index. The '.' completes the '...' of the first two cards, and the
                         ' last two cards end at the slot.
                         Dim PREPOS As Object = New String() {".", ".", "", ""}
                         Dim POSTOS As Object = New Integer() {2, 2, 2, 2}
-                        Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, PosXE, STR2, PREPOS, POSTOS, True)
+                        Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, New Integer() {1, 2, 3, 4}, tt, PREPOS, POSTOS, True)
 
                     End If
                 ' Later sub-steps pass zeros in every position. The answers and cards are supplied
@@ -105,7 +101,6 @@ Module ChartExercises
 
 
                         PosX = New Integer() {550}
-                        Dim PosYE As Object = New Integer() {30}
                         POSXFR = calc_posx(2, 68, 4, 1)
                         POSYFR = calc_posy(450, 35, 4, 1)
 
@@ -114,18 +109,15 @@ Module ChartExercises
                                                                   "The least common job among the mothers is ...",
                                                                   "How many mothers are housewives?    ..",
                                                                   "How many mothers are employees?     .."}
-                        Dim ALTEFE As Object = New Integer() {12}
-                        Call p_t_7_bis(PosYE, PosX, POSXFR, POSYFR, DIDASCALIEE, ALTEFE, COLOREE)
+                        Call p_t_7_bis(New Integer() {30}, PosX, POSXFR, POSYFR, DIDASCALIEE, New Integer() {12}, COLOREE)
 
 
                         ' Housewife is highest (12) and professional lowest (2). Housewives number
                         ' 12 and employees 3, as in VALORI.
                         DIDASCALIEE = New String() {"housewife", "professional", "12", "3"}
-                        Dim PosXE As Object = New Integer() {1, 2, 3, 4}
-                        Dim STR2 As Object = tt
                         Dim PREPOS As Object = New String() {".", ".", "", ""}
                         Dim POSTOS As Object = New Integer() {2, 2, 2, 2}
-                        Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, PosXE, STR2, PREPOS, POSTOS, True)
+                        Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, New Integer() {1, 2, 3, 4}, tt, PREPOS, POSTOS, True)
 
                     End If
                 Case Is > 1
@@ -173,7 +165,6 @@ Module ChartExercises
 
 
                         PosX = New Integer() {550}
-                        Dim PosYE As Object = New Integer() {30}
                         POSXFR = calc_posx(2, 68, 4, 1)
                         POSYFR = calc_posy(450, 35, 4, 1)
 
@@ -182,20 +173,17 @@ Module ChartExercises
                                                                   "The lowest mountain is ...",
                                                                   "The height of Mont Blanc is .. meters. (4810 – 3899 – 3269)",
                                                                   "The height of Etna is .. meters. (4810 – 3899 – 3269)"}
-                        Dim ALTEFE As Object = New Integer() {12}
-                        Call p_t_7_bis(PosYE, PosX, POSXFR, POSYFR, DIDASCALIEE, ALTEFE, COLOREE)
+                        Call p_t_7_bis(New Integer() {30}, PosX, POSXFR, POSYFR, DIDASCALIEE, New Integer() {12}, COLOREE)
 
 
                         ' "Bianco" completes 'M. ...', and Maiella is lowest at 2795. The last two
                         ' answers are raw heights, not the scaled VALORI.
                         DIDASCALIEE = New String() {"Bianco", "Maiella", "4810", "3269"}
-                        Dim PosXE As Object = New Integer() {1, 2, 3, 4}
-                        Dim STR2 As Object = tt
                         ' The tails repeat the card text after the slot word for word, so a change
                         ' to a card must be made here too.
                         Dim PREPOS As Object = New String() {".", ".", " meters. (4810 – 3899 – 3269)", " meters. (4810 – 3899 – 3269)"}
                         Dim POSTOS As Object = New Integer() {2, 2, 2, 2}
-                        Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, PosXE, STR2, PREPOS, POSTOS, True)
+                        Call att_scrivi_tab_mezzo_t_6(DIDASCALIEE, New Integer() {1, 2, 3, 4}, tt, PREPOS, POSTOS, True)
 
 
                     End If

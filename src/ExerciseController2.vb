@@ -806,10 +806,8 @@ Module ExerciseController2
         ritorno()
     End Sub
     Private Sub ritorno()
-        Dim y As Object
-        y = MainForm.conta_es
         ' Shows how many exercises follow the current one: at esercx = 1 the box reads 6 - 1 = 5.
-        y.text = ult_eserc - esercx
+        MainForm.conta_es.text = ult_eserc - esercx
         ' Routes each event to the exercise numbered esercx; any esercx outside 1 to 12 does
         ' nothing.
         Select Case esercx
