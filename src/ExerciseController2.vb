@@ -69,25 +69,25 @@ Module ExerciseController2
                     sotto_es = 2
                 End If
             ElseIf sotto_es = 2 Then
-                Dim t_lis, v, y_x, colo_n As Object
+                Dim t_lis, v, cella, tasti As Object
                 ' The position that holds True selects which stored value memorizza reads. From
                 ' how the results are used, these four calls give the event name, the mouse event,
                 ' the key of the control under the pointer and the mouse button.
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                y_x = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                colo_n = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                cella = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                tasti = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 ' Each call handles a single event: "f" for pointer activity over the tablets,
                 ' "ok" for the check.
                 If t_lis = "f" Then
                     If v = "mousemove" Or v = "mousedown" Then
                         ' Only controls tagged "marcato" in step 1 are recoloured. Dragging over
                         ' any other control on the form leaves it as it is.
-                        If MainForm.Controls.Item(y_x).tag = "marcato" Then
+                        If MainForm.Controls.Item(cella).tag = "marcato" Then
                             ' Pressing both buttons gives a value equal to neither Left nor Right,
                             ' so it changes nothing.
-                            If colo_n = MouseButtons.Left Then MainForm.Controls.Item(y_x).BackColor = Color.Cyan
-                            If colo_n = MouseButtons.Right Then MainForm.Controls.Item(y_x).BackColor = Color.White
+                            If tasti = MouseButtons.Left Then MainForm.Controls.Item(cella).BackColor = Color.Cyan
+                            If tasti = MouseButtons.Right Then MainForm.Controls.Item(cella).BackColor = Color.White
                         End If
                     End If
                 End If
@@ -207,11 +207,11 @@ Module ExerciseController2
                     sotto_es = 2
                 End If
             ElseIf sotto_es = 2 Then
-                Dim t_lis, v, y_x, colo_n As Object
+                Dim t_lis, v, cella, tasti As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                y_x = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                colo_n = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                cella = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                tasti = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 ' co is the left-button fill and must stay equal to the Color.Yellow the count
                 ' compares against.
                 Dim co As Object = Color.Yellow
@@ -230,12 +230,12 @@ Module ExerciseController2
                 If [Variant] = 15 Then t = 205
                 If t_lis = "f" Then
                     If v = "mousemove" Or v = "mousedown" Then
-                        If MainForm.Controls.Item(y_x).tag = "marcato" Then
-                            If colo_n = MouseButtons.Left Then
-                                MainForm.Controls.Item(y_x).BackColor = co
+                        If MainForm.Controls.Item(cella).tag = "marcato" Then
+                            If tasti = MouseButtons.Left Then
+                                MainForm.Controls.Item(cella).BackColor = co
                             End If
-                            If colo_n = MouseButtons.Right Then
-                                MainForm.Controls.Item(y_x).BackColor = Color.White
+                            If tasti = MouseButtons.Right Then
+                                MainForm.Controls.Item(cella).BackColor = Color.White
                             End If
                         End If
                     End If
@@ -331,11 +331,11 @@ Module ExerciseController2
                     sotto_es = 2
                 End If
             ElseIf sotto_es = 2 Then
-                Dim t_lis, v, y_x, colo_n As Object
+                Dim t_lis, v, cella, tasti As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                y_x = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                colo_n = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                cella = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                tasti = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 Dim co As Object = Color.Yellow
                 Dim nu As Object = 600
                 Dim t As Object
@@ -347,12 +347,12 @@ Module ExerciseController2
                 If [Variant] = 7 Then t = 400
                 If t_lis = "f" Then
                     If v = "mousemove" Or v = "mousedown" Then
-                        If MainForm.Controls.Item(y_x).tag = "marcato" Then
-                            If colo_n = MouseButtons.Left Then
-                                MainForm.Controls.Item(y_x).BackColor = co
+                        If MainForm.Controls.Item(cella).tag = "marcato" Then
+                            If tasti = MouseButtons.Left Then
+                                MainForm.Controls.Item(cella).BackColor = co
                             End If
-                            If colo_n = MouseButtons.Right Then
-                                MainForm.Controls.Item(y_x).BackColor = Color.White
+                            If tasti = MouseButtons.Right Then
+                                MainForm.Controls.Item(cella).BackColor = Color.White
                             End If
                         End If
                     End If
@@ -448,16 +448,16 @@ Module ExerciseController2
                     sotto_es = 2
                 End If
             ElseIf sotto_es = 2 Then
-                Dim t_lis, v, y_x, colo_n As Object
+                Dim t_lis, v, cella, tasti As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                y_x = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                colo_n = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                cella = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                tasti = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 If t_lis = "f" Then
                     If v = "mousemove" Or v = "mousedown" Then
-                        If MainForm.Controls.Item(y_x).tag = "marcato" Then
-                            If colo_n = MouseButtons.Left Then MainForm.Controls.Item(y_x).BackColor = Color.Cyan
-                            If colo_n = MouseButtons.Right Then MainForm.Controls.Item(y_x).BackColor = Color.White
+                        If MainForm.Controls.Item(cella).tag = "marcato" Then
+                            If tasti = MouseButtons.Left Then MainForm.Controls.Item(cella).BackColor = Color.Cyan
+                            If tasti = MouseButtons.Right Then MainForm.Controls.Item(cella).BackColor = Color.White
                         End If
                     End If
                 End If
@@ -559,11 +559,11 @@ Module ExerciseController2
                     sotto_es = 2
                 End If
             ElseIf sotto_es = 2 Then
-                Dim t_lis, v, y_x, colo_n As Object
+                Dim t_lis, v, cella, tasti As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                y_x = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                colo_n = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                cella = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                tasti = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 Dim co As Object = Color.Yellow
                 Dim nu As Object = 600
                 Dim t As Object
@@ -579,12 +579,12 @@ Module ExerciseController2
                 If [Variant] = 15 Then t = 95
                 If t_lis = "f" Then
                     If v = "mousemove" Or v = "mousedown" Then
-                        If MainForm.Controls.Item(y_x).tag = "marcato" Then
-                            If colo_n = MouseButtons.Left Then
-                                MainForm.Controls.Item(y_x).BackColor = co
+                        If MainForm.Controls.Item(cella).tag = "marcato" Then
+                            If tasti = MouseButtons.Left Then
+                                MainForm.Controls.Item(cella).BackColor = co
                             End If
-                            If colo_n = MouseButtons.Right Then
-                                MainForm.Controls.Item(y_x).BackColor = Color.White
+                            If tasti = MouseButtons.Right Then
+                                MainForm.Controls.Item(cella).BackColor = Color.White
                             End If
                         End If
                     End If
@@ -680,11 +680,11 @@ Module ExerciseController2
                     sotto_es = 2
                 End If
             ElseIf sotto_es = 2 Then
-                Dim t_lis, v, y_x, colo_n As Object
+                Dim t_lis, v, cella, tasti As Object
                 t_lis = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 v = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                y_x = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                colo_n = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                cella = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                tasti = ExerciseSession.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                 Dim co As Object = Color.Yellow
                 Dim nu As Object = 600
                 Dim t As Object
@@ -696,12 +696,12 @@ Module ExerciseController2
                 If [Variant] = 7 Then t = 300
                 If t_lis = "f" Then
                     If v = "mousemove" Or v = "mousedown" Then
-                        If MainForm.Controls.Item(y_x).tag = "marcato" Then
-                            If colo_n = MouseButtons.Left Then
-                                MainForm.Controls.Item(y_x).BackColor = co
+                        If MainForm.Controls.Item(cella).tag = "marcato" Then
+                            If tasti = MouseButtons.Left Then
+                                MainForm.Controls.Item(cella).BackColor = co
                             End If
-                            If colo_n = MouseButtons.Right Then
-                                MainForm.Controls.Item(y_x).BackColor = Color.White
+                            If tasti = MouseButtons.Right Then
+                                MainForm.Controls.Item(cella).BackColor = Color.White
                             End If
                         End If
                     End If
