@@ -204,12 +204,12 @@ Module ChartExercises
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
                     If str1 = "inizio" Then
-                        Dim txt2X As Object
+                        Dim testo As Object
                         Dim spazio As Object
-                        txt2X = "This chart shows the number of family members for several children. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
+                        testo = "This chart shows the number of family members for several children. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
 
                         spazio = ""
-                        Call p_cons8(txt2X, 100, 12, 10, 0, True, spazio, 3)
+                        Call p_cons8(testo, 100, 12, 10, 0, True, spazio, 3)
 
                         ' There are six colours for six bars. Cyan is reused for Paolo so the list
                         ' keeps one entry per bar.
@@ -352,11 +352,11 @@ Module ChartExercises
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
                     If str1 = "inizio" Then
-                        Dim txt2X As Object
+                        Dim testo As Object
                         Dim spazio As Object
-                        txt2X = "This chart is meant to show the altitude of some mountains in Italy. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
+                        testo = "This chart is meant to show the altitude of some mountains in Italy. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
                         spazio = ""
-                        Call p_cons8(txt2X, 100, 12, 10, 0, True, spazio, 3)
+                        Call p_cons8(testo, 100, 12, 10, 0, True, spazio, 3)
 
                         Dim colbar As Object = New Object() {Color.LawnGreen,
                                                              Color.Magenta,
@@ -485,12 +485,12 @@ Module ChartExercises
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
                     If str1 = "inizio" Then
-                        Dim txt2X As Object
+                        Dim testo As Object
                         Dim spazio As Object
-                        txt2X = "The pupils of class IV B carried out a survey on the brand of the car owned by their fathers. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
+                        testo = "The pupils of class IV B carried out a survey on the brand of the car owned by their fathers. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
 
                         spazio = ""
-                        Call p_cons8(txt2X, 100, 12, 10, 0, True, spazio, 3)
+                        Call p_cons8(testo, 100, 12, 10, 0, True, spazio, 3)
 
                         Dim colbar As Object = New Object() {Color.LawnGreen,
                                                              Color.Magenta,
@@ -619,12 +619,12 @@ Module ChartExercises
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
                     If str1 = "inizio" Then
-                        Dim txt2X As Object
+                        Dim testo As Object
                         Dim spazio As Object
-                        txt2X = "Sara conducted a survey asking all the pupils in her school which means of transport they normally use to get to school in the morning. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
+                        testo = "Sara conducted a survey asking all the pupils in her school which means of transport they normally use to get to school in the morning. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
 
                         spazio = ""
-                        Call p_cons8(txt2X, 100, 12, 10, 0, True, spazio, 3)
+                        Call p_cons8(testo, 100, 12, 10, 0, True, spazio, 3)
 
                         Dim colbar As Object = New Object() {Color.LawnGreen,
                                                              Color.Magenta,
@@ -749,12 +749,12 @@ Module ChartExercises
                 Case 1
                     Dim str1 As Object = memorizza(, , , , , , , , , , , True)
                     If str1 = "inizio" Then
-                        Dim txt2X As Object
+                        Dim testo As Object
                         Dim spazio As Object
-                        txt2X = "Walter carried out a survey asking all the pupils in his school which profession they would like to do when they grow up. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
+                        testo = "Walter carried out a survey asking all the pupils in his school which profession they would like to do when they grow up. The data are written below the chart. To represent the data with the graph, press 'Enter' and follow the instructions that will appear."
 
                         spazio = ""
-                        Call p_cons8(txt2X, 100, 12, 10, 0, True, spazio, 3)
+                        Call p_cons8(testo, 100, 12, 10, 0, True, spazio, 3)
 
                         Dim colbar As Object = New Object() {Color.LawnGreen,
                                                              Color.Magenta,
