@@ -134,14 +134,11 @@ Module ExerciseController2
                     sc_1 = "Now write in the yellow label the number represented by the tablets and then press 'Enter'."
                     sc_2 = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(sc_1, 110, 14, 12, 9, True, sc_2, 1)
-                    Dim t_t, i_0 As Object
                     ' Each even variant checks the result of the odd variant before it. [Variant]
                     ' / 2 maps 2, 4, 6, 8 to positions 1 to 4, and variant 2 expects "1.8", that
                     ' is 1.7 from variant 1 plus one tenth.
                     Dim t1 As Object = Choose([Variant] / 2, "1.8", "1", "2.1", "4")
-                    i_0 = New Integer() {1}
-                    t_t = New Object() {t1}
-                    attiva_scrivi.att_scrivi_tab_t_3(t_t, i_0, t8_t, True)
+                    attiva_scrivi.att_scrivi_tab_t_3(New Object() {t1}, New Integer() {1}, t8_t, True)
                 End If
             ElseIf sotto_es > 1 Then
                 ' Every later event of this variant goes to the typing handler, which then gets
@@ -265,13 +262,10 @@ Module ExerciseController2
                     sc_1 = "Now write in the yellow label the number represented by the tablets and then press 'Enter'."
                     sc_2 = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(sc_1, 110, 14, 12, 9, True, sc_2, 1)
-                    Dim t_t, i_0 As Object
                     ' The answers are the odd variant's start plus one tenth: 1.6 gives "1.7",
                     ' 2.97 gives "3.07", 1.95 gives "2.05".
                     Dim t1 As Object = Choose([Variant] / 2, "1.7", "1.65", "1.76", "2.43", "3.1", "3.07", "2.04", "2.05")
-                    i_0 = New Integer() {1}
-                    t_t = New Object() {t1}
-                    attiva_scrivi.att_scrivi_tab_t_3(t_t, i_0, t8_t, True)
+                    attiva_scrivi.att_scrivi_tab_t_3(New Object() {t1}, New Integer() {1}, t8_t, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
@@ -382,13 +376,10 @@ Module ExerciseController2
                     sc_1 = "Now write in the yellow label the number represented by the tablets and then press 'Enter'."
                     sc_2 = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(sc_1, 110, 14, 12, 9, True, sc_2, 1)
-                    Dim t_t, i_0 As Object
                     ' The answers are the start plus one hundredth: 0.79 gives "0.80", 2 gives
                     ' "2.01", 3.99 gives "4".
                     Dim t1 As Object = Choose([Variant] / 2, "1.76", "0.80", "2.01", "4")
-                    i_0 = New Integer() {1}
-                    t_t = New Object() {t1}
-                    attiva_scrivi.att_scrivi_tab_t_3(t_t, i_0, t8_t, True)
+                    attiva_scrivi.att_scrivi_tab_t_3(New Object() {t1}, New Integer() {1}, t8_t, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
@@ -493,13 +484,10 @@ Module ExerciseController2
                     sc_1 = "Now write in the yellow label the number represented by the tablets and then press 'Enter'."
                     sc_2 = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(sc_1, 110, 14, 12, 9, True, sc_2, 1)
-                    Dim t_t, i_0 As Object
                     ' The answers are the start minus one tenth: 1.7 gives "1.6", 2 gives "1.9", 5
                     ' gives "4.9".
                     Dim t1 As Object = Choose([Variant] / 2, "1.6", "4", "1.9", "4.9")
-                    i_0 = New Integer() {1}
-                    t_t = New Object() {t1}
-                    attiva_scrivi.att_scrivi_tab_t_3(t_t, i_0, t8_t, True)
+                    attiva_scrivi.att_scrivi_tab_t_3(New Object() {t1}, New Integer() {1}, t8_t, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
@@ -614,13 +602,10 @@ Module ExerciseController2
                     sc_1 = "Now write in the yellow label the number represented by the tablets and then press 'Enter'."
                     sc_2 = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(sc_1, 110, 14, 12, 9, True, sc_2, 1)
-                    Dim t_t, i_0 As Object
                     ' The answers are the start minus one tenth: 2.02 gives "1.92", 1.05 gives
                     ' "0.95".
                     Dim t1 As Object = Choose([Variant] / 2, "1.5", "1.45", "1.56", "2.23", "3.9", "1.92", "1.2", "0.95")
-                    i_0 = New Integer() {1}
-                    t_t = New Object() {t1}
-                    attiva_scrivi.att_scrivi_tab_t_3(t_t, i_0, t8_t, True)
+                    attiva_scrivi.att_scrivi_tab_t_3(New Object() {t1}, New Integer() {1}, t8_t, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
@@ -731,13 +716,10 @@ Module ExerciseController2
                     sc_1 = "Now write in the yellow label the number represented by the tablets and then press 'Enter'."
                     sc_2 = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(sc_1, 110, 14, 12, 9, True, sc_2, 1)
-                    Dim t_t, i_0 As Object
                     ' The answers are the start minus one hundredth: 2 gives "1.99", 3.01 gives
                     ' "3".
                     Dim t1 As Object = Choose([Variant] / 2, "1.74", "0.78", "1.99", "3")
-                    i_0 = New Integer() {1}
-                    t_t = New Object() {t1}
-                    attiva_scrivi.att_scrivi_tab_t_3(t_t, i_0, t8_t, True)
+                    attiva_scrivi.att_scrivi_tab_t_3(New Object() {t1}, New Integer() {1}, t8_t, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_t_3(0, 0, 0, 0)
