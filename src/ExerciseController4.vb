@@ -17,7 +17,7 @@ Module ExerciseController4
                     ' sides.
                     p_pol(New Object() {130, 330, 330, 130}, {70 * RPV, 70 * RPV, 230 * RPV, 230 * RPV}, Color.Red, Color.Black, 4)
                     p_sett_circ_pol(New Object() {130, 330, 330, 130}, {70 * RPV, 70 * RPV, 230 * RPV, 230 * RPV}, 160 * rs, 1, Color.GreenYellow, -1)
-                    p_testo3_8({200, 110}, {70 * RPV, 145 * RPV}, {"10 cm", "8 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({200, 110}, {70 * RPV, 145 * RPV}, {"10 cm", "8 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {200}, {500}, {"P = .. cm"}, 18, {Color.Yellow})
                     ' The expected answer is (10 + 8) x 2 = 36.
                     attiva_scrivi.att_scrivi_tab_mezzo_t_6({"36"}, {1}, tt, {" cm"}, {2}, True)
@@ -41,7 +41,7 @@ Module ExerciseController4
                     ' prompt, here 4 for the square. The same holds in every exercise: 3 for
                     ' triangles, 5 for pentagons, 6 for the hexagon.
                     p_pol_reg(250, 120, Color.Black, Color.Cyan, 3, 150, 4, 0)
-                    p_testo3_8({210}, {230 * RPV}, {"9 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({210}, {230 * RPV}, {"9 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {200}, {500}, {"P = .. cm"}, 18, {Color.Yellow})
                     ' The expected answer is 9 x 4 = 36.
                     attiva_scrivi.att_scrivi_tab_mezzo_t_6({"36"}, {1}, tt, {" cm"}, {2}, True)
@@ -62,7 +62,7 @@ Module ExerciseController4
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(250, 150, Color.Black, Color.Yellow, 3, 120, 3, 0)
-                    p_testo3_8({210}, {210 * RPV}, {"7 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({210}, {210 * RPV}, {"7 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {200}, {500}, {"P = .. cm"}, 18, {Color.Yellow})
                     ' The expected answer is 7 x 3 = 21.
                     attiva_scrivi.att_scrivi_tab_mezzo_t_6({"21"}, {1}, tt, {" cm"}, {2}, True)
@@ -83,7 +83,7 @@ Module ExerciseController4
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(250, 150, Color.Black, Color.Cyan, 3, 80, 5, 0)
-                    p_testo3_8({210}, {210 * RPV}, {"5 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({210}, {210 * RPV}, {"5 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {200}, {500}, {"P = .. cm"}, 18, {Color.Yellow})
                     ' The expected answer is 5 x 5 = 25, since all sides of a regular polygon are
                     ' equal.
@@ -105,7 +105,7 @@ Module ExerciseController4
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(250, 150, Color.Black, Color.Cyan, 3, 80, 4, 0)
-                    p_testo3_8({210}, {210 * RPV}, {"P = 28 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({210}, {210 * RPV}, {"P = 28 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {100}, {500}, {"lato = .. cm"}, 18, {Color.Yellow})
                     ' The side is the perimeter divided by the number of sides: 28 : 4 = 7.
                     attiva_scrivi.att_scrivi_tab_mezzo_t_6({"7"}, {1}, tt, {" cm"}, {2}, True)
@@ -126,7 +126,7 @@ Module ExerciseController4
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(250, 150, Color.Black, Color.Orange, 3, 85, 3, 0)
-                    p_testo3_8({210}, {210 * RPV}, {"P = 27 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({210}, {210 * RPV}, {"P = 27 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {100}, {500}, {"lato = .. cm"}, 18, {Color.Yellow})
                     ' The expected answer is 27 : 3 = 9.
                     attiva_scrivi.att_scrivi_tab_mezzo_t_6({"9"}, {1}, tt, {" cm"}, {2}, True)
@@ -147,7 +147,7 @@ Module ExerciseController4
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(250, 150, Color.Black, Color.Orange, 3, 85, 5, 0)
-                    p_testo3_8({180}, {240 * RPV}, {"P = 30 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({180}, {240 * RPV}, {"P = 30 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t_7({40}, {150}, {100}, {500}, {"lato = .. cm"}, 18, {Color.Yellow})
                     ' The expected answer is 30 : 5 = 6.
                     attiva_scrivi.att_scrivi_tab_mezzo_t_6({"6"}, {1}, tt, {" cm"}, {2}, True)
@@ -169,7 +169,7 @@ Module ExerciseController4
                     MainForm.p.Refresh()
                     p_pol(New Object() {30, 230, 230, 30}, {20 * RPV, 20 * RPV, 180 * RPV, 180 * RPV}, Color.Red, Color.Black, 4)
                     p_sett_circ_pol(New Object() {30, 230, 230, 30}, {20 * RPV, 20 * RPV, 180 * RPV, 180 * RPV}, 160 * rs, 1, Color.GreenYellow, -1)
-                    p_testo3_8({90, 10}, {15 * RPV, 85 * RPV}, {"85 m", "65 m"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({90, 10}, {15 * RPV, 85 * RPV}, {"85 m", "65 m"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t2_7({250}, {40}, {60}, {500}, {Color.White}, {""}, 18)
                     ' The six strings are every order of two 85s and two 65s (4!/(2!·2!) = 6), so
                     ' any order of adding the four sides is accepted. Each one ends with "=".
@@ -235,7 +235,7 @@ Module ExerciseController4
                     p_foglio_dis_6(340, 290, 10, 120, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(150, 110, Color.Black, Color.Orange, 3, 140, 4, 0)
-                    p_testo3_8({90}, {320 * RPV}, {"44.5 m"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({90}, {320 * RPV}, {"44.5 m"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t2_7({250}, {40}, {60}, {500}, {Color.White}, {""}, 18)
                     ' Both factor orders are accepted, with or without a trailing "=".
                     attiva_scrivi.att_scrivi_etich_mult_t2_2({"44.5x4", "44.5x4=", "4x44.5", "4x44.5="}, 1)
@@ -297,7 +297,7 @@ Module ExerciseController4
                     p_foglio_dis_6(340, 290, 10, 120, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(150, 110, Color.Black, Color.Green, 3, 100, 5, 0)
-                    p_testo3_8({90}, {320 * RPV}, {"56.5 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({90}, {320 * RPV}, {"56.5 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t2_7({250}, {40}, {60}, {500}, {Color.White}, {""}, 18)
                     attiva_scrivi.att_scrivi_etich_mult_t2_2({"56.5x5", "56.5x5=", "5x56.5", "5x56.5="}, 1)
                 End If
@@ -355,7 +355,7 @@ Module ExerciseController4
                     p_foglio_dis_6(340, 290, 10, 120, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg(150, 110, Color.Black, Color.Green, 3, 100, 3, 0)
-                    p_testo3_8({90}, {320 * RPV}, {"P = 68.4 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({90}, {320 * RPV}, {"P = 68.4 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t2_7({250}, {40}, {60}, {500}, {Color.White}, {""}, 18)
                     ' Only the dividend-first form is accepted, because division does not commute.
                     attiva_scrivi.att_scrivi_etich_mult_t2_2({"68.4:3", "68.4:3="}, 1)
@@ -424,7 +424,7 @@ Module ExerciseController4
                     p_foglio_dis_6(340, 260, 10, 120, Color.Transparent, False)
                     MainForm.p.Refresh()
                     p_pol_reg_vuoto(120, 110, Color.Black, Color.Green, 3, 100, 6, 0)
-                    p_testo3_8({90}, {320 * RPV}, {"P = 140.4 cm"}, {New Font("arial", CSng(18 * rsh), FontStyle.Bold)}, {Brushes.Black})
+                    p_testo3_8({90}, {320 * RPV}, {"P = 140.4 cm"}, {New Font("arial", 18 * rsh, FontStyle.Bold)}, {Brushes.Black})
                     prep_tx.p_t2_7({250}, {40}, {60}, {500}, {Color.White}, {""}, 18)
                     attiva_scrivi.att_scrivi_etich_mult_t2_2({"140.4:6", "140.4:6="}, 1)
                 End If
