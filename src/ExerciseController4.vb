@@ -2,12 +2,10 @@ Module ExerciseController4
     Private Sub esercizio01()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
                 ' The screen is built only when memorizza returns "inizio". When sotto_es is
                 ' greater than 1, only the checker is called again, with zeros in every argument,
                 ' and nothing is redrawn.
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("How long is the perimeter of this rectangle? Look at the length of the sides and, after calculating the perimeter, write it on the yellow card.", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -30,9 +28,7 @@ Module ExerciseController4
     Private Sub esercizio02()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("How long is the perimeter of this square?", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -54,9 +50,7 @@ Module ExerciseController4
     Private Sub esercizio03()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("How long is the perimeter of this equilateral triangle?", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -75,9 +69,7 @@ Module ExerciseController4
     Private Sub esercizio04()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("How long is the perimeter of this regular pentagon? Remember that regular polygons have all sides of the same length.", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -97,9 +89,7 @@ Module ExerciseController4
     Private Sub esercizio05()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("Calculate the length of the side of this square knowing its perimeter.", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -118,9 +108,7 @@ Module ExerciseController4
     Private Sub esercizio06()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("How long is the side of this equilateral triangle?", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -139,9 +127,7 @@ Module ExerciseController4
     Private Sub esercizio07()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("How long is the side of this regular pentagon?", 90, 14, 10, 1, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(380, 540, 10, 110, Color.Transparent, False)
@@ -160,9 +146,7 @@ Module ExerciseController4
     Private Sub esercizio08()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This is a rectangular field measuring 85 m in length and 65 m in width." & vbCrLf & "How long is the perimeter?" & vbCrLf & "Write the operation (in one line) on the label, without writing the result.", 110, 12, 10, 9, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(340, 290, 10, 110, Color.Transparent, False)
@@ -180,9 +164,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 2 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons3("Perform the operation on the grid (read the explanations alongside).", spieg_operaz, 1)
                     ' Each addend takes one row (rows 2 to 5), with its digits in columns 3 and 4
                     ' and its sign in column 5. The three arrays run in parallel and must keep the
@@ -198,9 +180,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 3 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     ' 42 equals the 6 x 7 grid of exercise 8, which also covers the 7 x 5 = 35
                     ' grids of exercises 9 and 10.
                     For CardIndex = 1 To 42
@@ -227,9 +207,7 @@ Module ExerciseController4
     Private Sub esercizio09()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This is a square-shaped field with a side length of 44.5 m." & vbCrLf & "How long is the perimeter?" & vbCrLf & "Write the operation in one line on the label (a multiplication), without writing the result.", 110, 12, 10, 9, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(340, 290, 10, 120, Color.Transparent, False)
@@ -245,9 +223,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 2 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons3("Perform the operation on the grid (read the explanations alongside).", spieg_operaz, 1)
                     ' A digit and its decimal point share one cell ("4."), so the point of the
                     ' operand sits in a fixed column that the point of the result is matched to.
@@ -264,9 +240,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 3 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     For CardIndex = 1 To 42
                         op_t(CardIndex).visible = False
                     Next
@@ -289,9 +263,7 @@ Module ExerciseController4
     Private Sub esercizio10()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This little table has the shape of a regular pentagon with a side length of 56.5 cm." & vbCrLf & "How long is the perimeter?" & vbCrLf & "Write the operation without the result.", 110, 12, 10, 9, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(340, 290, 10, 120, Color.Transparent, False)
@@ -306,9 +278,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 2 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons3("Perform the operation on the grid (read the explanations alongside).", spieg_operaz, 1)
                     p_operaz(370, 230, 30, 30, 7, 5, {"5", "6.", "5", "x", "5", "="}, {3, 4, 5, 6, 5, 6}, {2, 2, 2, 2, 3, 3}, {2}, {4}, {4}, 14, 1)
                     ' Same scheme as exercise 9: 565 x 5 = 2825 is written right to left in
@@ -320,9 +290,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 3 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     For CardIndex = 1 To 42
                         op_t(CardIndex).visible = False
                     Next
@@ -347,9 +315,7 @@ Module ExerciseController4
     Private Sub esercizio11()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This is an equilateral triangle whose perimeter measures 68.4 cm." & vbCrLf & "How long is the side?" & vbCrLf & "Write the operation needed to calculate the side and then press 'Enter'.", 110, 12, 10, 9, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(340, 290, 10, 120, Color.Transparent, False)
@@ -365,9 +331,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 2 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons3("Perform the operation on the grid (read the explanations alongside).", spieg_operaz, 1)
                     ' The divisions pass 0 as the last argument both here and to
                     ' att_operaz_virgola, where the additions and multiplications pass 1. The grid
@@ -386,9 +350,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 3 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     ' The bound is 60 here and 42 in exercises 8 to 10. 60 matches the 12 x 5 grid
                     ' of exercise 12 (this one is 11 x 5 = 55), while 42 matches the 6 x 7 grid of
                     ' exercise 8. If a grid grows, this bound must grow with it.
@@ -416,9 +378,7 @@ Module ExerciseController4
     Private Sub esercizio12()
         If [Variant] = 1 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This is a regular hexagon whose perimeter measures 140.4 cm." & vbCrLf & "How long is the side?" & vbCrLf & "Write the operation needed to calculate the side and then press 'Enter'.", 110, 12, 10, 9, True, spieg_scrivi_tab_mezzo_t_6, 3)
                     p_foglio_dis_6(340, 260, 10, 120, Color.Transparent, False)
@@ -433,9 +393,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 2 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons3("Perform the operation on the grid (read the explanations alongside).", spieg_operaz, 1)
                     p_operaz(240, 230, 30, 30, 12, 5, {"1", "4", "0.", "4", ":", "6", "="}, {2, 3, 4, 5, 6, 7, 8}, {2, 2, 2, 2, 2, 2, 2}, {2}, {4}, {4}, 14, 0)
                     ' Same layout for 140.4:6. 14:6 gives 2 (column 9), and the remainder 2 with
@@ -449,9 +407,7 @@ Module ExerciseController4
             End If
         ElseIf [Variant] = 3 Then
             If sotto_es = 1 Then
-                Dim per As Object
-                per = memorizza(, , , , , , , , , , , True)
-                If per = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     For CardIndex = 1 To 60
                         op_t(CardIndex).visible = False
                     Next
