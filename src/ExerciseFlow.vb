@@ -20,7 +20,6 @@ Module ExerciseFlow
                         Dim t4cf, t4cf1, t4t1, t4d As Object
                         Dim tp_immagini, im1 As Object
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        Dim stato2 As Object = memorizza(, , , , , , , , , , , , , True)
                         ' The screen is built only on "inizio", so re-entering this sub-step in
                         ' any other state leaves the existing controls as they are.
                         If stato = "inizio" Then
@@ -69,10 +68,8 @@ Module ExerciseFlow
                         Dim pfx, pfy, p, mg As Object
                         Dim im As Object
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        Dim stato2 As Object = memorizza(, , , , , , , , , , , , , True)
                         If stato = "inizio" Then
                             p_cons8("If a polygon has one or more concave angles, then it is a concave polygon; if instead all the angles are convex, then it is a convex polygon. Which of these polygons are concave? Indicate it with a click.", 110, 14, 12, 8, True, "If the clicked polygon is the correct one, a green line appears below it; if it is not correct, then a red line appears.", 1)
-                            Dim mag_imm As Object = mag_imm_picturebox
                             mg = New Integer(0) {}
                             pfx = calc_posx(10, 140, 4, 4)
                             pfy = calc_posy(200, 120, 4, 4)
@@ -404,7 +401,6 @@ Module ExerciseFlow
                     Case 1
                         Dim cons As Object
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        Dim stato2 As Object = memorizza(, , , , , , , , , , , , , True)
                         If stato = "inizio" Then
 
                             ' The count stated in each text must equal the length of the matching
@@ -473,7 +469,6 @@ Module ExerciseFlow
                         Dim t, t_t, numeri As Object
                         Dim im0 As Object
                         Dim stato As Object = memorizza(, , , , , , , , , , , True)
-                        Dim stato2 As Object = memorizza(, , , , , , , , , , , , , True)
                         If stato = "inizio" Then
                             p_cons8("Each polygon, based on the number of its sides, is given a different name. Write the name of each of these polygons on the yellow labels. To help yourself, read the blue labels.", 100, 14, 12, 8, True, spieg_scrivi_tab_t_3, 1)
                             Dim l_bordo As Object = {2}
