@@ -236,8 +236,7 @@ Module ExerciseFlow
                                     If [Variant] = 7 Then s1 = "Draw a concave polygon with 6 sides."
                                     If [Variant] = 8 Then s1 = "Draw a concave polygon with 7 sides."
 
-                                    Dim s As Object = "Wrong: correct using the space bar." + vbCr + s1
-                                    p_cons3_2(s, 100, 12)
+                                    p_cons3_2("Wrong: correct using the space bar." + vbCr + s1, 100, 12)
                                     MainForm.ok.Enabled = False
                                     sotto_es = 2
                                 End If
@@ -368,8 +367,7 @@ Module ExerciseFlow
                                     If [Variant] = 5 Then s1 = "Draw any heptagon, that is, a polygon with 7 sides."
                                     If [Variant] = 6 Then s1 = "Draw any octagon, that is, a polygon with 8 sides."
 
-                                    Dim s As Object = "Wrong: correct using the space bar." + vbCr + s1
-                                    p_cons3_2(s, 100, 12)
+                                    p_cons3_2("Wrong: correct using the space bar." + vbCr + s1, 100, 12)
                                     MainForm.ok.Enabled = False
                                     sotto_es = 2
                                 End If
