@@ -6,7 +6,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     ' The labels and the key are built only when memorizza reports "inizio". On
                     ' any other value this step draws nothing.
                     If spiez = "inizio" Then
@@ -36,7 +35,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"40+5+0.08", "40+0,5+0.08", "40+5+0.8", "40+5+0.01", "50+0,4+0.08"}
@@ -58,7 +56,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Break down the following numbers as in the example.", 90, 18, 12, 6, True, prep_testo.spieg_scrivi, 1)
                         ' The first row is a worked example and has no answer. The nine answers
@@ -81,7 +78,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"2t+2c", "2tth+2u+2t", "2tth+2u+2t+2c", "2tth+2t+2c", "2tth+2u+2c"}
@@ -101,7 +97,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"3tth+6u", "3tth+6c", "3tth+6t", "3u+6t", "3u+6c"}
@@ -121,7 +116,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Break down the following numbers as in the example.", 90, 18, 12, 6, True, prep_testo.spieg_scrivi, 1)
                         ' The first row shows the notation the pupil must copy, and rows 2 to 10
@@ -142,7 +136,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Put the following numbers in order from smallest to largest.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"0.6", "5.5", "44.4", "555.5", "560"}
@@ -165,7 +158,6 @@ Module ExerciseRunner3
             Select Case sotto_es
                 Case 1
                     Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Dim sl As Object = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
                     If spiez = "inizio" Then
                         prep_cons.p_cons8("Put the following numbers in order from smallest to largest.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         ' Kept in ascending order so that each index plus one is the number's
