@@ -5,10 +5,9 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
                     ' The labels and the key are built only when memorizza reports "inizio". On
                     ' any other value this step draws nothing.
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"20+4+0.6+0.08", "40+6+0.8+0.02", "60+8+0.2+0.04", "80+2+0.4+0,06", "20+8+0.4+0.06"}
                         ' Each lab_dx entry is written in the same order as the left numbers, so
@@ -34,8 +33,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"40+5+0.08", "40+0,5+0.08", "40+5+0.8", "40+5+0.01", "50+0,4+0.08"}
                         ' The right labels are lab_dx(2), lab_dx(0), lab_dx(1), lab_dx(4) and
@@ -55,8 +53,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Break down the following numbers as in the example.", 90, 18, 12, 6, True, prep_testo.spieg_scrivi, 1)
                         ' The first row is a worked example and has no answer. The nine answers
                         ' below are checked against rows 2 to 10.
@@ -77,8 +74,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"2t+2c", "2tth+2u+2t", "2tth+2u+2t+2c", "2tth+2t+2c", "2tth+2u+2c"}
                         p_ass_vert_l2_12(10, 160, 70, 180, 30, 320, 80, 14, New String() {"0.22", "22.2", "22.22", "20.22", "22.02"}, New Object() {lab_dx(3), lab_dx(0), lab_dx(2), lab_dx(4), lab_dx(1)}, New Color() {System.Drawing.Color.Yellow}, New Color() {System.Drawing.Color.Magenta})
@@ -96,8 +92,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Find the decomposition corresponding to each number and match the two labels.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"3tth+6u", "3tth+6c", "3tth+6t", "3u+6t", "3u+6c"}
                         p_ass_vert_l2_12(10, 160, 70, 180, 30, 320, 80, 14, New String() {"36", "30.06", "30.6", "3.6", "3.06"}, New Object() {lab_dx(3), lab_dx(0), lab_dx(2), lab_dx(4), lab_dx(1)}, New Color() {System.Drawing.Color.Yellow}, New Color() {System.Drawing.Color.Magenta})
@@ -115,8 +110,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Break down the following numbers as in the example.", 90, 18, 12, 6, True, prep_testo.spieg_scrivi, 1)
                         ' The first row shows the notation the pupil must copy, and rows 2 to 10
                         ' are answered below.
@@ -135,8 +129,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Put the following numbers in order from smallest to largest.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         Dim lab_dx As Object = New String() {"0.6", "5.5", "44.4", "555.5", "560"}
                         ' The left labels are the ranks 1 to 5, and the right labels are the
@@ -157,8 +150,7 @@ Module ExerciseRunner3
         If [Variant] = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim spiez As Object = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    If spiez = "inizio" Then
+                    If ExerciseSession.memorizza(, , , , , , , , , , , True) = "inizio" Then
                         prep_cons.p_cons8("Put the following numbers in order from smallest to largest.", 90, 18, 12, 1, True, prep_testo.spieg_ass, 2)
                         ' Kept in ascending order so that each index plus one is the number's
                         ' rank. For example, 60.7 is lab_dx(3), so it has rank 4.
