@@ -18,9 +18,9 @@ Module ExerciseFlow3
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                Dim tt = "Indicate the value of the words written on the yellow cards by placing next to them the corresponding green card. (You must drag the green cards into the central column, placing them in the correct position.)"
+                                Dim consegna = "Indicate the value of the words written on the yellow cards by placing next to them the corresponding green card. (You must drag the green cards into the central column, placing them in the correct position.)"
 
-                                p_cons8(tt, 90, 12, 10, 9, True, spieg_ass_im, 1)
+                                p_cons8(consegna, 90, 12, 10, 9, True, spieg_ass_im, 1)
 
                                 Dim pos1 = 5, pos2 = 130, pos4 = 130, pos5 = 180, item_h = 24, pos_vert = 330
                                 Dim larg_vert = 50, pos_oriz = 10
@@ -97,9 +97,9 @@ Module ExerciseFlow3
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                Dim tt = "Match each word written on the yellow cards with its mathematical symbol."
+                                Dim consegna = "Match each word written on the yellow cards with its mathematical symbol."
 
-                                p_cons8(tt, 90, 12, 10, 9, True, spieg_ass_im, 1)
+                                p_cons8(consegna, 90, 12, 10, 9, True, spieg_ass_im, 1)
 
                                 Dim pos1 = 50, pos2 = 120, pos4 = 180, pos5 = 100, item_h = 30
                                 Dim pos_vert = 300, larg_vert = 50, pos_oriz = 14
@@ -167,9 +167,9 @@ Module ExerciseFlow3
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                Dim tt = "Match each symbol with its value."
+                                Dim consegna = "Match each symbol with its value."
 
-                                p_cons8(tt, 90, 12, 10, 9, True, spieg_ass_im, 1)
+                                p_cons8(consegna, 90, 12, 10, 9, True, spieg_ass_im, 1)
 
                                 Dim pos1 = 5, pos2 = 120, pos4 = 70, pos5 = 210, item_h = 22
                                 Dim pos_vert = 300
@@ -238,9 +238,9 @@ Module ExerciseFlow3
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                Dim tt = "Put these things in order of weight, starting from the least heavy."
+                                Dim consegna = "Put these things in order of weight, starting from the least heavy."
 
-                                p_cons8(tt, 90, 12, 10, 9, True, spieg_ass_im, 1)
+                                p_cons8(consegna, 90, 12, 10, 9, True, spieg_ass_im, 1)
 
                                 Dim pos1 = 5, pos2 = 120, pos4 = 70, pos5 = 210, item_h = 28
                                 Dim pos_vert = 300
@@ -301,9 +301,9 @@ Module ExerciseFlow3
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                Dim tt = "How much do the things written on the yellow cards weigh? Match each of them with the green card that fits best."
+                                Dim consegna = "How much do the things written on the yellow cards weigh? Match each of them with the green card that fits best."
 
-                                p_cons8(tt, 90, 12, 10, 9, True, spieg_ass_im, 1)
+                                p_cons8(consegna, 90, 12, 10, 9, True, spieg_ass_im, 1)
 
                                 Dim pos1 = 5, pos2 = 120, pos4 = 210, pos5 = 70, item_h = 28
                                 Dim pos_vert = 300
@@ -371,9 +371,9 @@ Module ExerciseFlow3
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                Dim tt = "Put these measurements in order of magnitude, starting from the smallest."
+                                Dim consegna = "Put these measurements in order of magnitude, starting from the smallest."
 
-                                p_cons8(tt, 90, 12, 10, 9, True, spieg_ass_im, 1)
+                                p_cons8(consegna, 90, 12, 10, 9, True, spieg_ass_im, 1)
 
                                 Dim pos1 = 100, pos2 = 120, pos4 = 70, pos5 = 70, item_h = 35
                                 Dim pos_vert = 200
@@ -434,9 +434,9 @@ Module ExerciseFlow3
 
                                 scarica_es()
 
-                                Dim tt = "Complete these equivalences by adding the appropriate unit of measurement."
+                                Dim consegna = "Complete these equivalences by adding the appropriate unit of measurement."
 
-                                p_cons8(tt, 110, 14, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
+                                p_cons8(consegna, 110, 14, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
 
 
                                 ' scr1 is already complete and its index 1 is absent from num_psx,
