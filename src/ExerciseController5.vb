@@ -380,8 +380,7 @@ Module ExerciseController5
                             Case "inizio"
 
                                 Dim tx0 = "I REFLECT:" & " what operation is used to perform an equivalence between METERS and DECIMETERS?"
-                                Dim tx1 = ""
-                                p_cons8(tx0, 110, 14, 10, 3, True, tx1, 3)
+                                p_cons8(tx0, 110, 14, 10, 3, True, "", 3)
 
 
                                 Dim co1, ro1, rx1, cx1 As Object
@@ -411,8 +410,7 @@ Module ExerciseController5
                                 Next
 
                                 Dim tx0 = "I REFLECT:" & " what operation is used to perform an equivalence between METERS and CENTIMETERS?"
-                                Dim tx1 = ""
-                                p_cons8(tx0, 110, 14, 10, 3, True, tx1, 3)
+                                p_cons8(tx0, 110, 14, 10, 3, True, "", 3)
 
                                 Dim co1, ro1, rx1, cx1 As Object
                                 Dim sxb As Object
@@ -440,8 +438,7 @@ Module ExerciseController5
                                 Next
 
                                 Dim tx0 = "I REFLECT:" & " what operation is used to perform an equivalence between METERS and MILLIMETERS?"
-                                Dim tx1 = ""
-                                p_cons8(tx0, 110, 14, 10, 3, True, tx1, 3)
+                                p_cons8(tx0, 110, 14, 10, 3, True, "", 3)
 
                                 Dim co1, ro1, rx1, cx1 As Object
                                 Dim sxb As Object
@@ -510,8 +507,7 @@ Module ExerciseController5
                             Case "inizio"
 
                                 Dim tx0 = "I REFLECT:" & " what operation is used to perform an equivalence between DECIMETERS and CENTIMETERS?"
-                                Dim tx1 = ""
-                                p_cons8(tx0, 110, 14, 10, 3, True, tx1, 3)
+                                p_cons8(tx0, 110, 14, 10, 3, True, "", 3)
 
 
                                 Dim co1, ro1, rx1, cx1 As Object
@@ -539,8 +535,7 @@ Module ExerciseController5
                                 Next
 
                                 Dim tx0 = "I REFLECT:" & " what operation is used to perform an equivalence between CENTIMETERS and MILLIMETERS?"
-                                Dim tx1 = ""
-                                p_cons8(tx0, 110, 14, 10, 3, True, tx1, 3)
+                                p_cons8(tx0, 110, 14, 10, 3, True, "", 3)
 
                                 Dim co1, ro1, rx1, cx1 As Object
                                 Dim sxb As Object
@@ -568,8 +563,7 @@ Module ExerciseController5
                                 Next
 
                                 Dim tx0 = "I REFLECT: what operation is used to perform an equivalence between DECIMETERS and MILLIMETERS?"
-                                Dim tx1 = ""
-                                p_cons8(tx0, 110, 14, 10, 3, True, tx1, 3)
+                                p_cons8(tx0, 110, 14, 10, 3, True, "", 3)
 
                                 Dim co1, ro1, rx1, cx1 As Object
                                 Dim sxb As Object
