@@ -17,11 +17,8 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
-                        ' Both memorizza calls run on every entry to sub-step 1. Only the first
-                        ' result decides whether the screen is built. Any result other than
-                        ' "inizio" leaves the screen untouched.
+                        ' The memorizza result decides whether the screen is built. Any result
+                        ' other than "inizio" leaves the screen untouched.
                         If ca1 = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 5/4 of this circle (to color, read the explanations beside it). If it is not possible to color 5/4, press 'Enter' anyway and continue."
@@ -66,8 +63,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         ' Unlike Variant 1, this branch does not call scarica_es. Whatever Variant
                         ' 1 left on screen is therefore not cleared here before the question
                         ' appears.
@@ -107,8 +102,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -152,8 +145,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 5/4 when two circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
@@ -185,8 +176,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -227,8 +216,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 9/4 when two circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
@@ -260,8 +247,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -303,8 +288,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 9/4 when three circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
@@ -336,8 +319,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -378,8 +359,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 12/5 when two circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
@@ -411,8 +390,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -454,8 +431,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 12/5 when three circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
@@ -487,8 +462,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -554,8 +527,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -653,8 +624,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 2/2 of a circle and then press 'Enter'."
@@ -696,8 +665,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         ' No scarica_es here, so what the pupil coloured in Variant 1 is not
                         ' cleared by this branch before asking how many wholes it makes.
                         If ca1 = "inizio" Then
@@ -736,8 +703,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -780,8 +745,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
@@ -813,8 +776,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -857,8 +818,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
@@ -889,8 +848,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -933,8 +890,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
@@ -966,8 +921,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -1010,8 +963,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
@@ -1042,8 +993,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -1086,8 +1035,6 @@ Module ExerciseModule3
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
 
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
-
                         If ca1 = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
@@ -1122,8 +1069,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
@@ -1189,8 +1134,6 @@ Module ExerciseModule3
                     Case 1
 
                         Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        Dim gg4_s2a = memorizza(, , , , , , , , , , , , , True)
 
                         If ca1 = "inizio" Then
                             scarica_es()
