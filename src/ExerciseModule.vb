@@ -95,11 +95,9 @@ Private Sub esercizio01()
 		Case 1 'versione n°1
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
-					' These calls differ only in which optional argument is True. pre is compared
-					' with "inizio" below, and pro with "f" and "ok" in Case 2.
+					Dim pre As Object
+					' pre is compared with "inizio" below, and pro with "f" and "ok" in Case 2.
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						Dim con1, con2 As String
 						con1 = "Color 1 tenth of this tablet and then press 'Enter'."
@@ -198,9 +196,8 @@ Private Sub esercizio01()
 		Case 2 'versione n°2
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						Dim con1, con2 As String
 						con1 = "Color 1 hundredth of the tablet on the right and then press 'Enter'."
@@ -295,9 +292,8 @@ Private Sub esercizio01()
 		Case 3 'versione n°3
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						Dim txt1 As String
 						txt1 = "In the tablet on the left, 1 TENTH is colored. How many tenths are needed to color the whole, that is, the UNIT? Choose the correct answer among the 3 buttons."
@@ -327,9 +323,8 @@ Private Sub esercizio01()
 		Case 4 'versione n°4
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						For CardIndex = 1 To 3
 							CardTiles(CardIndex).visible = False
@@ -355,9 +350,8 @@ Private Sub esercizio01()
 		Case 5 'versione n°5
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						For CardIndex = 1 To 3
 							CardTiles(CardIndex).visible = False
@@ -388,9 +382,8 @@ Private Sub esercizio01()
 		Case 6 'versione n°6
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						scarica_es()
 						p_cons8("Look at the colored part in each of the 2 tablets and indicate which of the 3 answers is the correct one.", 110, 14, 12, 8, True, "", 2) 'preparo la console
@@ -422,9 +415,8 @@ Private Sub esercizio01()
 		Case 7 'versione n°7
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						scarica_es()
 						p_cons8("Look at the colored part in each of the 2 tablets and indicate which of the 3 answers is the correct one.", 110, 14, 12, 8, True, "", 2) 'preparo la console
@@ -455,9 +447,8 @@ Private Sub esercizio01()
 		Case 8 'versione n°8
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						scarica_es()
 						Dim cs1, cs2 As Object
@@ -495,9 +486,8 @@ Private Sub esercizio02()
 		Case 1, 2, 3, 4 'versioni n°1-4
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						'cons(testo,x,y,direzione,carattere,bordo,testo_suggerimento,nr_suggerimento)
 						p_cons8("How many tablets are colored?", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
@@ -555,9 +545,8 @@ Private Sub esercizio03()
 		Case 1, 2, 3, 4, 5, 6, 7, 8 'versioni n°1-8
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
 						scarica_es()
@@ -625,9 +614,8 @@ Private Sub esercizio04()
 		Case 1, 2, 3, 4 'versioni n°1-4
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
 						scarica_es()
@@ -675,9 +663,8 @@ Private Sub esercizio05()
 		Case 1, 2, 3, 4, 5, 6, 7, 8 'versioni n°1-8
 			Select Case sotto_es 'controllo sotto esercizio
 				Case 1 'preparo
-					Dim pre, p_s_e As Object
+					Dim pre As Object
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
-					p_s_e = memorizza(, , , , , , , , , , , , , True)
 					If pre = "inizio" Then
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
 						scarica_es()
