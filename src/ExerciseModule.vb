@@ -495,12 +495,12 @@ Private Sub esercizio02()
 						p_cons8("How many tablets are colored?", 110, 14, 12, 8, True, "", 2) 'aggiungo suggerimento
 						'toglierà la console dalla pagina e ne aggiungerà una con suggerimento
 						'chiusura parziale tavoletta
-						Dim zx As Object
-						' zx is the amount passed to the tablets and must equal the number n1
+						Dim valore As Object
+						' valore is the amount passed to the tablets and must equal the number n1
 						' names. For example, variant 3 draws 2.1 and n1 reads "two and one
 						' tenth". n2 and n3 are the wrong choices.
-						zx = Choose([Variant], 0.5, 0.2, 2.1, 4)
-						p_tavolette_dec(10, 120, 3, 2, 150, 15, 180, 180, zx, Color.Cyan) 'preparo le tavolette
+						valore = Choose([Variant], 0.5, 0.2, 2.1, 4)
+						p_tavolette_dec(10, 120, 3, 2, 150, 15, 180, 180, valore, Color.Cyan) 'preparo le tavolette
 						Dim n1, n2, n3, t_risp As Object
 						n1 = Choose([Variant], "zero and five tenths", "zero and two tenths", "two and one tenth", "four")
 						n2 = Choose([Variant], "five", "two", "twenty‑one", "forty")
@@ -551,11 +551,11 @@ Private Sub esercizio03()
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
 						scarica_es()
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 8, True, "", 2) 'aggiungo suggerimento
-						Dim zx As Object
+						Dim valore As Object
 						' Each value must agree with n1 at the same position. For example, variant
 						' 5 draws 0.22 and n1 reads "zero and twenty-two hundredths".
-						zx = Choose([Variant], 0.3, 0.1, 3.2, 2, 0.22, 1.04, 1.36, 3.99)
-						p_tavolette_cent(10, 120, 3, 2, 15, 15, 180, 180, zx, Color.Cyan) 'preparo le tavolette
+						valore = Choose([Variant], 0.3, 0.1, 3.2, 2, 0.22, 1.04, 1.36, 3.99)
+						p_tavolette_cent(10, 120, 3, 2, 15, 15, 180, 180, valore, Color.Cyan) 'preparo le tavolette
 						Dim n1, n2, n3, t_risp As Object
 						n1 = Choose([Variant], "zero and three tenths", "zero and one tenth", "three and two tenths", "two",
 							"zero and twenty‑two hundredths", "one and four hundredths", "one and thirty‑six hundredths", "three and ninety‑nine hundredths")
@@ -620,9 +620,9 @@ Private Sub esercizio04()
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
 						scarica_es()
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 8, True, "", 2) 'aggiungo suggerimento
-						Dim zx As Object
-						zx = Choose([Variant], 0.7, 0.8, 1.3, 1)
-						p_tavolette_dec(10, 120, 3, 2, 150, 15, 180, 180, zx, Color.Cyan) 'preparo le tavolette
+						Dim valore As Object
+						valore = Choose([Variant], 0.7, 0.8, 1.3, 1)
+						p_tavolette_dec(10, 120, 3, 2, 150, 15, 180, 180, valore, Color.Cyan) 'preparo le tavolette
 						Dim n1, n2, n3, t_risp As Object
 						n1 = Choose([Variant], "0.7", "0.8", "1.3", "1")
 						n2 = Choose([Variant], "7", "8", "13", "10")
@@ -646,7 +646,7 @@ Private Sub esercizio04()
 						SetupChoices(c_s, {250}, calc_posx(150, 180, 3, 1), calc_posy(450, 40, 3, 1), 12, t_risp)
 						Dim risp As Object
 						' Variant 3 builds {"1.03", "1.3", "13"}, so {2} points at "1.3", the
-						' amount drawn by zx. Keep this in step with the copy below.
+						' amount drawn by valore. Keep this in step with the copy below.
 						risp = Choose([Variant], {1}, {2}, {2}, {1})
 						att_risposte_c(risp, True)
 					End If
@@ -669,9 +669,9 @@ Private Sub esercizio05()
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 5, True, "", 0) 'senza suggerimento
 						scarica_es()
 						p_cons8("How many tablets are colored? Choose the correct answer.", 110, 14, 12, 8, True, "", 2) 'aggiungo suggerimento
-						Dim zx As Object
-						zx = Choose([Variant], 0.6, 0.9, 2.4, 3, 0.75, 3.04, 3.24, 1.98)
-						p_tavolette_cent(10, 120, 3, 2, 15, 15, 180, 180, zx, Color.Cyan) 'preparo le tavolette
+						Dim valore As Object
+						valore = Choose([Variant], 0.6, 0.9, 2.4, 3, 0.75, 3.04, 3.24, 1.98)
+						p_tavolette_cent(10, 120, 3, 2, 15, 15, 180, 180, valore, Color.Cyan) 'preparo le tavolette
 						Dim n1, n2, n3, t_risp As Object
 						n1 = Choose([Variant], "0.6", "0.9", "2.4", "3", "0.75", "3.04", "3.24", "1.98")
 						n2 = Choose([Variant], "6", "9", "24", "30", "75", "304", "324", "198")
@@ -706,7 +706,7 @@ Private Sub esercizio05()
 						'SetupChoices(c_s, t_r_e, pos.x, pos.y, f size, t_risp)
 						SetupChoices(c_s, {250}, calc_posx(150, 180, 3, 1), calc_posy(450, 40, 3, 1), 12, t_risp)
 						Dim risp As Object
-						' Variant 5 builds {"7.5", "75", "0.75"}, so {3} picks "0.75", matching zx
+						' Variant 5 builds {"7.5", "75", "0.75"}, so {3} picks "0.75", matching valore
 						' = 0.75. Keep this in step with the copy below.
 						risp = Choose([Variant], {1}, {2}, {2}, {1}, {3}, {2}, {3}, {2})
 						att_risposte_c(risp, True)
