@@ -15,11 +15,9 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
                         ' The memorizza result decides whether the screen is built. Any result
                         ' other than "inizio" leaves the screen untouched.
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 5/4 of this circle (to color, read the explanations beside it). If it is not possible to color 5/4, press 'Enter' anyway and continue."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -61,12 +59,10 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
                         ' Unlike Variant 1, this branch does not call scarica_es. Whatever Variant
                         ' 1 left on screen is therefore not cleared here before the question
                         ' appears.
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 5/4 when only one circle is available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
                             Dim altcb As Integer() = {60} : Dim larcb As Integer() = {250}
@@ -101,9 +97,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 5/4 of a circle and then press 'Enter' (to color, read the explanations beside it)."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -143,9 +137,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 5/4 when two circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
                             Dim altcb As Integer() = {60} : Dim larcb As Integer() = {250}
@@ -175,9 +167,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 9/4 of a circle (to color, read the explanations beside it). If it is not possible to color 9/4, press 'Enter' anyway and continue."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -214,9 +204,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 9/4 when two circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
                             Dim altcb As Integer() = {60} : Dim larcb As Integer() = {250}
@@ -246,9 +234,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 9/4 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -286,9 +272,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 9/4 when three circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
                             Dim altcb As Integer() = {60} : Dim larcb As Integer() = {250}
@@ -318,9 +302,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 12/5 of a circle (to color, read the explanations beside it). If it is not possible to color 12/5, press 'Enter' anyway and continue."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -357,9 +339,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 12/5 when two circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
                             Dim altcb As Integer() = {60} : Dim larcb As Integer() = {250}
@@ -389,9 +369,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 12/5 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -429,9 +407,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim domanda_cb As String = "Is it possible to color 12/5 when three circles are available? Choose the correct answer."
                             p_cons2(domanda_cb, True)
                             Dim altcb As Integer() = {60} : Dim larcb As Integer() = {250}
@@ -461,9 +437,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
                             Dim testo_c As String
@@ -526,9 +500,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Which of these fractions are IMPROPER FRACTIONS? Indicate them by pressing the numbered grey buttons next to each one."
                             Dim rn_con As String = ""
@@ -622,9 +594,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 2/2 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -663,11 +633,9 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
                         ' No scarica_es here, so what the pupil coloured in Variant 1 is not
                         ' cleared by this branch before asking how many wholes it makes.
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
                             p_cons2(domanda_cb, True)
@@ -702,9 +670,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 4/2 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -743,9 +709,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
                             Dim risposta_cb As String = ""
@@ -775,9 +739,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 6/3 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -816,9 +778,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
                             Dim risposta_cb As String = ""
@@ -847,9 +807,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 12/3 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -888,9 +846,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
                             Dim risposta_cb As String = ""
@@ -920,9 +876,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 10/5 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -961,9 +915,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
                             Dim risposta_cb As String = ""
@@ -992,9 +944,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Color 15/5 of a circle and then press 'Enter'."
                             Dim spieg_c As String = spieg_cerchi_sett
@@ -1033,9 +983,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                             Dim domanda_cb As String = "How many whole units have you colored? Choose the correct answer."
                             Dim risposta_cb As String = ""
@@ -1068,9 +1016,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
                             Dim testo_c As String
@@ -1133,9 +1079,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
 
-                        Dim ca1 = memorizza(, , , , , , , , , , , True)
-
-                        If ca1 = "inizio" Then
+                        If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             Dim testo_c As String = "Which of these fractions are APPARENT FRACTIONS (there is one in each row)? These fractions are easy to recognize because the numerator is a multiple of the denominator, meaning the number above the fraction belongs to the same multiplication table as the number below."
                             Dim rn_con As String = ""
