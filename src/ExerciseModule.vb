@@ -297,10 +297,8 @@ Private Sub esercizio01()
 					If pre = "inizio" Then
 						Dim txt1 As String
 						txt1 = "In the tablet on the left, 1 TENTH is colored. How many tenths are needed to color the whole, that is, the UNIT? Choose the correct answer among the 3 buttons."
-						Dim txt2 As String
-						txt2 = ""
 						'cons(testo,x,y,direzione,carattere,bordo,testo_suggerimento,nr_suggerimento)
-						p_cons8(txt1, 110, 14, 12, 8, True, txt2, 2) 'preparo la console
+						p_cons8(txt1, 110, 14, 12, 8, True, "", 2) 'preparo la console
 						Dim pos_x, pos_y As Object
 						pos_x = calc_posx(5, 180, 1, 3)
 						pos_y = calc_posy(420, 60, 1, 3)
@@ -331,9 +329,7 @@ Private Sub esercizio01()
 						Next
 						Dim txt1 As String
 						txt1 = "In the tablet on the right, 1 HUNDREDTH is colored. How many hundredths are needed to color the whole, that is, the UNIT? Choose the correct answer among the 3 buttons."
-						Dim txt2 As String
-						txt2 = ""
-						p_cons8(txt1, 110, 14, 12, 8, True, txt2, 2) 'preparo la console
+						p_cons8(txt1, 110, 14, 12, 8, True, "", 2) 'preparo la console
 						Dim pos_x, pos_y As Object
 						pos_x = calc_posx(5, 180, 1, 3)
 						pos_y = calc_posy(420, 60, 1, 3)
@@ -358,9 +354,7 @@ Private Sub esercizio01()
 						Next
 						Dim txt1 As String
 						txt1 = "Look at the colored part in each of the 2 tablets and indicate which of the 3 answers is the correct one."
-						Dim txt2 As String
-						txt2 = ""
-						p_cons8(txt1, 110, 14, 12, 8, True, txt2, 2) 'preparo la console
+						p_cons8(txt1, 110, 14, 12, 8, True, "", 2) 'preparo la console
 						Dim con_risp, r1, r2, r3 As Object
 						r1 = "1 tenth is greater than 1 hundredth."
 						r2 = "1 tenth is less than 1 hundredth."
@@ -451,10 +445,9 @@ Private Sub esercizio01()
 					pre = memorizza(,,,,,,,,,,,True) 'comincia la prep.
 					If pre = "inizio" Then
 						scarica_es()
-						Dim cs1, cs2 As Object
+						Dim cs1 As Object
 						cs1 = "1 HUNDREDTH of this tablet is colored. How many HUNDREDTHS are needed to make 1 TENTH?"
-						cs2 = ""
-						p_cons8(cs1, 110, 14, 12, 8, True, cs2, 2) 'preparo la console
+						p_cons8(cs1, 110, 14, 12, 8, True, "", 2) 'preparo la console
 						' 0.01 colours the single hundredth the question text mentions; {2} below
 						' picks "10", since 10 hundredths make 1 tenth.
 						p_tavolette_cent(300, 150, 1, 1, 20, 20, 250, 250, 0.01, Color.Cyan) 'preparo le tavolette
