@@ -27,8 +27,6 @@ Module ExerciseRunner2
 
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
-                            Dim x As Object
-                            Dim y As Object
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
                             Dim frase1 As Object = "3 dam = .. m"
@@ -52,9 +50,7 @@ Module ExerciseRunner2
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            t = stringa
-                            y = 14
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, t, y, col1)
+                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
 
                             ' Answers line up with stringa by position, so both arrays must stay
                             ' at ten entries in the same order. Example: row 3 reads "123 dam = ..
@@ -63,14 +59,13 @@ Module ExerciseRunner2
                             ' Row numbers 1 to 10 pair each answer with its row. Adding a row
                             ' means extending t, aa, suf and b together.
                             Dim aa As Object = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                            x = tt
                             ' Each suffix has one x per letter of the unit after "..": " x" for m,
                             ' " xx" for hm or km, " xxx" for dam.
                             Dim suf As Object = {" x", " x", " x", " x", " x", " x", " x", " x", " x", " x"}
                             Dim b As Object = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
                             Dim icon As Object = True
 
-                            att_scrivi_tab_mezzo_t_6(t, aa, x, suf, b, icon)
+                            att_scrivi_tab_mezzo_t_6(t, aa, tt, suf, b, icon)
                         End If
 
                     ' Later sub-steps skip the setup and only repeat the table call with zero
@@ -191,8 +186,6 @@ Module ExerciseRunner2
 
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
-                            Dim x As Object
-                            Dim y As Object
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
                             Dim frase1 As Object = "3 hm = .. dam"
@@ -212,22 +205,19 @@ Module ExerciseRunner2
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            t = stringa
-                            y = 14
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, t, y, col1)
+                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
 
                             ' Example: "34 km = .. dam" needs 34 × 100, giving "3400". "17 km = ..
                             ' hm" needs 17 × 10, giving "170".
                             t = {"30", "130", "40", "60", "1200", "1000", "600", "170", "3400", "1200"}
                             Dim aa As Object = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                            x = tt
                             ' The suffix follows the target unit: " xxx" where the row asks for
                             ' dam, " xx" where it asks for hm.
                             Dim suf As Object = {" xxx", " xxx", " xx", " xx", " xxx", " xxx", " xxx", " xx", " xxx", " xxx"}
                             Dim b As Object = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
                             Dim icon As Object = True
 
-                            att_scrivi_tab_mezzo_t_6(t, aa, x, suf, b, icon)
+                            att_scrivi_tab_mezzo_t_6(t, aa, tt, suf, b, icon)
                         End If
 
                     Case Is > 1
@@ -341,8 +331,6 @@ Module ExerciseRunner2
 
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
-                            Dim x As Object
-                            Dim y As Object
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
                             Dim frase1 As Object = "20 m = .. dam"
@@ -362,23 +350,20 @@ Module ExerciseRunner2
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            t = stringa
-                            y = 14
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, t, y, col1)
+                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
 
                             ' Example: "7500 m = .. hm" is 7500 ÷ 100, giving "75". "325000 m = ..
                             ' km" is 325000 ÷ 1000, giving "325". Every row divides exactly, so
                             ' all answers are whole numbers.
                             t = {"2", "4", "40", "35", "2", "4", "75", "2", "25", "325"}
                             Dim aa As Object = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                            x = tt
                             ' " xxx" marks rows asking for dam. " xx" marks rows asking for hm or
                             ' km.
                             Dim suf As Object = {" xxx", " xxx", " xxx", " xxx", " xx", " xx", " xx", " xx", " xx", " xx"}
                             Dim b As Object = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
                             Dim icon As Object = True
 
-                            att_scrivi_tab_mezzo_t_6(t, aa, x, suf, b, icon)
+                            att_scrivi_tab_mezzo_t_6(t, aa, tt, suf, b, icon)
                         End If
 
                     Case Is > 1
@@ -491,8 +476,6 @@ Module ExerciseRunner2
 
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
-                            Dim x As Object
-                            Dim y As Object
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
                             Dim frase1 As Object = "20 dam = .. hm"
@@ -512,21 +495,18 @@ Module ExerciseRunner2
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            t = stringa
-                            y = 14
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, t, y, col1)
+                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
 
                             ' Example: "1300 dam = .. km" is 1300 ÷ 100, giving "13". "320 hm = ..
                             ' km" is 320 ÷ 10, giving "32".
                             t = {"2", "4", "40", "3", "2", "6", "13", "35", "50", "32"}
                             Dim aa As Object = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                            x = tt
                             ' Every target here is hm or km, so every suffix is " xx".
                             Dim suf As Object = {" xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx"}
                             Dim b As Object = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
                             Dim icon As Object = True
 
-                            att_scrivi_tab_mezzo_t_6(t, aa, x, suf, b, icon)
+                            att_scrivi_tab_mezzo_t_6(t, aa, tt, suf, b, icon)
                         End If
 
                     Case Is > 1
