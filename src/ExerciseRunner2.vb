@@ -29,19 +29,7 @@ Module ExerciseRunner2
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
-                            Dim frase1 As Object = "3 dam = .. m"
-                            Dim frase2 As Object = "12 dam = .. m"
-                            Dim frase3 As Object = "123 dam = .. m"
-                            Dim frase7 As Object = "6 hm = .. m"
-                            Dim frase8 As Object = "12 hm = .. m"
-                            Dim frase9 As Object = "10 hm = .. m"
-                            Dim frase13 As Object = "6 km = .. m"
-                            Dim frase14 As Object = "16 km = .. m"
-                            Dim frase15 As Object = "30 km = .. m"
-                            Dim frase16 As Object = "123 km = .. m"
-                            ' Display order comes from this array, not from the frase numbering,
-                            ' which skips 4 to 6 and 10 to 12.
-                            Dim stringa() As Object = {frase1, frase2, frase3, frase7, frase8, frase9, frase13, frase14, frase15, frase16}
+                            Dim stringa() As Object = {"3 dam = .. m", "12 dam = .. m", "123 dam = .. m", "6 hm = .. m", "12 hm = .. m", "10 hm = .. m", "6 km = .. m", "16 km = .. m", "30 km = .. m", "123 km = .. m"}
                             dim_popup_y = {250}
                             dim_popup_x = {35}
                             ' In every call here the third argument equals the item count: 10 for
@@ -188,17 +176,7 @@ Module ExerciseRunner2
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
-                            Dim frase1 As Object = "3 hm = .. dam"
-                            Dim frase2 As Object = "13 hm = .. dam"
-                            Dim frase3 As Object = "4 km = .. hm"
-                            Dim frase7 As Object = "6 km = .. hm"
-                            Dim frase8 As Object = "12 km = .. dam"
-                            Dim frase9 As Object = "10 km = .. dam"
-                            Dim frase13 As Object = "6 km = .. dam"
-                            Dim frase14 As Object = "17 km = .. hm"
-                            Dim frase15 As Object = "34 km = .. dam"
-                            Dim frase16 As Object = "12 km = .. dam"
-                            Dim stringa() As Object = {frase1, frase2, frase3, frase7, frase8, frase9, frase13, frase14, frase15, frase16}
+                            Dim stringa() As Object = {"3 hm = .. dam", "13 hm = .. dam", "4 km = .. hm", "6 km = .. hm", "12 km = .. dam", "10 km = .. dam", "6 km = .. dam", "17 km = .. hm", "34 km = .. dam", "12 km = .. dam"}
                             dim_popup_y = {250}
                             dim_popup_x = {35}
                             posx = calc_posx(10, 50, 10, 1)
@@ -333,17 +311,7 @@ Module ExerciseRunner2
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
-                            Dim frase1 As Object = "20 m = .. dam"
-                            Dim frase2 As Object = "40 m = .. dam"
-                            Dim frase3 As Object = "400 m = .. dam"
-                            Dim frase7 As Object = "350 m = .. dam"
-                            Dim frase8 As Object = "200 m = .. hm"
-                            Dim frase9 As Object = "400 m = .. hm"
-                            Dim frase13 As Object = "7500 m = .. hm"
-                            Dim frase14 As Object = "2000 m = .. km"
-                            Dim frase15 As Object = "25000 m = .. km"
-                            Dim frase16 As Object = "325000 m = .. km"
-                            Dim stringa() As Object = {frase1, frase2, frase3, frase7, frase8, frase9, frase13, frase14, frase15, frase16}
+                            Dim stringa() As Object = {"20 m = .. dam", "40 m = .. dam", "400 m = .. dam", "350 m = .. dam", "200 m = .. hm", "400 m = .. hm", "7500 m = .. hm", "2000 m = .. km", "25000 m = .. km", "325000 m = .. km"}
                             dim_popup_y = {250}
                             dim_popup_x = {35}
                             posx = calc_posx(10, 50, 10, 1)
@@ -478,17 +446,7 @@ Module ExerciseRunner2
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
                             Dim dim_popup_x, dim_popup_y, col1 As Object
-                            Dim frase1 As Object = "20 dam = .. hm"
-                            Dim frase2 As Object = "40 dam = .. hm"
-                            Dim frase3 As Object = "400 dam = .. hm"
-                            Dim frase7 As Object = "300 dam = .. km"
-                            Dim frase8 As Object = "200 dam = .. km"
-                            Dim frase9 As Object = "600 dam = .. km"
-                            Dim frase13 As Object = "1300 dam = .. km"
-                            Dim frase14 As Object = "350 hm = .. km"
-                            Dim frase15 As Object = "500 hm = .. km"
-                            Dim frase16 As Object = "320 hm = .. km"
-                            Dim stringa() As Object = {frase1, frase2, frase3, frase7, frase8, frase9, frase13, frase14, frase15, frase16}
+                            Dim stringa() As Object = {"20 dam = .. hm", "40 dam = .. hm", "400 dam = .. hm", "300 dam = .. km", "200 dam = .. km", "600 dam = .. km", "1300 dam = .. km", "350 hm = .. km", "500 hm = .. km", "320 hm = .. km"}
                             dim_popup_y = {250}
                             dim_popup_x = {35}
                             posx = calc_posx(10, 50, 10, 1)
