@@ -70,15 +70,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between DECAMETERS and METERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' The key is the 1-based position of the right option in testo_CB. Dam
                             ' to m is × 10, which is option 1. Reordering testo_CB means changing
                             ' this key and the one in the Is > 1 branch.
@@ -105,15 +104,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between HECTOMETERS and METERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Hm to m is × 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -135,15 +133,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between KILOMETERS and METERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Km to m is × 1000, option 3.
                             att_risposte_c({3}, )
                         End If
@@ -210,15 +207,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between HECTOMETERS and DECAMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Hm to dam is × 10, option 1.
                             att_risposte_c({1}, )
                         End If
@@ -240,15 +236,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between KILOMETERS and HECTOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Km to hm is also × 10, so the key is option 1 again.
                             att_risposte_c({1}, )
                         End If
@@ -270,15 +265,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between KILOMETERS and DECAMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Km to dam is × 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -346,15 +340,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between METERS and DECAMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' M to dam is ÷ 10, option 1.
                             att_risposte_c({1}, )
                         End If
@@ -376,15 +369,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between METERS and HECTOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' M to hm is ÷ 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -406,15 +398,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between METERS and KILOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' M to km is ÷ 1000, option 3.
                             att_risposte_c({3}, )
                         End If
@@ -479,15 +470,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between DECAMETERS and HECTOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Dam to hm is ÷ 10, option 1.
                             att_risposte_c({1}, )
                         End If
@@ -509,15 +499,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between DECAMETERS and KILOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Dam to km is ÷ 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -539,15 +528,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between HECTOMETERS and KILOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x, t As Object
+                            Dim dim_popup_x As Object
                             Dim dim_popup_y As Object = {250}
                             dim_popup_x = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            t = 12
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, t, testo_CB)
+                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
                             ' Hm to km is ÷ 10, so the key is option 1, not 2.
                             att_risposte_c({1}, )
                         End If
