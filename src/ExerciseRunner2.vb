@@ -536,7 +536,7 @@ Module ExerciseRunner2
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
                             SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
-                            ' Hm to km is ÷ 10, so the key is option 1, not 2.
+                            ' Hm to km is ÷ 10, option 1.
                             att_risposte_c({1}, )
                         End If
 
