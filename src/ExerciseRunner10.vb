@@ -158,9 +158,8 @@ Module ExerciseRunner10
                             If [Variant] = 5 Then a1 = "Same cards as before. Why is it more likely to find an ace of hearts when turning over one card? Choose the correct answer."
                             If [Variant] = 8 Then a1 = "Same cards as before. How many aces of hearts are there compared to the total number of cards? Choose the correct answer."
                             If [Variant] = 11 Then a1 = "Same cards as before. How many aces of spades are there compared to the total number of cards? Choose the correct answer."
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -224,9 +223,8 @@ Module ExerciseRunner10
                             scarica_es()
 
                             Dim a1 As Object = "Among these cards there are 6 aces of hearts, 3 aces of spades, and 1 ace of clubs. Shuffle and deal the cards face down by pressing the 'Enter' key."
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 0)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 0)
 
                             Dim pos As Object = 5
                             Dim li As Object = 250 : Dim sc As Object = 1.2
@@ -253,8 +251,7 @@ Module ExerciseRunner10
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim a1 As Object = "These are the same cards as before, reshuffled and face down. By turning over just one card, which one is more likely to be found?"
-                            Dim a3 As Object = ""
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -279,9 +276,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of hearts?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -309,9 +305,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of spades?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -336,9 +331,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of clubs?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -364,9 +358,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be any ace?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -392,9 +385,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be the two of hearts?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -427,9 +419,8 @@ Module ExerciseRunner10
                             scarica_es()
 
                             Dim a1 As Object = "Among these cards there are 4 aces of hearts and 4 aces of spades. Shuffle and deal the cards face down by pressing the 'Enter' key."
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 0)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 0)
 
                             Dim pos As Object = 5
                             Dim li As Object = 250 : Dim sc As Object = 1.2
@@ -458,8 +449,7 @@ Module ExerciseRunner10
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim a1 As Object = "These are the same cards as before, reshuffled and face down. By turning over just one card, which one is more likely to be found?"
-                            Dim a3 As Object = ""
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             ' The third answer here is long. This step uses 50 both in nums_0 and
@@ -487,9 +477,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of hearts?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -514,9 +503,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of spades?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -541,9 +529,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of clubs?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -569,9 +556,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be any ace?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -596,9 +582,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be the two of hearts?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -631,9 +616,8 @@ Module ExerciseRunner10
                             scarica_es()
 
                             Dim a1 As Object = "Among these cards there are 4 aces of hearts, 3 aces of spades, 2 aces of clubs, and 1 ace of diamonds. Shuffle and deal the cards face down by pressing the 'Enter' key."
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 0)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 0)
 
                             Dim pos As Object = 5
                             Dim li As Object = 250 : Dim sc As Object = 1.2
@@ -657,8 +641,7 @@ Module ExerciseRunner10
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim a1 As Object = "These are the same cards as before, reshuffled and face down. By turning over just one card, which one is more likely to be found?"
-                            Dim a3 As Object = ""
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -683,9 +666,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of hearts?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             ' As in exercise 1, this step pairs 300 with a calc_posx start of 130.
                             ' The other question steps pair 400 with 80.
@@ -712,9 +694,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of spades?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -739,9 +720,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be an ace of clubs?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -766,9 +746,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be the ace of diamonds?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
@@ -794,9 +773,8 @@ Module ExerciseRunner10
                             Next
 
                             Dim a1 As Object = "If I turn over one card, how likely is it that it will be any ace?"
-                            Dim a3 As Object = ""
 
-                            p_cons8(a1, 90, 14, 12, 6, True, a3, 3)
+                            p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
