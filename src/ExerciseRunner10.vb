@@ -163,16 +163,16 @@ Module ExerciseRunner10
 
                             Dim nums1 As Object = {400}
                             Dim nums_0 As Object = {30}
-                            Dim col_x As Object
-                            ' col_x equals the number of answers: 2 for variants 2 and 5, and 4
+                            Dim nr_risposte As Object
+                            ' nr_risposte equals the number of answers: 2 for variants 2 and 5, and 4
                             ' for variants 8 and 11. It feeds the layout through calc_posx and
                             ' calc_posy.
-                            If [Variant] = 2 Then col_x = 2
-                            If [Variant] = 5 Then col_x = 2
-                            If [Variant] = 8 Then col_x = 4
-                            If [Variant] = 11 Then col_x = 4
-                            Dim posx As Object = calc_posx(80, 180, col_x, 1)
-                            Dim posy As Object = calc_posy(430, 30, col_x, 1)
+                            If [Variant] = 2 Then nr_risposte = 2
+                            If [Variant] = 5 Then nr_risposte = 2
+                            If [Variant] = 8 Then nr_risposte = 4
+                            If [Variant] = 11 Then nr_risposte = 4
+                            Dim posx As Object = calc_posx(80, 180, nr_risposte, 1)
+                            Dim posy As Object = calc_posy(430, 30, nr_risposte, 1)
                             Dim risposte1 As Object
                             If [Variant] = 2 Then risposte1 = {"Ace of hearts", "Ace of spades"}
                             If [Variant] = 5 Then risposte1 = {"Because the aces of hearts are more", "Because the aces of hearts are fewer"}
