@@ -796,9 +796,7 @@ Module ExerciseRunner5
     ''' public variables are emptied.
     ''' </summary>
     Public Sub inizio()
-        Dim sem As Boolean, bc_b As Boolean
-
-        sem = True
+        Dim bc_b As Boolean
 
         bc_b = MainForm.ReturnButton.Visible
         If bc_b = False Then
@@ -808,7 +806,7 @@ Module ExerciseRunner5
         End If
         ' After the early exit, bc_b can only be True here, so this block always runs once
         ' reached.
-        If bc_b = sem Then
+        If bc_b = True Then
 
             n_intervento = 0
 
