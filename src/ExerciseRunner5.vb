@@ -796,17 +796,17 @@ Module ExerciseRunner5
     ''' public variables are emptied.
     ''' </summary>
     Public Sub inizio()
-        Dim bc_b As Boolean
+        Dim ritorno_visibile As Boolean
 
-        bc_b = MainForm.ReturnButton.Visible
-        If bc_b = False Then
+        ritorno_visibile = MainForm.ReturnButton.Visible
+        If ritorno_visibile = False Then
             Preparation.p_schermo()
             Exit Sub
 
         End If
-        ' After the early exit, bc_b can only be True here, so this block always runs once
+        ' After the early exit, ritorno_visibile can only be True here, so this block always runs once
         ' reached.
-        If bc_b = True Then
+        If ritorno_visibile = True Then
 
             n_intervento = 0
 
