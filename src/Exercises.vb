@@ -7,7 +7,6 @@ Module Exercises
             Dim sotto_eser As Object = sotto_es
             If sotto_eser = 1 Then
                 Dim es01 = memorizza(, , , , , , , , , , , True)
-                Dim memo1 = memorizza(, , , , , , , , , , , , , True)
                 ' The screen is set up only when memorizza returns "inizio". Any other result
                 ' skips the whole setup.
                 If es01 = "inizio" Then
@@ -41,8 +40,6 @@ Module Exercises
                     Dim pos_x As Object = calc_posx(10, 270, 2, 2)
                     Dim pos_y As Object = calc_posy(500, 40, 2, 2)
 
-
-                    t_s = New Integer() {270}
                     Dim col_s_arg As Object = New Color() {Color.DarkGray}
                     Dim testo_s_arg As Object
                     testo_s_arg = New String() {"From ten tens", "From ten units", "From ten tenths", "From ten hundredths"}
@@ -69,7 +66,6 @@ Module Exercises
     End Sub
     Private Sub esercizio02()
         Dim parte1 = memorizza(, , , , , , , , , , , True)
-        Dim memo1 = memorizza(, , , , , , , , , , , , , True)
         Dim num_eser As Object = [Variant]
         If num_eser = 1 Or num_eser = 2 Or num_eser = 3 Or num_eser = 4 Then
             Dim sotto_eser As Object = sotto_es
@@ -279,7 +275,6 @@ Module Exercises
                     Dim l_s_arg, t_s_arg, pos_x, pos_y As Object
                     l_s_arg = New Integer() {30}
 
-                    t_s_arg = New Integer() {400}
                     pos_x = calc_posx(80, 185, 3, 1)
                     pos_y = calc_posy(505, 30, 3, 1)
 
@@ -303,7 +298,6 @@ Module Exercises
     End Sub
     Private Sub esercizio05()
         Dim parte1 = memorizza(, , , , , , , , , , , True)
-        Dim memo1 = memorizza(, , , , , , , , , , , , , True)
         Dim num_eser As Object = [Variant]
         If num_eser = 1 Or num_eser = 2 Or num_eser = 3 Or num_eser = 4 Or num_eser = 5 Or num_eser = 6 Or num_eser = 7 Or num_eser = 8 Then
             Dim sotto_eser As Object = sotto_es

@@ -12,11 +12,10 @@ Module SubtractionLessonOne
                 Select Case sotto_es
 
                     Case 1 'addizione /inizio
-                        Dim risp_ut, testo_msg, e_audio, attesa
+                        Dim risp_ut, testo_msg, e_audio
                         ' The message is shown only when the stored reply is "inizio"; any other
                         ' reply leaves this call doing nothing.
                         risp_ut = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                        attesa = ExerciseSession.memorizza(, , , , , , , , , , , , , True)
 
                         If risp_ut = "inizio" Then
                             Call ExerciseSession.scarica_es()

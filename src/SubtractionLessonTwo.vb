@@ -40,7 +40,6 @@ Module SubtractionLessonTwo
                             effetto = New Integer() {4}
                             Dim grand As Integer = 20
                             Dim x, y As Integer
-                            y = 1
                             x = 6 : y = 5
                             Call prep_operaz.p_operaz(150, 200, 40, 40, x, y, has, has_2, sviluppo, uaa, uab, effetto, grand, 1)
 
@@ -64,12 +63,9 @@ Module SubtractionLessonTwo
                             ' 13 − 5 = 8 is the units step after the exchange from the tens.
                             Call prep_cons.p_cons8(nota, 100, 20, 12, 2, True, prep_testo.spieg_operaz, 1)
 
-                            Dim nota_a, nota_b, nota_c, nota_d, nota_e As String
+                            Dim nota_a, nota_b As String
                             nota_a = "Remember that the zero became 9 after the exchange."
                             nota_b = "Remember that the 3 became 2 after the exchange."
-                            nota_c = "Write how many the thousands became after the double exchange."
-                            nota_d = "Perform 9 minus 3."
-                            nota_e = "Perform 4 minus 2."
                             ' Answer digits are listed from the units up: 8, 5, 1 spell 158, in
                             ' columns 4, 3, 2 of row 4.
                             uaa = New String() {"8", "5", "1"}
@@ -77,8 +73,6 @@ Module SubtractionLessonTwo
                             effetto = New Integer() {4, 4, 4}
                             ' A VB bound of 0 makes a one-element array, not an empty one.
                             uac = New Integer(0) {}
-                            ' Only nota_a and nota_b reach the panel; the other hint strings are
-                            ' not passed.
                             nota_2 = New Object() {nota_a, nota_b}
                             Dim has_3 As Integer() = New Integer() {1, 2}
                             Dim x, y As Integer
@@ -132,7 +126,6 @@ Module SubtractionLessonTwo
                             effetto = New Integer() {5}
                             Dim grand As Integer = 20
                             Dim x, y As Integer
-                            y = 1
                             x = 7 : y = 5
                             Call prep_operaz.p_operaz(150, 200, 40, 40, x, y, has, has_2, sviluppo, uaa, uab, effetto, grand, 1)
 
@@ -155,12 +148,9 @@ Module SubtractionLessonTwo
                             ' exchange.
                             Call prep_cons.p_cons8(nota, 100, 20, 12, 2, True, prep_testo.spieg_operaz, 1)
 
-                            Dim nota_a, nota_b, nota_c, nota_d, nota_e As String
+                            Dim nota_a, nota_b As String
                             nota_a = "Remember that the zero became 9 after the exchange."
                             nota_b = "Remember that the 3 became 2 after the exchange."
-                            nota_c = "Write how many the thousands became after the double exchange."
-                            nota_d = "Perform 9 minus 3."
-                            nota_e = "Perform 4 minus 2."
                             ' 3, 8, 5, 1 spell 1583 from the units up, in columns 5, 4, 3, 2 of
                             ' row 4.
                             uaa = New String() {"3", "8", "5", "1"}
@@ -218,7 +208,6 @@ Module SubtractionLessonTwo
                             effetto = New Integer() {5}
                             Dim grand As Integer = 20
                             Dim x, y As Integer
-                            y = 1
                             x = 7 : y = 5
                             ' The operand arrays are passed before has, has_2 and sviluppo are
                             ' reassigned. Each answer array below is a new instance, so the arrays
@@ -226,13 +215,10 @@ Module SubtractionLessonTwo
                             Call prep_operaz.p_operaz(150, 200, 40, 40, x, y, has, has_2, sviluppo, uaa, uab, effetto, grand, 1)
 
                             ' parte : spiegazioni iniziali
-                            Dim nota_a, nota_b, nota_c, nota_d, nota_e As String
+                            Dim nota_a, nota_b As String
                             ' 12 − 3 = 9 is the units digit after the second exchange.
                             nota_a = "Remember that the 3 became 2 after the exchange; now you must perform another exchange and the 2 becomes 12. So calculate 12−3 and place the decimal point."
                             nota_b = "Remember that the 4 became 3 after the exchange."
-                            nota_c = "Write how many the thousands became after the double exchange."
-                            nota_d = "Perform 9 minus 3."
-                            nota_e = "Perform 4 minus 2."
                             ' Answer tokens run from the tenths up: 4, 9, ".", 1, 1 give 119.4.
                             ' The point shares column 4 with the units digit 9.
                             has = New String() {"4", "9", ".", "1", "1"}
@@ -289,19 +275,15 @@ Module SubtractionLessonTwo
                             effetto = New Integer() {5}
                             Dim grand As Integer = 20
                             Dim x, y As Integer
-                            y = 1
                             x = 7 : y = 5
                             Call prep_operaz.p_operaz(150, 200, 40, 40, x, y, has, has_2, sviluppo, uaa, uab, effetto, grand, 1)
 
                             ' parte : spiegazioni iniziali
-                            Dim nota_a, nota_b, nota_c, nota_d, nota_e As String
+                            Dim nota_a, nota_b As String
                             ' The tenths 0 became 9, so 9 − 6 = 3; the units 7 became 6, so 6 − 3
                             ' = 3.
                             nota_a = "Remember that the zero became 9 after the exchange."
                             nota_b = "Remember that the 7 became 6 after the exchange."
-                            nota_c = "Write how many the thousands became after the double exchange."
-                            nota_d = "Perform 9 minus 3."
-                            nota_e = "Perform 4 minus 2."
                             ' 4, 3, 3, ".", 2 give 23.34 from the hundredths up, with the point in
                             ' column 3 beside the units digit.
                             has = New String() {"4", "3", "3", ".", "2"}
