@@ -149,15 +149,7 @@ Module Exercises
                     testo_sotto = spieg_scrivi_tab_t_3
                     p_cons8(testo_cons, 70, 16, 12, 8, True, testo_sotto, 2)
                     Dim rapp_abaco As Object
-                    Dim es_1 = "27"
-                    Dim es_2 = "450"
-                    Dim es_3 = "22,6"
-                    Dim es_4 = "214,3"
-                    Dim es_5 = "32,14"
-                    Dim es_6 = "21,06"
-                    Dim es_7 = "200,07"
-                    Dim es_8 = "200,1"
-                    rapp_abaco = Choose([Variant], es_1, es_2, es_3, es_4, es_5, es_6, es_7, es_8)
+                    rapp_abaco = Choose([Variant], "27", "450", "22,6", "214,3", "32,14", "21,06", "200,07", "200,1")
                     ' Only variant 1 builds the abacus. Later variants redraw the number on the
                     ' existing abacus pt, so they rely on variant 1 having run first.
                     If [Variant] = 1 Then
@@ -186,13 +178,12 @@ Module Exercises
 
                     Dim ris_scrivi_t_3_arg As Object
                     Dim quale_tab_t_8_s As Object = New Integer() {1}
-                    Dim val_att_0 As String = CStr(rapp_abaco)
                     ' The "it-IT" culture reads the comma as the decimal separator, so "22,6"
                     ' parses to 22.6 and "200,07" to 200.07. The invariant culture then writes
                     ' them back with a dot, giving "22.6" and "200.07". Whole numbers such as "27"
                     ' stay "27". The expected answer is therefore always dot-formatted, whatever
                     ' the machine's culture.
-                    Dim val_att = Decimal.Parse(val_att_0, Globalization.CultureInfo.GetCultureInfo("it-IT"))
+                    Dim val_att = Decimal.Parse(CStr(rapp_abaco), Globalization.CultureInfo.GetCultureInfo("it-IT"))
                     Dim val_att_in As String = val_att.ToString(Globalization.CultureInfo.InvariantCulture)
 
                     ris_scrivi_t_3_arg = New String() {val_att_in}

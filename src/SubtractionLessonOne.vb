@@ -117,14 +117,11 @@ Module SubtractionLessonOne
 
     Private Sub ritorno()
 
-        Dim eser_x
         ' Exercises left after the current one, e.g. 8 − 1 = 7 on the first exercise and 0 on the
         ' eighth.
         MainForm.conta_es.text = ult_eserc - esercx
 
-        eser_x = esercx
-
-        Select Case eser_x
+        Select Case esercx
 
             Case 1
                 Call esercizio01()

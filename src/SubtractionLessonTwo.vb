@@ -388,15 +388,12 @@ Module SubtractionLessonTwo
 
     Private Sub ritorno()
 
-        Dim eser_x
         ' Exercises left after the current one, e.g. 4 − 1 = 3 on entry and 0 on the fourth.
         MainForm.conta_es.text = ult_eserc - esercx
 
-        eser_x = esercx
-
         ' Each exercise number dispatches to its own routine, so exercises 5 to 12 reach only
         ' their routines.
-        Select Case eser_x
+        Select Case esercx
 
             Case 1
                 Call esercizio01()

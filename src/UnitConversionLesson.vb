@@ -33,13 +33,11 @@ Module UnitConversionLesson
                     ' and 325000 mm / 1000 = 325 m. parole, dim_x1, segni and larg all have ten
                     ' entries, one per prompt row.
                     Dim dim_x1 = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                    Dim senso = tt
                     ' Each " x" is as long as the " m" after ".." in its row. A longer unit or an
                     ' added hint needs a longer entry.
                     Dim segni = {" x", " x", " x", " x", " x", " x", " x", " x", " x", " x"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    Dim vuoto = True
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, senso, segni, larg, vuoto)
+                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
                 End If
             ElseIf sotto_es > 1 Then
                 ' From sub-step 2 on, nothing is built again, and the checker is only called with
@@ -65,10 +63,9 @@ Module UnitConversionLesson
                     ' 1-based position of the correct option in parole. Decimeters to meters
                     ' divides by 10, which is r1.
                     Dim dim_segni = {1}
-                    Dim scriv = parole
                     Dim gr_scr = 12
 
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
             ElseIf sotto_es > 1 Then
@@ -100,9 +97,8 @@ Module UnitConversionLesson
                     Dim parole = {r1, r2, r3, r4}
                     ' Centimeters to meters divides by 100, so r2 at position 2.
                     Dim dim_segni = {2}
-                    Dim scriv = parole
                     Dim gr_scr = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
             ElseIf sotto_es > 1 Then
@@ -133,9 +129,8 @@ Module UnitConversionLesson
                     Dim parole = {r1, r2, r3, r4}
                     ' Millimeters to meters divides by 1000, so r3 at position 3.
                     Dim dim_segni = {3}
-                    Dim scriv = parole
                     Dim gr_scr = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
             ElseIf sotto_es > 1 Then
@@ -172,13 +167,11 @@ Module UnitConversionLesson
                     ' Answers follow the prompts row by row, e.g. 1300 mm / 100 = 13 dm and 320 mm
                     ' / 10 = 32 cm. All four arrays have ten entries.
                     Dim dim_x1 = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
-                    Dim senso = tt
                     ' Every row ends in " dm" or " cm", three characters, so each entry is " xx"
                     ' rather than the " x" that matches " m".
                     Dim segni = {" xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    Dim vuoto = True
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, senso, segni, larg, vuoto)
+                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
                 End If
 
             ElseIf sotto_es > 1 Then
@@ -202,9 +195,8 @@ Module UnitConversionLesson
                     Dim parole = {r1, r2, r3, r4}
                     ' Centimeters to decimeters divides by 10, so r1.
                     Dim dim_segni = {1}
-                    Dim scriv = parole
                     Dim gr_scr = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
             ElseIf sotto_es > 1 Then
@@ -235,9 +227,8 @@ Module UnitConversionLesson
                     Dim parole = {r1, r2, r3, r4}
                     ' Millimeters to decimeters divides by 100, so r2.
                     Dim dim_segni = {2}
-                    Dim scriv = parole
                     Dim gr_scr = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
             ElseIf sotto_es > 1 Then
@@ -267,9 +258,8 @@ Module UnitConversionLesson
                     Dim parole = {r1, r2, r3, r4}
                     ' Millimeters to centimeters divides by 10, so r1.
                     Dim dim_segni = {1}
-                    Dim scriv = parole
                     Dim gr_scr = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
             ElseIf sotto_es > 1 Then
@@ -296,10 +286,9 @@ Module UnitConversionLesson
                     Dim dim_y = {35}
                     Dim pos_x = calc_posx(10, 50, 10, 1)
                     Dim pos_y = calc_posy(130, 40, 10, 1)
-                    Dim parole1 = parole
                     ' This value goes in the position where the other variants pass gr_scr.
                     Dim dim_segni = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, dim_segni, parole1)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, dim_segni, parole)
                     ' The first five prompts go from a smaller unit to a larger one (cm or mm to
                     ' dm) and need a division. The last five go the other way. Reordering parole
                     ' means updating these row numbers.
@@ -324,9 +313,8 @@ Module UnitConversionLesson
                     Dim pos_x = calc_posx(300, 180, 2, 1)
                     Dim pos_y = calc_posy(230, 120, 2, 1)
                     Dim dim_segni = {1}
-                    Dim scriv = parole
                     Dim gr_scr = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, scriv)
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     att_risposte_c(dim_segni, True)
                 End If
 
@@ -572,12 +560,10 @@ Module UnitConversionLesson
     ''' again.
     ''' </summary>
     Public Sub inizio()
-        ' moment is always True, so the ElseIf runs exactly when ReturnButton is visible.
-        Dim moment As Boolean = True
         Dim b As Boolean = MainForm.ReturnButton.Visible
         If b = False Then
             p_schermo()
-        ElseIf b = moment Then
+        ElseIf b = True Then
             ' n_intervento is reset before scarica_tutto and before ritorno runs the exercise at
             ' esercx.
             n_intervento = 0
