@@ -313,10 +313,10 @@ Module Exercises
 
                     MainForm.ok.Visible = True
 
-                    Dim nnn2 As Object
+                    Dim testo_num As Object
                     ' These are the texts shown on the white label. They use a dot, unlike the
                     ' comma strings in exercise 3.
-                    nnn2 = Choose([Variant], "10.6", "100.9", "12.4", "13", "1.2", "3.04", "3.24", "1.98")
+                    testo_num = Choose([Variant], "10.6", "100.9", "12.4", "13", "1.2", "3.04", "3.24", "1.98")
 
                     lt(8).visible = False
                     lt(7).forecolor = Color.Yellow
@@ -330,10 +330,10 @@ Module Exercises
                     c_s_arg = New Integer() {200}
                     t_s_arg = New Integer() {530}
                     col_s_arg = New Color() {Color.White}
-                    txt_s_arg = New Object() {nnn2}
+                    txt_s_arg = New Object() {testo_num}
                     p_l(l_s_arg, a_s_arg, txt_s_arg, c_s_arg, t_s_arg, col_s_arg, font_s_arg, bordo_s_arg, allin_s_arg, col_s_caratt)
                     Dim valore As Object
-                    ' These values must match the label texts in nnn2 one for one: the label shows
+                    ' These values must match the label texts in testo_num one for one: the label shows
                     ' "10.6" and the abacus is checked against 10.6. The same list is repeated for
                     ' later sub-steps and must be kept in step.
                     valore = Choose([Variant], 10.6, 100.9, 12.4, 13, 1.2, 3.04, 3.24, 1.98)

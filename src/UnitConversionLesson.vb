@@ -30,14 +30,14 @@ Module UnitConversionLesson
                     'PREPARA TAB SCRITTURA
                     parole = {"2", "4", "40", "35", "2", "4", "75", "2", "25", "325"}
                     ' The answers above follow the prompts row by row, e.g. 7500 cm / 100 = 75 m
-                    ' and 325000 mm / 1000 = 325 m. parole, dim_x1, segni and larg all have ten
+                    ' and 325000 mm / 1000 = 325 m. parole, righe, segni and larg all have ten
                     ' entries, one per prompt row.
-                    Dim dim_x1 = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
+                    Dim righe = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
                     ' Each " x" is as long as the " m" after ".." in its row. A longer unit or an
                     ' added hint needs a longer entry.
                     Dim segni = {" x", " x", " x", " x", " x", " x", " x", " x", " x", " x"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
+                    att_scrivi_tab_mezzo_t_6(parole, righe, tt, segni, larg, True)
                 End If
             ElseIf sotto_es > 1 Then
                 ' From sub-step 2 on, nothing is built again, and the checker is only called with
@@ -62,11 +62,11 @@ Module UnitConversionLesson
                     Dim parole = {r1, r2, r3, r4}
                     ' 1-based position of the correct option in parole. Decimeters to meters
                     ' divides by 10, which is r1.
-                    Dim dim_segni = {1}
+                    Dim chiave = {1}
                     Dim gr_scr = 12
 
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_risposte_c(0, 0)
@@ -96,10 +96,10 @@ Module UnitConversionLesson
                     Dim r4 = "You multiply by 100"
                     Dim parole = {r1, r2, r3, r4}
                     ' Centimeters to meters divides by 100, so r2 at position 2.
-                    Dim dim_segni = {2}
+                    Dim chiave = {2}
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_risposte_c(0, 0)
@@ -128,10 +128,10 @@ Module UnitConversionLesson
                     Dim r4 = "You multiply by 1000"
                     Dim parole = {r1, r2, r3, r4}
                     ' Millimeters to meters divides by 1000, so r3 at position 3.
-                    Dim dim_segni = {3}
+                    Dim chiave = {3}
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_risposte_c(0, True)
@@ -166,12 +166,12 @@ Module UnitConversionLesson
                               "35", "50", "32"}
                     ' Answers follow the prompts row by row, e.g. 1300 mm / 100 = 13 dm and 320 mm
                     ' / 10 = 32 cm. All four arrays have ten entries.
-                    Dim dim_x1 = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
+                    Dim righe = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
                     ' Every row ends in " dm" or " cm", three characters, so each entry is " xx"
                     ' rather than the " x" that matches " m".
                     Dim segni = {" xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx", " xx"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
+                    att_scrivi_tab_mezzo_t_6(parole, righe, tt, segni, larg, True)
                 End If
 
             ElseIf sotto_es > 1 Then
@@ -194,10 +194,10 @@ Module UnitConversionLesson
                     Dim r4 = "You multiply by 10"
                     Dim parole = {r1, r2, r3, r4}
                     ' Centimeters to decimeters divides by 10, so r1.
-                    Dim dim_segni = {1}
+                    Dim chiave = {1}
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_risposte_c(0, 0)
@@ -226,10 +226,10 @@ Module UnitConversionLesson
                     Dim r4 = "You multiply by 100"
                     Dim parole = {r1, r2, r3, r4}
                     ' Millimeters to decimeters divides by 100, so r2.
-                    Dim dim_segni = {2}
+                    Dim chiave = {2}
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_risposte_c(0, 0)
@@ -257,10 +257,10 @@ Module UnitConversionLesson
                     Dim r4 = "You multiply by 1000"
                     Dim parole = {r1, r2, r3, r4}
                     ' Millimeters to centimeters divides by 10, so r1.
-                    Dim dim_segni = {1}
+                    Dim chiave = {1}
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_risposte_c(0, True)
@@ -286,9 +286,8 @@ Module UnitConversionLesson
                     Dim dim_y = {35}
                     Dim pos_x = calc_posx(10, 50, 10, 1)
                     Dim pos_y = calc_posy(130, 40, 10, 1)
-                    ' This value goes in the position where the other variants pass gr_scr.
-                    Dim dim_segni = 12
-                    SetupChoices(dim_y, dim_x, pos_x, pos_y, dim_segni, parole)
+                    Dim gr_scr = 12
+                    SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
                     ' The first five prompts go from a smaller unit to a larger one (cm or mm to
                     ' dm) and need a division. The last five go the other way. Reordering parole
                     ' means updating these row numbers.
@@ -312,10 +311,10 @@ Module UnitConversionLesson
                     Dim dim_y = {120}
                     Dim pos_x = calc_posx(300, 180, 2, 1)
                     Dim pos_y = calc_posy(230, 120, 2, 1)
-                    Dim dim_segni = {1}
+                    Dim chiave = {1}
                     Dim gr_scr = 12
                     SetupChoices(dim_y, dim_x, pos_x, pos_y, gr_scr, parole)
-                    att_risposte_c(dim_segni, True)
+                    att_risposte_c(chiave, True)
                 End If
 
             ElseIf sotto_es > 1 Then
@@ -424,13 +423,13 @@ Module UnitConversionLesson
                     ' Row 1 already shows its result, so row numbers start at 2. These nine
                     ' entries pair one to one with the nine answers above and with segni and larg.
                     ' Example: 4 dm / 10 = 0.4 m, 80 dm / 10 = 8 m.
-                    Dim dim_x1 = {2, 3, 4, 5, 6, 7, 8, 9, 10}
+                    Dim righe = {2, 3, 4, 5, 6, 7, 8, 9, 10}
                     ' Each segni entry is exactly as long as the text after ".." in its row. " m"
                     ' is 2 characters, so " x". " m (1)" is 6, so " xxxxx". " m (1,2)" is 8, so "
                     ' xxxxxxx".
                     Dim segni = {" x", " x", " x", " xxxxx", " xxxxxxx", " x", " x", " x", " x"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
+                    att_scrivi_tab_mezzo_t_6(parole, righe, tt, segni, larg, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -464,12 +463,12 @@ Module UnitConversionLesson
                               "0.28", "0.67", "0.8"}
                     ' Row 1 shows its result, so numbering starts at 2, with one entry per answer.
                     ' Example: 12 cm / 100 = 0.12 m.
-                    Dim dim_x1 = {2, 3, 4, 5, 6, 7, 8, 9, 10}
+                    Dim righe = {2, 3, 4, 5, 6, 7, 8, 9, 10}
                     ' Lengths follow the text after "..". " m (0,1)" and " m (0,12)" are 8 and 9
                     ' characters, which matches the two longer entries.
                     Dim segni = {" x", " x", " x", " xxxxxxx", " xxxxxxxx", " x", " x", " x", " x"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
+                    att_scrivi_tab_mezzo_t_6(parole, righe, tt, segni, larg, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -502,12 +501,12 @@ Module UnitConversionLesson
                               "0.028", "0.067", "0.08"}
                     ' Row 1 shows its result, so numbering starts at 2, with one entry per answer.
                     ' Example: 17 mm / 1000 = 0.017 m.
-                    Dim dim_x1 = {2, 3, 4, 5, 6, 7, 8, 9, 10}
+                    Dim righe = {2, 3, 4, 5, 6, 7, 8, 9, 10}
                     ' " m (0,01)" and " m (0,012)" are 9 and 10 characters, hence the two longer
                     ' entries.
                     Dim segni = {" x", " x", " x", " xxxxxxxx", " xxxxxxxxx", " x", " x", " x", " x"}
                     Dim larg = {2, 2, 2, 2, 2, 2, 2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(parole, dim_x1, tt, segni, larg, True)
+                    att_scrivi_tab_mezzo_t_6(parole, righe, tt, segni, larg, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
