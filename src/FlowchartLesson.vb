@@ -5,10 +5,10 @@ Module FlowchartLesson
                 If memorizza(,,,,,,,,,,, True) = "inizio" Then
                     p_cons8("Look at this FLOWCHART. It represents the sequence of actions Luca performs in the morning before going to school. After observing the flowchart, press 'Enter'.", 100, 12, 12, 2, True, "", 1)
                     Dim puls_am
-                    Dim colore
+                    Dim modo
 
                     puls_am = {0}
-                    colore = {PictureBoxSizeMode.StretchImage}
+                    modo = {PictureBoxSizeMode.StretchImage}
 
                     Dim x
                     Dim y
@@ -21,7 +21,7 @@ Module FlowchartLesson
                     w = {1}
                     h = {110}
                     img = {mag_imm3.PictureBox58.Image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
@@ -31,15 +31,15 @@ Module FlowchartLesson
                     sx = calc_posx(26, 200, 5, 1)
                     su = calc_posy(130, 95, 5, 1)
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
                     stile_font = {New Drawing.Font("arial", 12 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The labels are brought to the front so they draw over the flowchart image
                     ' added by p_im.
                     For CardIndex = 1 To 5
@@ -115,10 +115,10 @@ Module FlowchartLesson
                 If memorizza(,,,,,,,,,,, True) = "inizio" Then
                     p_cons8("In this flowchart there is a new diamond‑shaped block. In this type of block there is always a question that opens two paths, just like when you reach a crossroads. After observing the flowchart, press 'Enter'.", 95, 12, 12, 1, True, "", 1)
                     Dim puls_am
-                    Dim colore
+                    Dim modo
 
                     puls_am = {1}
-                    colore = {1}
+                    modo = {1}
 
                     Dim x
                     Dim y
@@ -131,7 +131,7 @@ Module FlowchartLesson
                     w = {1}
                     h = {100}
                     img = {mag_imm_picturebox(373).image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
                     pt(1).BringToFront()
                     Dim txt_label
                     Dim sx
@@ -143,15 +143,15 @@ Module FlowchartLesson
                     sx = calc_posx(36, 200, 7, 1)
                     su = calc_posy(119, 86, 7, 1)
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
                     stile_font = {New Drawing.Font("arial", 9 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The labels are brought to the front so they draw over the flowchart image.
                     For CardIndex = 1 To 7
                         l1_t(CardIndex).BringToFront()
@@ -236,10 +236,10 @@ Module FlowchartLesson
                 If memorizza(,,,,,,,,,,, True) = "inizio" Then
                     p_cons8("This flowchart represents the steps Walter’s mother follows to cook pasta. After observing the flowchart, press 'Enter'.", 95, 12, 12, 2, True, "", 1)
                     Dim puls_am
-                    Dim colore
+                    Dim modo
 
                     puls_am = {0}
-                    colore = {PictureBoxSizeMode.StretchImage}
+                    modo = {PictureBoxSizeMode.StretchImage}
 
                     Dim x
                     Dim y
@@ -252,7 +252,7 @@ Module FlowchartLesson
                     w = {1}
                     h = {100}
                     img = {mag_imm4.PictureBox74.Image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
 
                     Dim txt_label
                     Dim sx
@@ -263,15 +263,15 @@ Module FlowchartLesson
                     sx = calc_posx(76, 200, 8, 1)
                     su = calc_posy(110, 64, 8, 1)
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The labels are brought to the front so they draw over the flowchart image.
                     For CardIndex = 1 To 8
                         l1_t(CardIndex).bringtofront()
@@ -376,10 +376,10 @@ Module FlowchartLesson
                 If memorizza(,,,,,,,,,,, True) = "inizio" Then
                     p_cons8("This is the flowchart from the previous exercise, from which the sentences have been removed. Put the sentences back in the correct places in the right sequence and then press 'Enter'.", 95, 12, 12, 1, True, spieg_spost_im, 2)
                     Dim puls_am
-                    Dim colore
+                    Dim modo
 
                     puls_am = {0}
-                    colore = {1}
+                    modo = {1}
 
                     Dim x
                     Dim y
@@ -392,7 +392,7 @@ Module FlowchartLesson
                     w = {1}
                     h = {100}
                     img = {mag_imm_picturebox(374).image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
@@ -402,15 +402,15 @@ Module FlowchartLesson
                     sx = calc_posx(76, 200, 8, 1)
                     su = calc_posy(110, 64, 8, 1)
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {1}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
 
                     x = {25}
                     y = {80}
@@ -421,11 +421,11 @@ Module FlowchartLesson
                     su = calc_posy(110, 64, 8, 1)
 
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The block labels stay as invisible drop targets. Their Top and Left are
                     ' still the positions the check compares against.
                     For CardIndex = 1 To 8
@@ -502,9 +502,9 @@ Module FlowchartLesson
                             "Complete the flowchart by placing the missing sentences in the correct positions and then press 'Enter'.", 95, 12, 12, 0, True, spieg_spost_im, 2)
 
                     Dim puls_am
-                    Dim colore
+                    Dim modo
                     puls_am = {0}
-                    colore = {1}
+                    modo = {1}
 
                     Dim x
                     Dim y
@@ -516,13 +516,13 @@ Module FlowchartLesson
                     w = {1}
                     h = {100}
                     img = {mag_imm_picturebox(375).image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
 
                     x = {25}
@@ -533,11 +533,11 @@ Module FlowchartLesson
                     sx = calc_posx(30, 200, 7, 1)
                     su = calc_posy(114, 86, 7, 1)
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {1}
-                    colore_bordo = {MainForm.BackColor}
+                    col_testo = {MainForm.BackColor}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The seventh label is placed by hand, overriding the calc_posx/calc_posy
                     ' position. Top is scaled by rsh and Left by rs, as in the other hand-placed
                     ' labels.
@@ -554,11 +554,11 @@ Module FlowchartLesson
                     sx = calc_posx(400, 200, 7, 1)
                     su = calc_posy(114, 86, 7, 1)
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
 
                     l1_t(2).Visible = True
                     ' l1_t(14) is the shuffled "he takes the first key" (ordine(1) is 7, and 7 + 7
@@ -622,10 +622,10 @@ Module FlowchartLesson
                             vbCr +
                             "Complete the flowchart by inserting the missing sentences in the correct places and then press 'Enter'.", 95, 12, 12, 0, True, spieg_spost_im, 2)
                     Dim puls_am
-                    Dim colore
+                    Dim modo
 
                     puls_am = {0}
-                    colore = {1}
+                    modo = {1}
 
                     Dim x
                     Dim y
@@ -638,13 +638,13 @@ Module FlowchartLesson
                     w = {1}
                     h = {100}
                     img = {mag_imm_picturebox(376).image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
 
                     x = {20}
@@ -653,12 +653,12 @@ Module FlowchartLesson
                     sx = calc_posx(70, 200, 12, 1)
                     su = calc_posy(106, 46, 12, 1)
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {1}
-                    colore_bordo = {MainForm.BackColor}
+                    col_testo = {MainForm.BackColor}
                     col_sfondo = {Color.Transparent}
 
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' Block 12 is placed by hand, overriding the calc_posx/calc_posy position.
                     l1_t(12).Top = 428 * rsh
                     l1_t(12).Left = 220 * rs
@@ -674,12 +674,12 @@ Module FlowchartLesson
                     sx = calc_posx(400, 200, 12, 1)
                     su = calc_posy(104, 46, 12, 1)
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
 
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
 
                     ' l1_t(24) is the shuffled "she collects the change". It is the answer for
                     ' block 12 (ordine(11) is 12, and 12 + 12 = 24), and that block is already
@@ -747,10 +747,10 @@ Module FlowchartLesson
                             "Complete the flowchart by inserting the missing sentences in the correct places and then press 'Enter'.", 95, 12, 12, 0, True, spieg_spost_im, 2)
 
                     Dim puls_am
-                    Dim colore
+                    Dim modo
 
                     puls_am = {0}
-                    colore = {1}
+                    modo = {1}
 
                     Dim x
                     Dim y
@@ -763,14 +763,14 @@ Module FlowchartLesson
                     w = {1}
                     h = {100}
                     img = {mag_imm_picturebox(377).image}
-                    p_im(x, y, w, h, img, colore, puls_am)
+                    p_im(x, y, w, h, img, modo, puls_am)
 
                     Dim txt_label
                     Dim sx
                     Dim su
                     Dim stile_font
-                    Dim font_s
-                    Dim colore_bordo
+                    Dim allinea
+                    Dim col_testo
                     Dim col_sfondo
 
                     x = {20}
@@ -779,12 +779,12 @@ Module FlowchartLesson
                     sx = calc_posx(40, 200, 13, 1)
                     su = calc_posy(106, 46, 13, 1)
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {1}
-                    colore_bordo = {MainForm.BackColor}
+                    col_testo = {MainForm.BackColor}
                     col_sfondo = {Color.Transparent}
 
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The two "he waits" labels are placed by hand, overriding the
                     ' calc_posx/calc_posy positions.
                     l1_t(12).Top = 338 * rsh
@@ -807,11 +807,11 @@ Module FlowchartLesson
                     sx = calc_posx(400, 200, 13, 1)
                     su = calc_posy(104, 46, 13, 1)
                     stile_font = {New Drawing.Font("arial", 6 * rsh, FontStyle.Bold)}
-                    font_s = {2}
+                    allinea = {2}
                     puls_am = {0}
-                    colore_bordo = {Color.Black}
+                    col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, font_s, puls_am, colore_bordo, col_sfondo)
+                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' Cards 24, 25 and 26 are the shuffled "is the tram stopped?" and the two "he
                     ' waits". ordine maps blocks 9, 12 and 13 to entries 11, 12 and 13, which are
                     ' exactly these cards. Because both identical "he waits" cards are hidden,
