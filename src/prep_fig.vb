@@ -246,28 +246,29 @@ Module prep_fig
     Private colori_g As Object
 
     ''' <summary>
-    ''' A bar chart: bar k from x = a1, one every (560 - a1) / n and spazio apart, from the baseline
-    ''' a5 up to valori(k) units of numcol, under the console; the axis at a4 is labelled i * pos in
-    ''' l1_t(1..numcol + 1), and the captions under the bars are l1_t(numcol + 2..).
+    ''' A bar chart: bar k from x = x_barre, one every (560 - x_barre) / n and spazio apart, from the
+    ''' baseline base up to valori(k) units of numcol, under the console; the axis at asse is labelled
+    ''' i * pos in l1_t(1..numcol + 1), and the captions under the bars are l1_t(numcol + 2..).
     ''' </summary>
-    Public Sub p_graf(a1 As Object, valori As Object, a3 As Object, a4 As Object, a5 As Object, colori As Object, didascalie As Object, numcol As Object, spazio As Object, rot As Object, altef As Object, limfr As Object, pos As Object)
+    Public Sub p_graf(x_barre As Object, valori As Object, y_cima As Object, asse As Object, base As Object, colori As Object, didascalie As Object, numcol As Object, spazio As Object, rot As Object, dim_car_did As Object, dim_car_asse As Object, pos As Object)
         Dim n = UBound(valori) + 1
-        Dim passo As Single = (560 - a1) / n
-        Dim cima = Math.Max(a3, MainForm.Controls("cons").Bottom / rsh + 15)
-        grafico(a4, a5, (a5 - cima) / numcol, numcol, pos, Enumerable.Range(0, n).Select(Function(k) CSng(a1 + k * passo)).ToArray(), passo - spazio, valori, colori, limfr)
-        prep_la.etichette(l1_t, numcol + 2, {30}, {passo}, didascalie, x_g.Select(Function(x) x - spazio / 2).ToArray(), {a5 + 4}, {New Font("Arial", altef * rsh, FontStyle.Bold)}, {ContentAlignment.TopCenter}, {BorderStyle.None}, {Color.Black}, {Color.Transparent})
+        Dim passo As Single = (560 - x_barre) / n
+        Dim cima = Math.Max(y_cima, MainForm.Controls("cons").Bottom / rsh + 15)
+        grafico(asse, base, (base - cima) / numcol, numcol, pos, Enumerable.Range(0, n).Select(Function(k) CSng(x_barre + k * passo)).ToArray(), passo - spazio, valori, colori, dim_car_asse)
+        prep_la.etichette(l1_t, numcol + 2, {30}, {passo}, didascalie, x_g.Select(Function(x) x - spazio / 2).ToArray(), {base + 4}, {New Font("Arial", dim_car_did * rsh, FontStyle.Bold)}, {ContentAlignment.TopCenter}, {BorderStyle.None}, {Color.Black}, {Color.Transparent})
         prep_la.n_l1 = numcol + 1 + n
     End Sub
 
     ''' <summary>
-    ''' A bar chart with a colour legend: bar k, a3 wide, from x = a1 + k * (a3 + a12), a8 units of
-    ''' a9 each above the baseline a5, every unit worth a13; the legend of note is beside the bars.
+    ''' A bar chart with a colour legend: bar k, larg wide, from x = x_barre + k * (larg + spazio),
+    ''' numcol units of unita each above the baseline base, every unit worth pos; the legend of note
+    ''' is beside the bars.
     ''' </summary>
-    Public Sub p_graf2(a1 As Object, valori As Object, a3 As Object, a4 As Object, a5 As Object, colori As Object, note As Object, a8 As Object, a9 As Object, a10 As Object, a11 As Object, a12 As Object, a13 As Object)
+    Public Sub p_graf2(x_barre As Object, valori As Object, larg As Object, a4 As Object, base As Object, colori As Object, note As Object, numcol As Object, unita As Object, a10 As Object, dim_car As Object, spazio As Object, pos As Object)
         Dim n = UBound(valori) + 1
-        grafico(a1 - 25, a5, a9, a8, a13, Enumerable.Range(0, n).Select(Function(k) CSng(a1 + k * (a3 + a12))).ToArray(), a3, valori, colori, a11)
-        prep_la.etichette(l1_t, a8 + 2, {24}, {120}, note, {x_g(n - 1) + a3 + 40}, ExerciseSession.calc_posy(cima_g + 10, 30, n, 1), {New Font("Arial", a11 * rsh, FontStyle.Bold)}, {ContentAlignment.MiddleCenter}, {BorderStyle.FixedSingle}, {Color.Black}, colori)
-        prep_la.n_l1 = a8 + 1 + n
+        grafico(x_barre - 25, base, unita, numcol, pos, Enumerable.Range(0, n).Select(Function(k) CSng(x_barre + k * (larg + spazio))).ToArray(), larg, valori, colori, dim_car)
+        prep_la.etichette(l1_t, numcol + 2, {24}, {120}, note, {x_g(n - 1) + larg + 40}, ExerciseSession.calc_posy(cima_g + 10, 30, n, 1), {New Font("Arial", dim_car * rsh, FontStyle.Bold)}, {ContentAlignment.MiddleCenter}, {BorderStyle.FixedSingle}, {Color.Black}, colori)
+        prep_la.n_l1 = numcol + 1 + n
     End Sub
 
     ' the bars on the drawing sheet, under the console, and the axis numbers in l1_t(1..numcol + 1)
