@@ -6,9 +6,9 @@ Module prep_la
     ' labels l1_t and lt in use: scarica_es resets them
     Public n_l1, n_lt As Integer
 
-    ' labels l1_t, after those already in use; a7 is the text alignment, a8 the border
-    Public Sub p_l1_11(alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, a7 As Object, a8 As Object, col_testo As Object, col_sfondo As Object)
-        etichette(l1_t, n_l1 + 1, alt, larg, testi, x, y, caratteri, a7, a8, col_testo, col_sfondo)
+    ' labels l1_t, after those already in use
+    Public Sub p_l1_11(alt As Object, larg As Object, testi As Object, x As Object, y As Object, caratteri As Object, allinea As Object, bordi As Object, col_testo As Object, col_sfondo As Object)
+        etichette(l1_t, n_l1 + 1, alt, larg, testi, x, y, caratteri, allinea, bordi, col_testo, col_sfondo)
         n_l1 = n_l1 + UBound(testi) + 1
     End Sub
 
