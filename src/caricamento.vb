@@ -108,7 +108,7 @@ Module caricamento
         Next
     End Sub
 
-    ' sets that no screen uses yet
+    ' sets that no screen uses
     Public Sub carica_picturebox3()
     End Sub
 
