@@ -41,22 +41,22 @@ Module ExerciseController2
                     Dim cl As Object = New Integer() {1}
                     Dim c As Object = New Color() {Color.Black}
                     Dim f As Object = New Font() {New Font("arial", 24 * rsh, FontStyle.Bold)}
-                    Dim x As Object = New Integer() {120}
-                    Dim y As Object = New Integer() {50}
+                    Dim larg As Object = New Integer() {120}
+                    Dim alt As Object = New Integer() {50}
                     Dim xe As Object = New Integer() {120}
                     Dim ye As Object = New Integer() {450}
                     Dim ce As Object = New Color() {Color.Orange}
                     Dim t_t As Object = New Object() {t1}
-                    prep_la.p_l(y, x, t_t, xe, ye, ce, f, i_0, cl, c)
-                    x = New Integer() {120}
-                    y = New Integer() {50}
+                    prep_la.p_l(alt, larg, t_t, xe, ye, ce, f, i_0, cl, c)
+                    larg = New Integer() {120}
+                    alt = New Integer() {50}
                     xe = New Integer() {250}
                     ye = New Integer() {450}
                     t_t = New String() {""}
                     f = New Font() {New Font("arial", 20 * rsh, FontStyle.Bold)}
                     Dim c_2 As Object = New Color() {Color.Yellow}
                     c = New Color() {Color.Black}
-                    prep_tx.p_t8(y, x, t_t, xe, ye, c_2, c, f)
+                    prep_tx.p_t8(alt, larg, t_t, xe, ye, c_2, c, f)
                     ' The start button is blanked and disabled, and OK is shown and focused, so
                     ' 'Enter' triggers the check.
                     MainForm.inizio.Text = ""
@@ -180,22 +180,22 @@ Module ExerciseController2
                     Dim cl As Object = New Integer() {1}
                     Dim c As Object = New Color() {Color.Black}
                     Dim f As Object = New Font() {New Font("arial", 24 * rsh, FontStyle.Bold)}
-                    Dim x As Object = New Integer() {120}
-                    Dim y As Object = New Integer() {50}
+                    Dim larg As Object = New Integer() {120}
+                    Dim alt As Object = New Integer() {50}
                     Dim xe As Object = New Integer() {120}
                     Dim ye As Object = New Integer() {450}
                     Dim ce As Object = New Color() {Color.Orange}
                     Dim t_t As Object = New Object() {t1}
-                    prep_la.p_l(y, x, t_t, xe, ye, ce, f, i_0, cl, c)
-                    x = New Integer() {120}
-                    y = New Integer() {50}
+                    prep_la.p_l(alt, larg, t_t, xe, ye, ce, f, i_0, cl, c)
+                    larg = New Integer() {120}
+                    alt = New Integer() {50}
                     xe = New Integer() {250}
                     ye = New Integer() {450}
                     t_t = New String() {""}
                     f = New Font() {New Font("arial", 20 * rsh, FontStyle.Bold)}
                     Dim c_2 As Object = New Color() {Color.Yellow}
                     c = New Color() {Color.Black}
-                    prep_tx.p_t8(y, x, t_t, xe, ye, c_2, c, f)
+                    prep_tx.p_t8(alt, larg, t_t, xe, ye, c_2, c, f)
                     MainForm.inizio.Text = ""
                     MainForm.inizio.Enabled = False
                     MainForm.ok.Visible = True
@@ -301,22 +301,22 @@ Module ExerciseController2
                     Dim cl As Object = New Integer() {1}
                     Dim c As Object = New Color() {Color.Black}
                     Dim f As Object = New Font() {New Font("arial", 24 * rsh, FontStyle.Bold)}
-                    Dim x As Object = New Integer() {120}
-                    Dim y As Object = New Integer() {50}
+                    Dim larg As Object = New Integer() {120}
+                    Dim alt As Object = New Integer() {50}
                     Dim xe As Object = New Integer() {120}
                     Dim ye As Object = New Integer() {450}
                     Dim ce As Object = New Color() {Color.Orange}
                     Dim t_t As Object = New Object() {t1}
-                    prep_la.p_l(y, x, t_t, xe, ye, ce, f, i_0, cl, c)
-                    x = New Integer() {120}
-                    y = New Integer() {50}
+                    prep_la.p_l(alt, larg, t_t, xe, ye, ce, f, i_0, cl, c)
+                    larg = New Integer() {120}
+                    alt = New Integer() {50}
                     xe = New Integer() {250}
                     ye = New Integer() {450}
                     t_t = New String() {""}
                     f = New Font() {New Font("arial", 20 * rsh, FontStyle.Bold)}
                     Dim c_2 As Object = New Color() {Color.Yellow}
                     c = New Color() {Color.Black}
-                    prep_tx.p_t8(y, x, t_t, xe, ye, c_2, c, f)
+                    prep_tx.p_t8(alt, larg, t_t, xe, ye, c_2, c, f)
                     MainForm.inizio.Text = ""
                     MainForm.inizio.Enabled = False
                     MainForm.ok.Visible = True
@@ -415,22 +415,22 @@ Module ExerciseController2
                     Dim cl As Object = New Integer() {1}
                     Dim c As Object = New Color() {Color.Black}
                     Dim f As Object = New Font() {New Font("arial", 24 * rsh, FontStyle.Bold)}
-                    Dim x As Object = New Integer() {120}
-                    Dim y As Object = New Integer() {50}
+                    Dim larg As Object = New Integer() {120}
+                    Dim alt As Object = New Integer() {50}
                     Dim xe As Object = New Integer() {120}
                     Dim ye As Object = New Integer() {450}
                     Dim ce As Object = New Color() {Color.Orange}
                     Dim t_t As Object = New Object() {t1}
-                    prep_la.p_l(y, x, t_t, xe, ye, ce, f, i_0, cl, c)
-                    x = New Integer() {120}
-                    y = New Integer() {50}
+                    prep_la.p_l(alt, larg, t_t, xe, ye, ce, f, i_0, cl, c)
+                    larg = New Integer() {120}
+                    alt = New Integer() {50}
                     xe = New Integer() {250}
                     ye = New Integer() {450}
                     t_t = New String() {""}
                     f = New Font() {New Font("arial", 20 * rsh, FontStyle.Bold)}
                     Dim c_2 As Object = New Color() {Color.Yellow}
                     c = New Color() {Color.Black}
-                    prep_tx.p_t8(y, x, t_t, xe, ye, c_2, c, f)
+                    prep_tx.p_t8(alt, larg, t_t, xe, ye, c_2, c, f)
                     MainForm.inizio.Text = ""
                     MainForm.inizio.Enabled = False
                     MainForm.ok.Visible = True
@@ -523,22 +523,22 @@ Module ExerciseController2
                     Dim cl As Object = New Integer() {1}
                     Dim c As Object = New Color() {Color.Black}
                     Dim f As Object = New Font() {New Font("arial", 24 * rsh, FontStyle.Bold)}
-                    Dim x As Object = New Integer() {120}
-                    Dim y As Object = New Integer() {50}
+                    Dim larg As Object = New Integer() {120}
+                    Dim alt As Object = New Integer() {50}
                     Dim xe As Object = New Integer() {120}
                     Dim ye As Object = New Integer() {450}
                     Dim ce As Object = New Color() {Color.Orange}
                     Dim t_t As Object = New Object() {t1}
-                    prep_la.p_l(y, x, t_t, xe, ye, ce, f, i_0, cl, c)
-                    x = New Integer() {120}
-                    y = New Integer() {50}
+                    prep_la.p_l(alt, larg, t_t, xe, ye, ce, f, i_0, cl, c)
+                    larg = New Integer() {120}
+                    alt = New Integer() {50}
                     xe = New Integer() {250}
                     ye = New Integer() {450}
                     t_t = New String() {""}
                     f = New Font() {New Font("arial", 20 * rsh, FontStyle.Bold)}
                     Dim c_2 As Object = New Color() {Color.Yellow}
                     c = New Color() {Color.Black}
-                    prep_tx.p_t8(y, x, t_t, xe, ye, c_2, c, f)
+                    prep_tx.p_t8(alt, larg, t_t, xe, ye, c_2, c, f)
                     MainForm.inizio.Text = ""
                     MainForm.inizio.Enabled = False
                     MainForm.ok.Visible = True
@@ -641,22 +641,22 @@ Module ExerciseController2
                     Dim cl As Object = New Integer() {1}
                     Dim c As Object = New Color() {Color.Black}
                     Dim f As Object = New Font() {New Font("arial", 24 * rsh, FontStyle.Bold)}
-                    Dim x As Object = New Integer() {120}
-                    Dim y As Object = New Integer() {50}
+                    Dim larg As Object = New Integer() {120}
+                    Dim alt As Object = New Integer() {50}
                     Dim xe As Object = New Integer() {120}
                     Dim ye As Object = New Integer() {450}
                     Dim ce As Object = New Color() {Color.Orange}
                     Dim t_t As Object = New Object() {t1}
-                    prep_la.p_l(y, x, t_t, xe, ye, ce, f, i_0, cl, c)
-                    x = New Integer() {120}
-                    y = New Integer() {50}
+                    prep_la.p_l(alt, larg, t_t, xe, ye, ce, f, i_0, cl, c)
+                    larg = New Integer() {120}
+                    alt = New Integer() {50}
                     xe = New Integer() {250}
                     ye = New Integer() {450}
                     t_t = New String() {""}
                     f = New Font() {New Font("arial", 20 * rsh, FontStyle.Bold)}
                     Dim c_2 As Object = New Color() {Color.Yellow}
                     c = New Color() {Color.Black}
-                    prep_tx.p_t8(y, x, t_t, xe, ye, c_2, c, f)
+                    prep_tx.p_t8(alt, larg, t_t, xe, ye, c_2, c, f)
                     MainForm.inizio.Text = ""
                     MainForm.inizio.Enabled = False
                     MainForm.ok.Visible = True

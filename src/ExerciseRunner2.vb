@@ -28,17 +28,17 @@ Module ExerciseRunner2
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
-                            Dim dim_popup_x, dim_popup_y, col1 As Object
+                            Dim dim_popup_y, dim_popup_x, col1 As Object
                             Dim stringa() As Object = {"3 dam = .. m", "12 dam = .. m", "123 dam = .. m", "6 hm = .. m", "12 hm = .. m", "10 hm = .. m", "6 km = .. m", "16 km = .. m", "30 km = .. m", "123 km = .. m"}
-                            dim_popup_y = {250}
-                            dim_popup_x = {35}
+                            dim_popup_x = {250}
+                            dim_popup_y = {35}
                             ' In every call here the third argument equals the item count: 10 for
                             ' the table rows, 4 for the options in the later variants.
                             posx = calc_posx(10, 50, 10, 1)
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
+                            p_t_7(dim_popup_y, dim_popup_x, posx, posy, stringa, 14, col1)
 
                             ' Answers line up with stringa by position, so both arrays must stay
                             ' at ten entries in the same order. Example: row 3 reads "123 dam = ..
@@ -70,14 +70,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between DECAMETERS and METERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' The key is the 1-based position of the right option in testo_CB. Dam
                             ' to m is × 10, which is option 1. Reordering testo_CB means changing
                             ' this key and the one in the Is > 1 branch.
@@ -104,14 +104,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between HECTOMETERS and METERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Hm to m is × 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -133,14 +133,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between KILOMETERS and METERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Km to m is × 1000, option 3.
                             att_risposte_c({3}, )
                         End If
@@ -172,15 +172,15 @@ Module ExerciseRunner2
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
-                            Dim dim_popup_x, dim_popup_y, col1 As Object
+                            Dim dim_popup_y, dim_popup_x, col1 As Object
                             Dim stringa() As Object = {"3 hm = .. dam", "13 hm = .. dam", "4 km = .. hm", "6 km = .. hm", "12 km = .. dam", "10 km = .. dam", "6 km = .. dam", "17 km = .. hm", "34 km = .. dam", "12 km = .. dam"}
-                            dim_popup_y = {250}
-                            dim_popup_x = {35}
+                            dim_popup_x = {250}
+                            dim_popup_y = {35}
                             posx = calc_posx(10, 50, 10, 1)
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
+                            p_t_7(dim_popup_y, dim_popup_x, posx, posy, stringa, 14, col1)
 
                             ' Example: "34 km = .. dam" needs 34 × 100, giving "3400". "17 km = ..
                             ' hm" needs 17 × 10, giving "170".
@@ -207,14 +207,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between HECTOMETERS and DECAMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Hm to dam is × 10, option 1.
                             att_risposte_c({1}, )
                         End If
@@ -236,14 +236,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between KILOMETERS and HECTOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Km to hm is also × 10, so the key is option 1 again.
                             att_risposte_c({1}, )
                         End If
@@ -265,14 +265,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between KILOMETERS and DECAMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You multiply by 10.", "You multiply by 100.", "You multiply by 1000.", "You multiply by 2."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Km to dam is × 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -304,15 +304,15 @@ Module ExerciseRunner2
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
-                            Dim dim_popup_x, dim_popup_y, col1 As Object
+                            Dim dim_popup_y, dim_popup_x, col1 As Object
                             Dim stringa() As Object = {"20 m = .. dam", "40 m = .. dam", "400 m = .. dam", "350 m = .. dam", "200 m = .. hm", "400 m = .. hm", "7500 m = .. hm", "2000 m = .. km", "25000 m = .. km", "325000 m = .. km"}
-                            dim_popup_y = {250}
-                            dim_popup_x = {35}
+                            dim_popup_x = {250}
+                            dim_popup_y = {35}
                             posx = calc_posx(10, 50, 10, 1)
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
+                            p_t_7(dim_popup_y, dim_popup_x, posx, posy, stringa, 14, col1)
 
                             ' Example: "7500 m = .. hm" is 7500 ÷ 100, giving "75". "325000 m = ..
                             ' km" is 325000 ÷ 1000, giving "325". Every row divides exactly, so
@@ -340,14 +340,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between METERS and DECAMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' M to dam is ÷ 10, option 1.
                             att_risposte_c({1}, )
                         End If
@@ -369,14 +369,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between METERS and HECTOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' M to hm is ÷ 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -398,14 +398,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between METERS and KILOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' M to km is ÷ 1000, option 3.
                             att_risposte_c({3}, )
                         End If
@@ -436,15 +436,15 @@ Module ExerciseRunner2
                             'SCRITTURA DI TABELLE CON PASSAGGI MOLTIPLICATIVI 
                             p_cons8("Complete these equivalences.", 110, 18, 10, 3, True, spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim posx, posy, t As Object
-                            Dim dim_popup_x, dim_popup_y, col1 As Object
+                            Dim dim_popup_y, dim_popup_x, col1 As Object
                             Dim stringa() As Object = {"20 dam = .. hm", "40 dam = .. hm", "400 dam = .. hm", "300 dam = .. km", "200 dam = .. km", "600 dam = .. km", "1300 dam = .. km", "350 hm = .. km", "500 hm = .. km", "320 hm = .. km"}
-                            dim_popup_y = {250}
-                            dim_popup_x = {35}
+                            dim_popup_x = {250}
+                            dim_popup_y = {35}
                             posx = calc_posx(10, 50, 10, 1)
                             posy = calc_posy(130, 40, 10, 1)
                             col1 = {Color.Yellow}
 
-                            p_t_7(dim_popup_x, dim_popup_y, posx, posy, stringa, 14, col1)
+                            p_t_7(dim_popup_y, dim_popup_x, posx, posy, stringa, 14, col1)
 
                             ' Example: "1300 dam = .. km" is 1300 ÷ 100, giving "13". "320 hm = ..
                             ' km" is 320 ÷ 10, giving "32".
@@ -470,14 +470,14 @@ Module ExerciseRunner2
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between DECAMETERS and HECTOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Dam to hm is ÷ 10, option 1.
                             att_risposte_c({1}, )
                         End If
@@ -499,14 +499,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between DECAMETERS and KILOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Dam to km is ÷ 100, option 2.
                             att_risposte_c({2}, )
                         End If
@@ -528,14 +528,14 @@ Module ExerciseRunner2
                             Next CardIndex
                             p_cons8("I REFLECT: what operation is used to perform an equivalence between HECTOMETERS and KILOMETERS?", 110, 14, 10, 3, True, "", 3)
                             'ATTIVITA CB_6
-                            Dim dim_popup_x As Object
-                            Dim dim_popup_y As Object = {250}
-                            dim_popup_x = {60}
+                            Dim dim_popup_y As Object
+                            Dim dim_popup_x As Object = {250}
+                            dim_popup_y = {60}
                             Dim posx, posy, testo_CB As Object
                             posx = calc_posx(300, 180, 4, 1)
                             posy = calc_posy(230, 60, 4, 1)
                             testo_CB = {"You divide by 10.", "You divide by 100.", "You divide by 1000.", "You multiply by 10."}
-                            SetupChoices(dim_popup_x, dim_popup_y, posx, posy, 12, testo_CB)
+                            SetupChoices(dim_popup_y, dim_popup_x, posx, posy, 12, testo_CB)
                             ' Hm to km is ÷ 10, option 1.
                             att_risposte_c({1}, )
                         End If
