@@ -10,23 +10,23 @@ Module FlowchartLesson
                     puls_am = {0}
                     modo = {PictureBoxSizeMode.StretchImage}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
 
-                    y = {250}
-                    x = {450}
-                    w = {1}
-                    h = {110}
+                    larg = {250}
+                    alt = {450}
+                    x = {1}
+                    y = {110}
                     img = {mag_imm3.PictureBox58.Image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
-                    x = {30}
-                    y = {200}
+                    alt = {30}
+                    larg = {200}
                     txt_label = {"start", "Luca gets up", "has breakfast", "goes to school", "end"}
                     sx = calc_posx(26, 200, 5, 1)
                     su = calc_posy(130, 95, 5, 1)
@@ -39,7 +39,7 @@ Module FlowchartLesson
                     puls_am = {0}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The labels are brought to the front so they draw over the flowchart image
                     ' added by p_im.
                     For CardIndex = 1 To 5
@@ -120,25 +120,25 @@ Module FlowchartLesson
                     puls_am = {1}
                     modo = {1}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
 
-                    y = {400}
-                    x = {490}
-                    w = {1}
-                    h = {100}
+                    larg = {400}
+                    alt = {490}
+                    x = {1}
+                    y = {100}
                     img = {mag_imm_picturebox(373).image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
                     pt(1).BringToFront()
                     Dim txt_label
                     Dim sx
                     Dim su
 
-                    x = {27}
-                    y = {104}
+                    alt = {27}
+                    larg = {104}
                     txt_label = {"start", "Luca gets up", "has breakfast", "is it raining?", "goes to school", "end", "takes the umbrella"}
                     sx = calc_posx(36, 200, 7, 1)
                     su = calc_posy(119, 86, 7, 1)
@@ -151,7 +151,7 @@ Module FlowchartLesson
                     puls_am = {0}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The labels are brought to the front so they draw over the flowchart image.
                     For CardIndex = 1 To 7
                         l1_t(CardIndex).BringToFront()
@@ -241,24 +241,24 @@ Module FlowchartLesson
                     puls_am = {0}
                     modo = {PictureBoxSizeMode.StretchImage}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
 
-                    y = {320}
-                    x = {490}
-                    w = {1}
-                    h = {100}
+                    larg = {320}
+                    alt = {490}
+                    x = {1}
+                    y = {100}
                     img = {mag_imm4.PictureBox74.Image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
 
                     Dim txt_label
                     Dim sx
                     Dim su
-                    x = {25}
-                    y = {80}
+                    alt = {25}
+                    larg = {80}
                     txt_label = {"start", "mom weighs the pasta", "is the quantity right?", "she puts it to cook", "she stirs it from time to time", "is the pasta cooked?", "she seasons it and brings it to the table", "end"}
                     sx = calc_posx(76, 200, 8, 1)
                     su = calc_posy(110, 64, 8, 1)
@@ -271,7 +271,7 @@ Module FlowchartLesson
                     puls_am = {0}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The labels are brought to the front so they draw over the flowchart image.
                     For CardIndex = 1 To 8
                         l1_t(CardIndex).bringtofront()
@@ -381,23 +381,23 @@ Module FlowchartLesson
                     puls_am = {0}
                     modo = {1}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
 
-                    y = {320}
-                    x = {490}
-                    w = {1}
-                    h = {100}
+                    larg = {320}
+                    alt = {490}
+                    x = {1}
+                    y = {100}
                     img = {mag_imm_picturebox(374).image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
-                    x = {25}
-                    y = {80}
+                    alt = {25}
+                    larg = {80}
                     txt_label = {"start", "mom weighs the pasta", "is the quantity right?", "she puts it to cook", "she stirs it from time to time", "is the pasta cooked?", "she seasons it and brings it to the table", "end"}
                     sx = calc_posx(76, 200, 8, 1)
                     su = calc_posy(110, 64, 8, 1)
@@ -410,10 +410,10 @@ Module FlowchartLesson
                     puls_am = {1}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
 
-                    x = {25}
-                    y = {80}
+                    alt = {25}
+                    larg = {80}
                     ' Only positions are checked, never text, so the capitals in "Start" and "End"
                     ' do not matter. ordine maps each block to its entry in this list.
                     txt_label = {"is the quantity right?", "mom weighs the pasta", "she seasons it and brings it to the table", "Start", "End", "she stirs it from time to time", "she puts it to cook", "is the pasta cooked?"}
@@ -425,7 +425,7 @@ Module FlowchartLesson
                     puls_am = {0}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The block labels stay as invisible drop targets. Their Top and Left are
                     ' still the positions the check compares against.
                     For CardIndex = 1 To 8
@@ -506,17 +506,17 @@ Module FlowchartLesson
                     puls_am = {0}
                     modo = {1}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
-                    y = {320}
-                    x = {490}
-                    w = {1}
-                    h = {100}
+                    larg = {320}
+                    alt = {490}
+                    x = {1}
+                    y = {100}
                     img = {mag_imm_picturebox(375).image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
@@ -525,8 +525,8 @@ Module FlowchartLesson
                     Dim col_testo
                     Dim col_sfondo
 
-                    x = {25}
-                    y = {80}
+                    alt = {25}
+                    larg = {80}
                     ' The leading line feed pushes the text down one line. The shuffled list keeps
                     ' the same prefix, so each card reads like its block.
                     txt_label = {vbLf + "Start", "he takes the first key", "he inserts it into the lock", vbLf + "does it open the door?", vbLf + "he enters the house", vbLf + "End", "he takes another key"}
@@ -537,7 +537,7 @@ Module FlowchartLesson
                     puls_am = {1}
                     col_testo = {MainForm.BackColor}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The seventh label is placed by hand, overriding the calc_posx/calc_posy
                     ' position. Top is scaled by rsh and Left by rs, as in the other hand-placed
                     ' labels.
@@ -548,8 +548,8 @@ Module FlowchartLesson
                     ' forward and given black text.
                     l1_t(2).bringtofront()
                     l1_t(2).forecolor = Color.Black
-                    x = {25}
-                    y = {80}
+                    alt = {25}
+                    larg = {80}
                     txt_label = {"he inserts it into the lock", "he takes another key", vbLf + "Start", vbLf + "he enters the house", vbLf + "does it open the door?", vbLf + "End", "he takes the first key"}
                     sx = calc_posx(400, 200, 7, 1)
                     su = calc_posy(114, 86, 7, 1)
@@ -558,7 +558,7 @@ Module FlowchartLesson
                     puls_am = {0}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
 
                     l1_t(2).Visible = True
                     ' l1_t(14) is the shuffled "he takes the first key" (ordine(1) is 7, and 7 + 7
@@ -627,18 +627,18 @@ Module FlowchartLesson
                     puls_am = {0}
                     modo = {1}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
 
-                    y = {380}
-                    x = {490}
-                    w = {1}
-                    h = {100}
+                    larg = {380}
+                    alt = {490}
+                    x = {1}
+                    y = {100}
                     img = {mag_imm_picturebox(376).image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
                     Dim txt_label
                     Dim sx
                     Dim su
@@ -647,8 +647,8 @@ Module FlowchartLesson
                     Dim col_testo
                     Dim col_sfondo
 
-                    x = {20}
-                    y = {80}
+                    alt = {20}
+                    larg = {80}
                     txt_label = {"Start", "Elisa goes to the newsstand", "she enters", "she asks for the magazine", "is it available?", "she takes the magazine", "she pays", "is there change?", "she says goodbye", "she leaves", "End", "she collects the change"}
                     sx = calc_posx(70, 200, 12, 1)
                     su = calc_posy(106, 46, 12, 1)
@@ -658,7 +658,7 @@ Module FlowchartLesson
                     col_testo = {MainForm.BackColor}
                     col_sfondo = {Color.Transparent}
 
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' Block 12 is placed by hand, overriding the calc_posx/calc_posy position.
                     l1_t(12).Top = 428 * rsh
                     l1_t(12).Left = 220 * rs
@@ -668,8 +668,8 @@ Module FlowchartLesson
 
                     ' Block 12 holds the given sentence, so only it gets black text.
                     l1_t(12).forecolor = Color.Black
-                    x = {20}
-                    y = {80}
+                    alt = {20}
+                    larg = {80}
                     txt_label = {"she enters", "she pays", "Start", "is it available?", "is there change?", "End", "she asks for the magazine", "she takes the magazine", "she says goodbye", "she leaves", "Elisa goes to the newsstand", "she collects the change"}
                     sx = calc_posx(400, 200, 12, 1)
                     su = calc_posy(104, 46, 12, 1)
@@ -679,7 +679,7 @@ Module FlowchartLesson
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
 
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
 
                     ' l1_t(24) is the shuffled "she collects the change". It is the answer for
                     ' block 12 (ordine(11) is 12, and 12 + 12 = 24), and that block is already
@@ -752,18 +752,18 @@ Module FlowchartLesson
                     puls_am = {0}
                     modo = {1}
 
+                    Dim alt
+                    Dim larg
                     Dim x
                     Dim y
-                    Dim w
-                    Dim h
                     Dim img
 
-                    y = {380}
-                    x = {490}
-                    w = {1}
-                    h = {100}
+                    larg = {380}
+                    alt = {490}
+                    x = {1}
+                    y = {100}
                     img = {mag_imm_picturebox(377).image}
-                    p_im(x, y, w, h, img, modo, puls_am)
+                    p_im(alt, larg, x, y, img, modo, puls_am)
 
                     Dim txt_label
                     Dim sx
@@ -773,8 +773,8 @@ Module FlowchartLesson
                     Dim col_testo
                     Dim col_sfondo
 
-                    x = {20}
-                    y = {80}
+                    alt = {20}
+                    larg = {80}
                     txt_label = {"Start", "Paolo waits for the tram", "has it arrived?", "he gets on the tram", "he sits down", "have we arrived?", "he rings the bell", "he moves toward the exit", "is the tram stopped?", "he gets off", "End", "he waits", "he waits"}
                     sx = calc_posx(40, 200, 13, 1)
                     su = calc_posy(106, 46, 13, 1)
@@ -784,7 +784,7 @@ Module FlowchartLesson
                     col_testo = {MainForm.BackColor}
                     col_sfondo = {Color.Transparent}
 
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' The two "he waits" labels are placed by hand, overriding the
                     ' calc_posx/calc_posy positions.
                     l1_t(12).Top = 338 * rsh
@@ -801,8 +801,8 @@ Module FlowchartLesson
                     l1_t(12).forecolor = Color.Black
                     l1_t(13).forecolor = Color.Black
 
-                    x = {20}
-                    y = {80}
+                    alt = {20}
+                    larg = {80}
                     txt_label = {"has it arrived?", "he rings the bell", "Start", "he sits down", "he moves toward the exit", "End", "he gets on the tram", "have we arrived?", "he gets off", "Paolo waits for the tram", "is the tram stopped?", "he waits", "he waits"}
                     sx = calc_posx(400, 200, 13, 1)
                     su = calc_posy(104, 46, 13, 1)
@@ -811,7 +811,7 @@ Module FlowchartLesson
                     puls_am = {0}
                     col_testo = {Color.Black}
                     col_sfondo = {Color.Transparent}
-                    p_l1_11(x, y, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
+                    p_l1_11(alt, larg, txt_label, sx, su, stile_font, allinea, puls_am, col_testo, col_sfondo)
                     ' Cards 24, 25 and 26 are the shuffled "is the tram stopped?" and the two "he
                     ' waits". ordine maps blocks 9, 12 and 13 to entries 11, 12 and 13, which are
                     ' exactly these cards. Because both identical "he waits" cards are hidden,
