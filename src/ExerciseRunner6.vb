@@ -112,7 +112,6 @@ Module ExerciseRunner6
                             Dim c9ok As Object = Color.Cyan
                             Dim c7ok As Object = Color.Yellow
                             Dim c2ok As Object = Color.Red
-                            Dim c3ok As Object = Color.Cyan
                             Dim altgraf As Object = 75
                             Dim lung_c12 As Object = 40
                             ' Five starting heights of 0.5, one for each of the five classes.
@@ -265,7 +264,6 @@ Module ExerciseRunner6
                             Dim c9ok As Object = Color.Cyan
                             Dim c5ok As Object = Color.Yellow
                             Dim c3ok As Object = Color.Red
-                            Dim c4ok As Object = Color.Cyan
                             Dim altgraf As Object = 75
                             Dim lung_c12 As Object = 40
                             ' This is the same starting height for each of the five languages.
@@ -402,7 +400,6 @@ Module ExerciseRunner6
                             Dim c9ok As Object = Color.Cyan
                             Dim c5ok As Object = Color.Yellow
                             Dim c3ok As Object = Color.Red
-                            Dim c4ok As Object = Color.Cyan
                             Dim altgraf As Object = 75
                             Dim lung_c12 As Object = 40
                             ' Each of the five subjects starts at the same height.

@@ -7,7 +7,6 @@ Module ExerciseRunner8
         If [Variant] = 1 Then
             If sotto_es = 1 Then
                 Dim al1 = memorizza(, , , , , , , , , , , True)
-                Dim al2 = memorizza(, , , , , , , , , , , , , True)
                 ' The screen is built only when memorizza returns "inizio". Any other value draws
                 ' nothing and sets no expected answer.
                 If al1 = "inizio" Then
@@ -64,7 +63,6 @@ Module ExerciseRunner8
         If [Variant] = 1 Then
             If sotto_es = 1 Then
                 Dim al1 = memorizza(, , , , , , , , , , , True)
-                Dim al2 = memorizza(, , , , , , , , , , , , , True)
                 If al1 = "inizio" Then
                     Dim testo1 As String
                     testo1 = "The additions in the right column have their operands (the numbers) swapped. Does the result change? Choose the correct answer."
@@ -111,7 +109,6 @@ Module ExerciseRunner8
         If [Variant] = 1 Then
             If sotto_es = 1 Then
                 Dim al1 = memorizza(, , , , , , , , , , , True)
-                Dim al2 = memorizza(, , , , , , , , , , , , , True)
                 If al1 = "inizio" Then
                     Dim testo1 As String
                     testo1 = "The subtractions in the right column have their operands swapped. Does the result change?"
@@ -158,7 +155,6 @@ Module ExerciseRunner8
         If [Variant] = 1 Then
             If sotto_es = 1 Then
                 Dim al1 = memorizza(, , , , , , , , , , , True)
-                Dim al2 = memorizza(, , , , , , , , , , , , , True)
                 If al1 = "inizio" Then
                     Dim testo1 As String
                     testo1 = "The divisions in the right column have their operands swapped. Does the result change?"
@@ -204,7 +200,6 @@ Module ExerciseRunner8
         If [Variant] = 1 Then
             If sotto_es = 1 Then
                 Dim al1 = memorizza(, , , , , , , , , , , True)
-                Dim al2 = memorizza(, , , , , , , , , , , , , True)
                 If al1 = "inizio" Then
                     Dim testo1 As String
                     testo1 = "If swapping the operands does not change the result, then the operation is said to have the commutative property." _

@@ -4,11 +4,10 @@ Module Exercises2
             Case 1 'prima riga
                 Select Case sotto_es
                     Case 1 'prima sottoriga
-                        ' The state is read into con before the clearing call below runs. The
+                        ' The state is read into con. The
                         ' screen is drawn only when con is "inizio", so later passes through this
                         ' sub-step draw nothing.
                         Dim con = memorizza(,,,,,,,,,,, True) ' da fare solo all'inizio dell'intervento
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Place the second decimal number of this addition in the correct column by watching where the cursor moves, then carry out the calculation. To begin, press 'Enter' and follow the instructions that will appear on this panel."
                             Dim sco = ""   'test da scorrere
@@ -37,7 +36,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             ' The digit named in this sentence is the first entry passed to
                             ' att_operaz_2 below, so the two must change together.
@@ -64,7 +62,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation. To begin, press 'Enter' and follow the instructions that will appear on this panel."
                             Dim sco = ""   'test da scorrere
@@ -82,7 +79,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "In the square above the cursor there are the units, so in this box you must also place the units digit, which is 7."
                             p_cons8(test, 100, 14, 12, 9, True, spieg_operaz, 1)
@@ -103,7 +99,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation. To begin, press 'Enter' and follow the instructions that will appear on this panel."
                             Dim sco = ""   'test da scorrere
@@ -121,7 +116,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "In the square above the cursor there are the units, so in this box you must also place the units digit."
                             p_cons8(test, 100, 14, 12, 9, True, spieg_operaz, 1)
@@ -138,7 +132,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation. To begin, press 'Enter' and follow the instructions that will appear on this panel."
                             Dim sco = ""   'test da scorrere
@@ -156,7 +149,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "In the square above the cursor there are the units, so in this box you must also place the units digit."
                             p_cons8(test, 100, 14, 12, 9, True, spieg_operaz, 1)
@@ -173,7 +165,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation. To begin, press 'Enter' and follow the instructions that will appear on this panel."
                             Dim sco = ""   'test da scorrere
@@ -193,7 +184,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "In the square above the cursor there are the units, so in this box you must also place the units digit."
                             p_cons8(test, 100, 14, 12, 9, True, spieg_operaz, 1)
@@ -210,7 +200,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation on your own."
                             Dim sco = ""   'test da scorrere
@@ -239,7 +228,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation on your own."
                             Dim sco = ""   'test da scorrere
@@ -261,7 +249,6 @@ Module Exercises2
                 Select Case sotto_es
                     Case 1 'prima sottoriga
                         Dim con = memorizza(,,,,,,,,,,, True)
-                        Dim niente = memorizza(,,,,,,,,,,,,, True) 'per togliere tutte le variabili memorizzate
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Align the numbers correctly in columns and carry out the calculation on your own."
                             Dim sco = ""   'test da scorrere
