@@ -4,13 +4,12 @@
 ''' </summary>
 Module ExerciseRunner6
     Sub inizio()
-        Dim esso As Boolean = True
         ' With the return button hidden, only the screen is prepared. With it shown, the session
         ' is cleared and the current step is redrawn from esercx, [Variant] and sotto_es as they
         ' stand. Unlike prep_int, this branch does not reset those values.
         If MainForm.ReturnButton.Visible = False Then
             Preparation.p_schermo()
-        ElseIf MainForm.ReturnButton.Visible = esso Then
+        ElseIf MainForm.ReturnButton.Visible = True Then
             ' n_intervento is zeroed before scarica_tutto and ritorno run, so both see the reset
             ' value.
             n_intervento = 0

@@ -618,12 +618,11 @@ Module ExerciseRunner8
                     ' and 10 are the right-hand cells of rows 2 to 5. The answers are the missing
                     ' products: (4x2)+(3x2), (2x2)+(1x2), (3x3)+(2x3) and (4x3)+(2x3).
                     Dim riga() As Integer = {4, 6, 8, 10}
-                    Dim ttr As Object = tt
                     ' Four entries each, one per answer, in the same order as data.
                     Dim data0() As String = {"**", "********", "**", "********"}
                     Dim riga0() As Integer = {2, 2, 2, 2}
                     Dim fine As Boolean = True
-                    att_scrivi_tab_mezzo_t_6(data, riga, ttr, data0, riga0, fine)
+                    att_scrivi_tab_mezzo_t_6(data, riga, tt, data0, riga0, fine)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -656,11 +655,10 @@ Module ExerciseRunner8
                     ' Same rows and answers as exercise 11, without the hint cards.
                     Dim data() As String = {"3x2", "2x2", "2x3", "4x3"}
                     Dim riga() As Integer = {4, 6, 8, 10}
-                    Dim ttr As Object = tt
                     Dim data0() As String = {"**", "********", "**", "********"}
                     Dim riga0() As Integer = {2, 2, 2, 2}
                     Dim fine As Boolean = True
-                    att_scrivi_tab_mezzo_t_6(data, riga, ttr, data0, riga0, fine)
+                    att_scrivi_tab_mezzo_t_6(data, riga, tt, data0, riga0, fine)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)

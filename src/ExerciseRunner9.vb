@@ -242,15 +242,14 @@ Module ExerciseRunner9
     End Sub
 
     Public Sub inizio()
-        Dim dove As Boolean = True
-        ' dove is True, so "Case = dove" runs when the return button is visible. When the button
+        ' "Case = True" runs when the return button is visible. When the button
         ' is hidden, p_schermo is shown and the sub exits without resetting n_intervento or
         ' reloading anything.
         Select Case MainForm.ReturnButton.Visible
             Case False
                 p_schermo()
                 Exit Sub
-            Case = dove
+            Case = True
                 n_intervento = 0
                 scarica_tutto()
                 ritorno()

@@ -10,20 +10,17 @@ Module ExerciseSet
     ''' known data, and the stickers at the end the unknown.
     ''' </summary>
     Private Sub esercizio01()
-        Dim nr_variante = [Variant]
         ' Only variant 1 is handled. For any other [Variant] value the sub builds nothing and sets
         ' up no answer check.
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
+        If [Variant] = 1 Then
             ' sotto_es 1 builds the whole screen. Any value above 1 only sets up the answer check
             ' again. Zero or a negative value does nothing.
-            Select Case sottoes
+            Select Case sotto_es
                 Case 1
                     ' Only the twelfth argument is passed, as True, and the rest keep their
                     ' defaults. The screen is built only when the call returns "inizio", so any
                     ' other result leaves this step without controls or check.
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -169,13 +166,10 @@ Module ExerciseSet
     ''' the end the known data and the gift the unknown.
     ''' </summary>
     Private Sub esercizio02()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -303,13 +297,10 @@ Module ExerciseSet
     ''' beginning is the unknown.
     ''' </summary>
     Private Sub esercizio03()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -437,13 +428,10 @@ Module ExerciseSet
     ''' list and the answer list are all shorter than in exercises 1 to 3.
     ''' </summary>
     Private Sub esercizio04()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -545,13 +533,10 @@ Module ExerciseSet
     ''' Uses the same six options as exercise 4, with different expected answers.
     ''' </summary>
     Private Sub esercizio05()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -650,13 +635,10 @@ Module ExerciseSet
     ''' Uses the same six options as exercise 4. Here the unknown is the starting amount.
     ''' </summary>
     Private Sub esercizio06()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -755,13 +737,10 @@ Module ExerciseSet
     ''' This exercise and the next two use addition equalities. The layout matches exercise 4.
     ''' </summary>
     Private Sub esercizio07()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -857,13 +836,10 @@ Module ExerciseSet
 
     End Sub
     Private Sub esercizio08()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -959,13 +935,10 @@ Module ExerciseSet
 
     End Sub
     Private Sub esercizio09()
-        Dim nr_variante = [Variant]
-        If nr_variante = 1 Then
-            Dim sottoes = sotto_es
-            Select Case sottoes
+        If [Variant] = 1 Then
+            Select Case sotto_es
                 Case 1
-                    Dim r1 = ExerciseSession.memorizza(, , , , , , , , , , , True)
-                    Select Case r1
+                    Select Case ExerciseSession.memorizza(, , , , , , , , , , , True)
                         Case "inizio"
                             'esegui
 
@@ -1100,12 +1073,11 @@ Module ExerciseSet
     ''' </summary>
     Public Sub inizio()
 
-        Dim esegui As Boolean = True
         Select Case MainForm.ReturnButton.Visible
             Case False
                 Preparation.p_schermo()
-            ' esegui is always True, so this case matches exactly when ReturnButton is visible.
-            Case esegui
+            ' This case matches exactly when ReturnButton is visible.
+            Case True
                 ' esercx is not reset here, so ritorno reopens the exercise that was current, not
                 ' the first one.
                 n_intervento = 0
