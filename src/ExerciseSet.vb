@@ -93,7 +93,7 @@ Module ExerciseSet
 
                             Dim Lung_c(11) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             ' There is one width per option: 50 for the six sentences and 30 for
@@ -133,10 +133,10 @@ Module ExerciseSet
                             testo_mult_comb(10) = t_m_c8
                             testo_mult_comb(11) = t_m_c9
 
-                            ' Matches the 12 entries of testo_mult_comb and Lung_c.
-                            nr_elem_c = 12
+                            ' The text size of the options.
+                            dim_car = 12
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             ' Counting testo_mult_comb from 1, these positions pick the beginning
                             ' (1) and the gift (2) as known data, and the end (6) as the unknown.
@@ -233,7 +233,7 @@ Module ExerciseSet
 
                             Dim Lung_c(11) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 50
@@ -268,9 +268,9 @@ Module ExerciseSet
                             testo_mult_comb(10) = t_m_c8
                             testo_mult_comb(11) = t_m_c9
 
-                            nr_elem_c = 12
+                            dim_car = 12
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             ' Counting from 1, the known data are the beginning (1) and the end
                             ' (3). The unknown is the gift (5, second group). The equality is "12
@@ -363,7 +363,7 @@ Module ExerciseSet
 
                             Dim Lung_c(11) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 50
@@ -398,9 +398,9 @@ Module ExerciseSet
                             testo_mult_comb(10) = t_m_c8
                             testo_mult_comb(11) = t_m_c9
 
-                            nr_elem_c = 12
+                            dim_car = 12
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             ' Counting from 1, the known data are the gift (2) and the end (3).
                             ' The unknown is the beginning (4). The equality is "? - 5 = 7" (9)
@@ -490,7 +490,7 @@ Module ExerciseSet
 
                             Dim Lung_c(0) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 30
@@ -508,9 +508,9 @@ Module ExerciseSet
                             testo_mult_comb(4) = t_m_c5
                             testo_mult_comb(5) = t_m_c6
 
-                            nr_elem_c = 14
+                            dim_car = 14
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             ' Counting from 1, position 1 is "42 - 12 = ?" and position 5 is
                             ' "Subtraction".
@@ -592,7 +592,7 @@ Module ExerciseSet
 
                             Dim Lung_c(0) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 30
@@ -610,9 +610,9 @@ Module ExerciseSet
                             testo_mult_comb(4) = t_m_c5
                             testo_mult_comb(5) = t_m_c6
 
-                            nr_elem_c = 14
+                            dim_car = 14
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             Dim obj_vs(1) As Integer
 
@@ -694,7 +694,7 @@ Module ExerciseSet
 
                             Dim Lung_c(0) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 30
@@ -712,9 +712,9 @@ Module ExerciseSet
                             testo_mult_comb(4) = t_m_c5
                             testo_mult_comb(5) = t_m_c6
 
-                            nr_elem_c = 14
+                            dim_car = 14
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             Dim obj_vs(1) As Integer
 
@@ -796,7 +796,7 @@ Module ExerciseSet
 
                             Dim Lung_c(0) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 30
@@ -814,9 +814,9 @@ Module ExerciseSet
                             testo_mult_comb(4) = t_m_c5
                             testo_mult_comb(5) = t_m_c6
 
-                            nr_elem_c = 14
+                            dim_car = 14
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             Dim obj_vs(1) As Integer
 
@@ -895,7 +895,7 @@ Module ExerciseSet
 
                             Dim Lung_c(0) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 30
@@ -913,9 +913,9 @@ Module ExerciseSet
                             testo_mult_comb(4) = t_m_c5
                             testo_mult_comb(5) = t_m_c6
 
-                            nr_elem_c = 14
+                            dim_car = 14
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             Dim obj_vs(1) As Integer
 
@@ -994,7 +994,7 @@ Module ExerciseSet
 
                             Dim Lung_c(0) As Integer
                             Dim postop_c(0) As Integer
-                            Dim nr_elem_c As Integer
+                            Dim dim_car As Integer
                             postop_c(0) = 180
 
                             Lung_c(0) = 30
@@ -1012,9 +1012,9 @@ Module ExerciseSet
                             testo_mult_comb(4) = t_m_c5
                             testo_mult_comb(5) = t_m_c6
 
-                            nr_elem_c = 14
+                            dim_car = 14
                             'esegui prep_cb
-                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, nr_elem_c, testo_mult_comb)
+                            prep_cb.SetupChoices(Lung_c, postop_c, posiz, posiz1, dim_car, testo_mult_comb)
 
                             Dim obj_vs(1) As Integer
 
