@@ -31,8 +31,8 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
@@ -44,7 +44,7 @@ Module ExerciseSet
                             ' posiz and posiz1 still hold 0 and 100 at this call. They are
                             ' overwritten for the labels and combo boxes below, so this call must
                             ' stay before those assignments.
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo1 = "What are the known data in the problem?"
                             Dim testo2 = "What is the unknown (that is, the value that must be found)?"
@@ -180,15 +180,15 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             ' Suffix 34 pairs this exercise with its problem text.
                             Dim nome_testo As String = "probl_34"
                             Dim nome_file As String = "f.i.n.e.34"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo1 = "What are the known data in the problem?"
                             Dim testo2 = "What is the unknown?"
@@ -311,14 +311,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_35"
                             Dim nome_file As String = "f.i.n.e.35"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo1 = "What are the known data in the problem?"
                             Dim testo2 = "What is the unknown?"
@@ -442,14 +442,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_36"
                             Dim nome_file As String = "f.i.n.e.36"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo3 = "What is the equality that describes this problem exactly?"
                             Dim testo4 = "What operation do you perform to find the unknown?"
@@ -547,14 +547,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_37"
                             Dim nome_file As String = "f.i.n.e.37"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo3 = "What is the equality that describes this problem exactly?"
                             Dim testo4 = "What operation do you perform to find the unknown?"
@@ -649,14 +649,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_38"
                             Dim nome_file As String = "f.i.n.e.38"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo3 = "What is the equality that describes this problem exactly?"
                             Dim testo4 = "What operation do you perform to find the unknown?"
@@ -751,14 +751,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_39"
                             Dim nome_file As String = "f.i.n.e.39"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo3 = "What is the equality that describes this problem exactly?"
                             Dim testo4 = "What operation do you perform to find the unknown?"
@@ -850,14 +850,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_40"
                             Dim nome_file As String = "f.i.n.e.40"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo3 = "What is the equality that describes this problem exactly?"
                             Dim testo4 = "What operation do you perform to find the unknown?"
@@ -949,14 +949,14 @@ Module ExerciseSet
                             prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
 
                             'scrivo il testo
-                            Dim posz As Integer = 560
-                            Dim posx As Integer = 100
+                            Dim larg_testo As Integer = 560
+                            Dim alt_testo As Integer = 100
                             Dim posiz As Object = 0
                             Dim posiz1 As Object = 100
                             Dim col As Color = Color.Yellow
                             Dim nome_testo As String = "probl_41"
                             Dim nome_file As String = "f.i.n.e.41"
-                            prep_rtbox.p_rtb(posx, posz, posiz, posiz1, col, nome_testo, nome_file)
+                            prep_rtbox.p_rtb(alt_testo, larg_testo, posiz, posiz1, col, nome_testo, nome_file)
 
                             Dim testo3 = "What is the equality that describes this problem exactly?"
                             Dim testo4 = "What operation do you perform to find the unknown?"
