@@ -68,16 +68,16 @@ Module ExerciseRunner10
                             If [Variant] = 8 Then a1 = "These are the same cards as before, reshuffled and face down. By turning over just one card, will you find any ace? Choose the correct answers."
                             If [Variant] = 11 Then a1 = "These are the same cards as before, reshuffled and face down. By turning over just one card, will you find the 2 of hearts? Choose the correct answers."
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
-                            Dim risp As Object = {300}
-                            Dim nums As Object = {30}
+                            Dim larg As Object = {300}
+                            Dim alt As Object = {30}
                             ' In every call here, the third argument of calc_posx and calc_posy
-                            ' equals the number of choices in risposte. The value in nums also
+                            ' equals the number of choices in risposte. The value in alt also
                             ' matches the second argument of calc_posy (30), so change them
                             ' together.
                             Dim posx As Object = calc_posx(130, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte As Object = {"It is possible", "It is impossible", "It is certain", "It is unlikely", "It is very likely"}
-                            SetupChoices(nums, risp, posx, posy, 14, risposte)
+                            SetupChoices(alt, larg, posx, posy, 14, risposte)
                             ' Keys are 1-based positions in risposte, so {1, 4} marks "It is
                             ' possible" and "It is unlikely". Some questions have two correct
                             ' answers, which is why the key is a list rather than a single index.
@@ -161,8 +161,8 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim nr_risposte As Object
                             ' nr_risposte equals the number of answers: 2 for variants 2 and 5, and 4
                             ' for variants 8 and 11. It feeds the layout through calc_posx and
@@ -179,7 +179,7 @@ Module ExerciseRunner10
                             If [Variant] = 8 Then risposte1 = {"The aces of hearts are 7 out of 10", "The aces of hearts are 3 out of 10", "The aces of hearts are 7 out of 7", "The aces of hearts are 7 out of 3"}
                             If [Variant] = 11 Then risposte1 = {"The aces of spades are 3 out of 10", "The aces of spades are 7 out of 10", "The aces of spades are 3 out of 3", "The aces of spades are 3 out of 7"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 14, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 14, risposte1)
 
                             ' The correct answer is listed first in every variant, so reordering
                             ' risposte1 means changing these keys.
@@ -253,13 +253,13 @@ Module ExerciseRunner10
                             Dim a1 As Object = "These are the same cards as before, reshuffled and face down. By turning over just one card, which one is more likely to be found?"
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 3, 1)
                             Dim posy As Object = calc_posy(430, 30, 3, 1)
                             Dim risposte1 As Object = {"Ace of hearts", "Ace of spades", "Ace of clubs"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({1}, True)
                         End If
@@ -279,8 +279,8 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             ' Each question's key picks a different entry of this list: variant 3
@@ -288,7 +288,7 @@ Module ExerciseRunner10
                             ' variant 7 takes 5.
                             Dim risposte1 As Object = {"6 chances out of 10", "3 chances out of 10", "1 chance out of 10", "10 chances out of 10", "0 chances out of 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({1}, True)
                         End If
@@ -308,13 +308,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"6 chances out of 10", "3 chances out of 10", "1 chance out of 10", "10 chances out of 10", "0 chances out of 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({2}, True)
                         End If
@@ -334,13 +334,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"6 chances out of 10", "3 chances out of 10", "1 chance out of 10", "10 chances out of 10", "0 chances out of 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({3}, True)
                         End If
@@ -361,13 +361,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"6 chances out of 10", "3 chances out of 10", "1 chance out of 10", "10 chances out of 10", "0 chances out of 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({4}, True)
 
@@ -388,13 +388,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"6 chances out of 10", "3 chances out of 10", "1 chance out of 10", "10 chances out of 10", "0 chances out of 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({5}, True)
 
@@ -451,16 +451,16 @@ Module ExerciseRunner10
                             Dim a1 As Object = "These are the same cards as before, reshuffled and face down. By turning over just one card, which one is more likely to be found?"
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            ' The third answer here is long. This step uses 50 both in nums_0 and
+                            Dim larg As Object = {400}
+                            ' The third answer here is long. This step uses 50 both in alt and
                             ' as the calc_posy spacing, with 410 as the start; the other steps use
                             ' 30 and 430.
-                            Dim nums_0 As Object = {50}
+                            Dim alt As Object = {50}
                             Dim posx As Object = calc_posx(80, 180, 3, 1)
                             Dim posy As Object = calc_posy(410, 50, 3, 1)
                             Dim risposte1 As Object = {"Ace of hearts", "Ace of spades", "None is more likely because they have the same probability"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({3}, True)
                         End If
@@ -480,13 +480,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 chances out of 8", "4 chances out of 10", "1 chance out of 8", "8 chances out of 8", "0 chances out of 8"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({1}, True)
                         End If
@@ -506,13 +506,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 chances out of 8", "4 chances out of 10", "1 chance out of 8", "8 chances out of 8", "0 chances out of 8"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({1}, True)
                         End If
@@ -532,13 +532,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 chances out of 8", "4 chances out of 10", "1 chance out of 8", "8 chances out of 8", "0 chances out of 8"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({5}, True)
                         End If
@@ -559,13 +559,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 chances out of 8", "4 chances out of 10", "1 chance out of 8", "8 chances out of 8", "0 chances out of 8"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
                             att_risposte_c({4}, True)
 
                         End If
@@ -585,13 +585,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 chances out of 8", "4 chances out of 10", "1 chance out of 8", "8 chances out of 8", "0 chances out of 8"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({5}, True)
 
@@ -643,13 +643,13 @@ Module ExerciseRunner10
                             Dim a1 As Object = "These are the same cards as before, reshuffled and face down. By turning over just one card, which one is more likely to be found?"
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 4, 1)
                             Dim posy As Object = calc_posy(430, 30, 4, 1)
                             Dim risposte1 As Object = {"Ace of hearts", "Ace of spades", "Ace of clubs", "Ace of diamonds"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({1}, True)
                         End If
@@ -671,13 +671,13 @@ Module ExerciseRunner10
 
                             ' As in exercise 1, this step pairs 300 with a calc_posx start of 130.
                             ' The other question steps pair 400 with 80.
-                            Dim nums1 As Object = {300}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {300}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(130, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 su 10", "3 su 10", "2 su 10", "1 su 10", "10 su 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({1}, True)
                         End If
@@ -697,13 +697,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 su 10", "3 su 10", "2 su 10", "1 su 10", "10 su 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({2}, True)
                         End If
@@ -723,13 +723,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 su 10", "3 su 10", "2 su 10", "1 su 10", "10 su 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({3}, True)
                         End If
@@ -749,13 +749,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 su 10", "3 su 10", "2 su 10", "1 su 10", "10 su 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({4}, True)
 
@@ -776,13 +776,13 @@ Module ExerciseRunner10
 
                             p_cons8(a1, 90, 14, 12, 6, True, "", 3)
 
-                            Dim nums1 As Object = {400}
-                            Dim nums_0 As Object = {30}
+                            Dim larg As Object = {400}
+                            Dim alt As Object = {30}
                             Dim posx As Object = calc_posx(80, 180, 5, 1)
                             Dim posy As Object = calc_posy(430, 30, 5, 1)
                             Dim risposte1 As Object = {"4 su 10", "3 su 10", "2 su 10", "1 su 10", "10 su 10"}
 
-                            SetupChoices(nums_0, nums1, posx, posy, 12, risposte1)
+                            SetupChoices(alt, larg, posx, posy, 12, risposte1)
 
                             att_risposte_c({5}, True)
 
