@@ -96,7 +96,7 @@ Module ExerciseSet
                             Dim dim_car As Integer
                             postop_c(0) = 180
 
-                            ' There is one width per option: 50 for the six sentences and 30 for
+                            ' There is one height per option: 50 for the six sentences and 30 for
                             ' the shorter equalities and operation names. Keep the order in step
                             ' with testo_mult_comb.
                             Lung_c(0) = 50
