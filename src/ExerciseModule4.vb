@@ -41,7 +41,7 @@ Module ExerciseModule4
                                 ' {4} all fit a purchase price of €0.5: 0.7 - 0.5 = 0.2, 0.5 - 0.5
                                 ' = nothing, 0.4 - 0.5 = a loss of 0.1.
                                 prep_cons.p_cons8(t_r, 80, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({30}, {400}, ExerciseSession.calc_posx(130, 180, 4, 1), ExerciseSession.calc_posy(350, 40, 4, 1), 14, {"€0.2", "€0.7", "Nothing", "He would lose €0.1"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({1}, True)
@@ -69,7 +69,7 @@ Module ExerciseModule4
                                 ' purchase price leaves no profit. The choice list is the same as
                                 ' in variant 2, so each position keeps the same meaning.
                                 prep_cons.p_cons8(t_r, 80, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({40}, {300}, ExerciseSession.calc_posx(130, 180, 4, 1), ExerciseSession.calc_posy(350, 40, 4, 1), 14, {"€0.2", "€0.7", "Nothing", "He would lose €0.1"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({3}, True)
@@ -91,7 +91,7 @@ Module ExerciseModule4
                                 ' The key {4} below is "He would lose €0.1", because 0.4 - 0.5 =
                                 ' -0.1.
                                 prep_cons.p_cons8(t_r, 80, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({30}, {300}, ExerciseSession.calc_posx(130, 180, 4, 1), ExerciseSession.calc_posy(350, 40, 4, 1), 14, {"€0.2", "€0.7", "Nothing", "He would lose €0.1"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({4}, True)
@@ -114,7 +114,7 @@ Module ExerciseModule4
                                 ' count 3 passed to calc_posx and calc_posy matches the three
                                 ' choices, where variants 2 to 4 pass 4 for their four choices.
                                 prep_cons.p_cons8(t_r, 80, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({40}, {500}, ExerciseSession.calc_posx(30, 180, 3, 1), ExerciseSession.calc_posy(350, 40, 3, 1), 14, {"at a price higher than the purchase price", "at a price lower than the purchase price", "at a price equal to the purchase price"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({1}, True)
@@ -263,7 +263,7 @@ Module ExerciseModule4
                                 ' The key {2} is €0.5, the price the tobacconist pays for the
                                 ' magazine.
                                 prep_cons.p_cons8(t_r, 110, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({40}, {100}, ExerciseSession.calc_posx(130, 100, 1, 3), ExerciseSession.calc_posy(400, 40, 1, 3), 14, {"€0.7", "€0.5", "€0.2"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({2}, True)
@@ -284,7 +284,7 @@ Module ExerciseModule4
                                 Dim disp As String = ""
                                 ' The key {1} is €0.7, the selling price.
                                 prep_cons.p_cons8(t_r, 110, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({40}, {100}, ExerciseSession.calc_posx(130, 100, 1, 3), ExerciseSession.calc_posy(400, 40, 1, 3), 14, {"€0.7", "€0.5", "€0.2"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({1}, True)
@@ -305,7 +305,7 @@ Module ExerciseModule4
                                 Dim disp As String = ""
                                 ' The key {3} is €0.2, because 0.7 - 0.5 = 0.2.
                                 prep_cons.p_cons8(t_r, 110, 14, 12, 1, True, disp, 3)
-                                '              larg   alt
+                                '              alt    larg
                                 prep_cb.SetupChoices({40}, {100}, ExerciseSession.calc_posx(130, 100, 1, 3), ExerciseSession.calc_posy(400, 40, 1, 3), 14, {"€0.7", "€0.5", "€0.2"})
                                 '                               risposte      grassetto
                                 att_risp.att_risposte_c({3}, True)
