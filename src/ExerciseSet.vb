@@ -25,10 +25,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the problem text and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -174,10 +172,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the problem text and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -305,10 +301,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem, which is similar to the previous one, and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -436,10 +430,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -541,10 +533,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -643,10 +633,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -745,10 +733,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -844,10 +830,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560
@@ -943,10 +927,8 @@ Module ExerciseSet
                             'esegui
 
                             Dim testo_int As String = "Read the text of this problem and answer the questions by choosing the correct answers."
-                            Dim testo_sugg As String
-                            testo_sugg = ""
                             Dim font_n As Integer = 2
-                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, testo_sugg, 1)
+                            prep_cons.p_cons8(testo_int, 100, 14, 12, font_n, True, "", 1)
 
                             'scrivo il testo
                             Dim larg_testo As Integer = 560

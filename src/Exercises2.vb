@@ -4,9 +4,8 @@ Module Exercises2
             Case 1 'prima riga
                 Select Case sotto_es
                     Case 1 'prima sottoriga
-                        ' The state is read into con. The
-                        ' screen is drawn only when con is "inizio", so later passes through this
-                        ' sub-step draw nothing.
+                        ' The state is read into con. The screen is drawn only when con is "inizio", so
+                        ' later passes through this sub-step draw nothing.
                         Dim con = memorizza(,,,,,,,,,,, True) ' da fare solo all'inizio dell'intervento
                         If con = "inizio" Then 'all'inizio dell'intervento
                             Dim test = "Place the second decimal number of this addition in the correct column by watching where the cursor moves, then carry out the calculation. To begin, press 'Enter' and follow the instructions that will appear on this panel."
